@@ -1,0 +1,6 @@
+Partial Public Class Reporting
+    Partial Class RationDataTable
+
+    End Class
+
+End Class

@@ -1,0 +1,291 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmCatalogsUsers
+    Inherits System.Windows.Forms.Form
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    'It can be modified using the Windows Form Designer.  
+    'Do not modify it using the code editor.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.BottomToolStripPanel = New System.Windows.Forms.ToolStripPanel
+        Me.TopToolStripPanel = New System.Windows.Forms.ToolStripPanel
+        Me.RightToolStripPanel = New System.Windows.Forms.ToolStripPanel
+        Me.LeftToolStripPanel = New System.Windows.Forms.ToolStripPanel
+        Me.ContentPanel = New System.Windows.Forms.ToolStripContentPanel
+        Me.toolForm = New System.Windows.Forms.ToolStrip
+        Me.sepRoleLevel = New System.Windows.Forms.ToolStripSeparator
+        Me.mnuSave = New System.Windows.Forms.ToolStripButton
+        Me.sepSave = New System.Windows.Forms.ToolStripSeparator
+        Me.mnuRefresh = New System.Windows.Forms.ToolStripButton
+        Me.sepRefresh = New System.Windows.Forms.ToolStripSeparator
+        Me.mnuHelp = New System.Windows.Forms.ToolStripButton
+        Me.sepHelp = New System.Windows.Forms.ToolStripSeparator
+        Me.mnuExit = New System.Windows.Forms.ToolStripButton
+        Me.gvAppData = New System.Windows.Forms.DataGridView
+        Me.tscontForm = New System.Windows.Forms.ToolStripContainer
+        Me.TabPage1 = New System.Windows.Forms.TabPage
+        Me.IsEnabled = New System.Windows.Forms.DataGridViewCheckBoxColumn
+        Me.UserName = New System.Windows.Forms.DataGridViewTextBoxColumn
+        Me.IsDefault = New System.Windows.Forms.DataGridViewCheckBoxColumn
+        Me.toolForm.SuspendLayout()
+        CType(Me.gvAppData, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.tscontForm.ContentPanel.SuspendLayout()
+        Me.tscontForm.TopToolStripPanel.SuspendLayout()
+        Me.tscontForm.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'BottomToolStripPanel
+        '
+        Me.BottomToolStripPanel.Location = New System.Drawing.Point(0, 0)
+        Me.BottomToolStripPanel.Name = "BottomToolStripPanel"
+        Me.BottomToolStripPanel.Orientation = System.Windows.Forms.Orientation.Horizontal
+        Me.BottomToolStripPanel.RenderMode = System.Windows.Forms.ToolStripRenderMode.Professional
+        Me.BottomToolStripPanel.RowMargin = New System.Windows.Forms.Padding(3, 0, 0, 0)
+        Me.BottomToolStripPanel.Size = New System.Drawing.Size(0, 0)
+        '
+        'TopToolStripPanel
+        '
+        Me.TopToolStripPanel.AccessibleRole = System.Windows.Forms.AccessibleRole.MenuBar
+        Me.TopToolStripPanel.Location = New System.Drawing.Point(0, 0)
+        Me.TopToolStripPanel.Name = "TopToolStripPanel"
+        Me.TopToolStripPanel.Orientation = System.Windows.Forms.Orientation.Horizontal
+        Me.TopToolStripPanel.RenderMode = System.Windows.Forms.ToolStripRenderMode.Professional
+        Me.TopToolStripPanel.RowMargin = New System.Windows.Forms.Padding(3, 0, 0, 0)
+        Me.TopToolStripPanel.Size = New System.Drawing.Size(0, 0)
+        '
+        'RightToolStripPanel
+        '
+        Me.RightToolStripPanel.Location = New System.Drawing.Point(0, 0)
+        Me.RightToolStripPanel.Name = "RightToolStripPanel"
+        Me.RightToolStripPanel.Orientation = System.Windows.Forms.Orientation.Horizontal
+        Me.RightToolStripPanel.RowMargin = New System.Windows.Forms.Padding(3, 0, 0, 0)
+        Me.RightToolStripPanel.Size = New System.Drawing.Size(0, 0)
+        '
+        'LeftToolStripPanel
+        '
+        Me.LeftToolStripPanel.Location = New System.Drawing.Point(0, 0)
+        Me.LeftToolStripPanel.Name = "LeftToolStripPanel"
+        Me.LeftToolStripPanel.Orientation = System.Windows.Forms.Orientation.Horizontal
+        Me.LeftToolStripPanel.RowMargin = New System.Windows.Forms.Padding(3, 0, 0, 0)
+        Me.LeftToolStripPanel.Size = New System.Drawing.Size(0, 0)
+        '
+        'ContentPanel
+        '
+        Me.ContentPanel.AutoScroll = True
+        Me.ContentPanel.Size = New System.Drawing.Size(600, 239)
+        '
+        'toolForm
+        '
+        Me.toolForm.Dock = System.Windows.Forms.DockStyle.None
+        Me.toolForm.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.sepRoleLevel, Me.mnuSave, Me.sepSave, Me.mnuRefresh, Me.sepRefresh, Me.mnuHelp, Me.sepHelp, Me.mnuExit})
+        Me.toolForm.Location = New System.Drawing.Point(0, 0)
+        Me.toolForm.Name = "toolForm"
+        Me.toolForm.RenderMode = System.Windows.Forms.ToolStripRenderMode.Professional
+        Me.toolForm.Size = New System.Drawing.Size(600, 25)
+        Me.toolForm.Stretch = True
+        Me.toolForm.TabIndex = 4
+        '
+        'sepRoleLevel
+        '
+        Me.sepRoleLevel.Name = "sepRoleLevel"
+        Me.sepRoleLevel.Size = New System.Drawing.Size(6, 25)
+        '
+        'mnuSave
+        '
+        Me.mnuSave.Enabled = False
+        Me.mnuSave.Image = Global.TorroVik.My.Resources.Resources.save
+        Me.mnuSave.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.mnuSave.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.mnuSave.Name = "mnuSave"
+        Me.mnuSave.Size = New System.Drawing.Size(48, 22)
+        Me.mnuSave.Tag = "Action.Save"
+        Me.mnuSave.Text = "&Save"
+        Me.mnuSave.ToolTipText = "Save the changes"
+        '
+        'sepSave
+        '
+        Me.sepSave.Name = "sepSave"
+        Me.sepSave.Size = New System.Drawing.Size(6, 25)
+        '
+        'mnuRefresh
+        '
+        Me.mnuRefresh.Image = Global.TorroVik.My.Resources.Resources.sync
+        Me.mnuRefresh.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.mnuRefresh.Name = "mnuRefresh"
+        Me.mnuRefresh.Size = New System.Drawing.Size(66, 22)
+        Me.mnuRefresh.Tag = "Action.Refresh"
+        Me.mnuRefresh.Text = "&Refresh"
+        Me.mnuRefresh.ToolTipText = "Refresh the data"
+        '
+        'sepRefresh
+        '
+        Me.sepRefresh.Name = "sepRefresh"
+        Me.sepRefresh.Size = New System.Drawing.Size(6, 25)
+        '
+        'mnuHelp
+        '
+        Me.mnuHelp.Image = Global.TorroVik.My.Resources.Resources.help
+        Me.mnuHelp.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.mnuHelp.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.mnuHelp.Name = "mnuHelp"
+        Me.mnuHelp.Size = New System.Drawing.Size(50, 22)
+        Me.mnuHelp.Tag = "Action.Help"
+        Me.mnuHelp.Text = "&Help"
+        Me.mnuHelp.ToolTipText = "Access help for this form"
+        '
+        'sepHelp
+        '
+        Me.sepHelp.Name = "sepHelp"
+        Me.sepHelp.Size = New System.Drawing.Size(6, 25)
+        '
+        'mnuExit
+        '
+        Me.mnuExit.Image = Global.TorroVik.My.Resources.Resources.close
+        Me.mnuExit.ImageScaling = System.Windows.Forms.ToolStripItemImageScaling.None
+        Me.mnuExit.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.mnuExit.Name = "mnuExit"
+        Me.mnuExit.Size = New System.Drawing.Size(46, 22)
+        Me.mnuExit.Tag = "Action.Exit"
+        Me.mnuExit.Text = "E&xit"
+        Me.mnuExit.ToolTipText = "Close this form"
+        '
+        'gvAppData
+        '
+        Me.gvAppData.AllowUserToAddRows = False
+        Me.gvAppData.AllowUserToDeleteRows = False
+        Me.gvAppData.AllowUserToOrderColumns = True
+        Me.gvAppData.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.gvAppData.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.IsEnabled, Me.UserName, Me.IsDefault})
+        Me.gvAppData.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.gvAppData.Location = New System.Drawing.Point(0, 0)
+        Me.gvAppData.MultiSelect = False
+        Me.gvAppData.Name = "gvAppData"
+        Me.gvAppData.ReadOnly = True
+        Me.gvAppData.RowHeadersWidth = 20
+        Me.gvAppData.Size = New System.Drawing.Size(600, 253)
+        Me.gvAppData.TabIndex = 6
+        '
+        'tscontForm
+        '
+        '
+        'tscontForm.BottomToolStripPanel
+        '
+        Me.tscontForm.BottomToolStripPanel.RenderMode = System.Windows.Forms.ToolStripRenderMode.Professional
+        '
+        'tscontForm.ContentPanel
+        '
+        Me.tscontForm.ContentPanel.Controls.Add(Me.gvAppData)
+        Me.tscontForm.ContentPanel.Size = New System.Drawing.Size(600, 253)
+        Me.tscontForm.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.tscontForm.LeftToolStripPanelVisible = False
+        Me.tscontForm.Location = New System.Drawing.Point(0, 0)
+        Me.tscontForm.Name = "tscontForm"
+        Me.tscontForm.RightToolStripPanelVisible = False
+        Me.tscontForm.Size = New System.Drawing.Size(600, 278)
+        Me.tscontForm.TabIndex = 8
+        '
+        'tscontForm.TopToolStripPanel
+        '
+        Me.tscontForm.TopToolStripPanel.AccessibleRole = System.Windows.Forms.AccessibleRole.MenuBar
+        Me.tscontForm.TopToolStripPanel.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Center
+        Me.tscontForm.TopToolStripPanel.Controls.Add(Me.toolForm)
+        Me.tscontForm.TopToolStripPanel.RenderMode = System.Windows.Forms.ToolStripRenderMode.Professional
+        '
+        'TabPage1
+        '
+        Me.TabPage1.Location = New System.Drawing.Point(4, 4)
+        Me.TabPage1.Name = "TabPage1"
+        Me.TabPage1.Padding = New System.Windows.Forms.Padding(3)
+        Me.TabPage1.Size = New System.Drawing.Size(504, 0)
+        Me.TabPage1.TabIndex = 0
+        Me.TabPage1.UseVisualStyleBackColor = True
+        '
+        'IsEnabled
+        '
+        Me.IsEnabled.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.ColumnHeader
+        Me.IsEnabled.DataPropertyName = "IsEnabled"
+        Me.IsEnabled.HeaderText = "Access"
+        Me.IsEnabled.Name = "IsEnabled"
+        Me.IsEnabled.ReadOnly = True
+        Me.IsEnabled.Width = 48
+        '
+        'UserName
+        '
+        Me.UserName.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.Fill
+        Me.UserName.DataPropertyName = "UserName"
+        Me.UserName.HeaderText = "User Name"
+        Me.UserName.MaxInputLength = 50
+        Me.UserName.Name = "UserName"
+        Me.UserName.ReadOnly = True
+        '
+        'IsDefault
+        '
+        Me.IsDefault.AutoSizeMode = System.Windows.Forms.DataGridViewAutoSizeColumnMode.ColumnHeader
+        Me.IsDefault.DataPropertyName = "IsDefault"
+        Me.IsDefault.HeaderText = "Default"
+        Me.IsDefault.Name = "IsDefault"
+        Me.IsDefault.ReadOnly = True
+        Me.IsDefault.Width = 47
+        '
+        'frmCatalogsUsers
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScroll = True
+        Me.ClientSize = New System.Drawing.Size(600, 278)
+        Me.Controls.Add(Me.tscontForm)
+        Me.Name = "frmCatalogsUsers"
+        Me.ShowIcon = False
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Tag = "Form.RatCatalogsUsers"
+        Me.Text = "Catalog Access"
+        Me.toolForm.ResumeLayout(False)
+        Me.toolForm.PerformLayout()
+        CType(Me.gvAppData, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.tscontForm.ContentPanel.ResumeLayout(False)
+        Me.tscontForm.TopToolStripPanel.ResumeLayout(False)
+        Me.tscontForm.TopToolStripPanel.PerformLayout()
+        Me.tscontForm.ResumeLayout(False)
+        Me.tscontForm.PerformLayout()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents BottomPanel As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents TopToolStripPanel As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents RightToolStripPanel As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents LeftToolStripPanel As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents ContentPanel As System.Windows.Forms.ToolStripContentPanel
+    Friend WithEvents toolForm As System.Windows.Forms.ToolStrip
+    Friend WithEvents mnuSave As System.Windows.Forms.ToolStripButton
+    Friend WithEvents sepSave As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuRefresh As System.Windows.Forms.ToolStripButton
+    Friend WithEvents sepRefresh As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuHelp As System.Windows.Forms.ToolStripButton
+    Friend WithEvents sepHelp As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuExit As System.Windows.Forms.ToolStripButton
+    Friend WithEvents gvAppData As System.Windows.Forms.DataGridView
+    Friend WithEvents tscontForm As System.Windows.Forms.ToolStripContainer
+    Friend WithEvents BottomToolStripPanel As System.Windows.Forms.ToolStripPanel
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents sepRoleLevel As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents PermRef As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents IsEnabled As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents UserName As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents IsDefault As System.Windows.Forms.DataGridViewCheckBoxColumn
+End Class

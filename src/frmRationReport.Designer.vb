@@ -1,0 +1,4 @@
+Partial Class frmRationReport
+    Inherits System.Windows.Forms.Form
+
+End Class
