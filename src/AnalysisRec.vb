@@ -133,9 +133,9 @@ Friend Class AnalysisRec
         For Each Item As iAnalysisField In Analysis.AnalysisFields.List("")
 
             Select Case Item.AnalysisType
-                Case eAnalysisType.Num
+                Case eFieldType.eDecimal, eFieldType.eInteger
                     Fields.Add(New iAnalysisNum(Item, _RatInt._UOMInt, 0D), Item.AnalysisName)
-                Case eAnalysisType.Str
+                Case eFieldType.eString
                     Fields.Add(New iAnalysisStr(Item, _RatInt._UOMInt, 0D), Item.AnalysisName)
             End Select
         Next

@@ -630,7 +630,7 @@ ErrorHandler:
             ' The record joins Feeds only if the copy from the SetFeeds row succeeds.
             If BalancerRation._FeedInt.CopyRecord(FeedDV(0), NewRec) Then BalancerRation._FeedInt.Feeds.Add(NewRec)
             ' Places the new feed after every feed already in the ration.
-            NewRec("FeedOrder").DataValue = BalancerRation._FeedInt.MaxFeedOrder + 1
+            NewRec("FeedOrder").DataValue = BalancerRation._FeedInt.MaxFeedOrder("") + 1
             NewRec("MixID").DataValue = -1
             NewRec("MixRef").DataValue = ""
 

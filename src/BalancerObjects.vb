@@ -164,7 +164,7 @@ Friend Class iBalancerConst
         End Get
     End Property
 
-    Friend ReadOnly Property ConstRequired(Optional ByVal PercentofConstraint As Integer = 100) As Decimal
+    Default Friend ReadOnly Property ConstRequired(ByVal PercentofConstraint As Integer) As Decimal
         Get
             ' A positive result is a shortfall and a negative one an excess. It is scaled by the
             ' percentage: ConstReq 20, value 18 and 50 percent give 1.

@@ -83,22 +83,22 @@ Friend Class BreedRec
             End If
 
             Select Case field.FieldType
-                Case eFieldType.Integer, eFieldType.Numeric
+                Case eFieldType.eInteger, eFieldType.eDecimal
                     If IsNumeric(iValue) = False Then iValue = "0"
                     Dim iField As New iFieldNum(field, _UOMInt, iValue)
                     Fields.Add(iField, field.FieldName)
-                Case eFieldType.Date
+                Case eFieldType.eDateTime
                     If IsDate(iValue) = False Then iValue = Today.ToString
                     ' A valid date before 2000 is also replaced. For example, 1/1/1999 becomes
                     ' today.
                     If Year(iValue) < 2000 Then iValue = Today.ToString
                     Dim iField As New iFieldDate(field, iValue)
                     Fields.Add(iField, field.FieldName)
-                Case eFieldType.Boolean
+                Case eFieldType.eBoolean
                     If iValue = Nothing Then iValue = "0"
                     Dim iField As New iFieldBool(field, iValue)
                     Fields.Add(iField, field.FieldName)
-                Case eFieldType.String
+                Case eFieldType.eString
                     Dim iField As New iFieldStr(field, iValue, False, "")
                     Fields.Add(iField, field.FieldName)
             End Select

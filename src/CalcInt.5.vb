@@ -52,7 +52,7 @@ Partial Friend Class CalcInt
         Dim MilkProteinPct As Decimal = 0
         If Not Rat Is Nothing Then MilkProteinPct = Rat("MilkProteinPct").DataValue
 
-        Dim currReq As String = Me.Ration.Requirements("Default").ReqName
+        Dim currReq As String = Ration.Requirements("Default").ReqName
         If Not Rat Is Nothing Then currReq = Rat("Requirement").DataValue
 
 
@@ -106,7 +106,7 @@ Partial Friend Class CalcInt
 
                 ' The default requirement set uses a body weight and milk equation. Any other name
                 ' uses one that also takes days in milk and the ration's NDF share.
-                If currReq = Me.Ration.Requirements("Default").ReqName Then
+                If currReq = Ration.Requirements("Default").ReqName Then
                     xReq.DMReq = (0.02 * BodyWeight * TrpReq) + (0.3 * DM_MlkVolume) - 0.3
                 Else
                     Dim NEFNDF_AsPCT As Decimal = 0

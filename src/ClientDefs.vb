@@ -36,13 +36,13 @@ Friend Class ClientDefs
         Return eClientDefs.GetEnumerator
     End Function
 
-    Default Friend ReadOnly Property ClientDef(ByVal ClientRef As String) As iClientDef
+    Default Friend ReadOnly Property Item(ByVal ClientRef As String) As iClientDef
         Get
             ' Returns the first client with that ref, or Nothing when none matches.
-            ClientDef = Nothing
-            For Each item As iClientDef In eClientDefs
-                If item.ClientRef = ClientRef Then
-                    ClientDef = item
+            Item = Nothing
+            For Each def As iClientDef In eClientDefs
+                If def.ClientRef = ClientRef Then
+                    Item = def
                     Exit For
                 End If
             Next

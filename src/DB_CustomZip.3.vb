@@ -21,7 +21,7 @@ Partial Friend Class DB_CustomZip
         If dt Is Nothing Then Exit Function
 
         Select Case cdStruc.SQLType
-            Case eCommandType.TBLInsert
+            Case eCommandType.SQLInsert
                 ' A field list that is empty or does not match the values returns 0 without
                 ' touching the table.
                 If cdStruc.SELFields.Count = 0 Then Exit Function
@@ -78,7 +78,7 @@ Partial Friend Class DB_CustomZip
                 dt.Rows.Add(dr)
                 intReturn += 1
 
-            Case eCommandType.TBLUpdate
+            Case eCommandType.SQLUpdate
                 If cdStruc.SELFields.Count = 0 Then Exit Function
                 If cdStruc.SELFields.Count <> cdStruc.SELValues.Count Then Exit Function
 
@@ -116,7 +116,7 @@ Partial Friend Class DB_CustomZip
                     Next
                 Next
 
-            Case eCommandType.TBLDelete
+            Case eCommandType.SQLDelete
                 For Each dr As DataRow In dt.Select(cdStruc.SQLWhere)
                     ' Delete only marks the row. It is removed from the stored table when the
                     ' table is posted below.
@@ -508,7 +508,7 @@ ErrorHandler:
 
     ''' <summary>
     ''' Commercial feeds are updated first, then the standard feeds. A failure in either is
-    ''' logged and stops the update.
+    ''' logged, and the other still runs.
     ''' </summary>
     Friend Sub UpdateVersion(ByVal CurrentVersion As String) Implements intDatabase.UpdateVersion
         On Error GoTo ErrorHandler
@@ -520,6 +520,65 @@ ErrorHandler:
         Exit Sub
 ErrorHandler:
         Call LogError("DB_CustomZip.UpdateVersion Line " & Err.Erl, Err.Number, Err.Description, False)
+    End Sub
+
+    ''' <summary>
+    ''' A database last opened by an older program version takes the Commercial feeds shipped
+    ''' with this one.
+    ''' </summary>
+    Private Sub UpdateCommercialFeeds(ByVal CurrentVersion As String)
+        If Repository.VersionToInteger(CurrentVersion) < Repository.VersionToInteger(Application.ProductVersion) Then UpdateLibraryFeeds(Me, "Commercial", True)
+    End Sub
+
+    ''' <summary>
+    ''' Standard feeds shipped with the program that the database lacks are added; those it holds
+    ''' keep their edits.
+    ''' </summary>
+    Private Sub UpdateStandardFeeds()
+        UpdateLibraryFeeds(Me, "Standard", False)
+    End Sub
+
+    ''' <summary>
+    ''' Brings one FeedSource of Target's SetFeeds in line with the database in the program's
+    ''' AppData folder, from which every data folder is first copied. Feeds are matched by FeedRef:
+    ''' a missing feed is added, a feed of the same source is overwritten only with Overwrite, and a
+    ''' feed of another source is left alone.
+    ''' </summary>
+    Friend Shared Sub UpdateLibraryFeeds(ByVal Target As intDatabase, ByVal FeedSource As String, ByVal Overwrite As Boolean)
+        On Error GoTo ErrorHandler
+        Dim LibFile As String = My.Application.Info.DirectoryPath & "\AppData\database\database.ncdb"
+        If Not File.Exists(LibFile) Then Exit Sub
+        Dim LibLines() As String
+        Using zp As New ZipFile(LibFile), ms As New MemoryStream
+            zp.Password = _ZipPwd
+            If zp("SetFeeds") Is Nothing Then Exit Sub
+            zp("SetFeeds").Extract(ms)
+            LibLines = Encoding.Default.GetString(ms.ToArray).Split(New String() {vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        End Using
+        Dim ColNames() As String = LibLines(0).Split(vbTab)
+        Dim iSource As Integer = Array.IndexOf(ColNames, "FeedSource"), iRef As Integer = Array.IndexOf(ColNames, "FeedRef")
+        Dim FeedDB As intDataBind = Target.DataBind("SELECT * FROM SetFeeds")
+        For Each LibLine As String In LibLines.Skip(1)
+            Dim ColData() As String = LibLine.Replace("<NL>", vbCrLf).Split(vbTab)
+            If ColData.Length <= Math.Max(iSource, iRef) OrElse ColData(iSource) <> FeedSource Then Continue For
+            Dim DR As DataRow = Nothing
+            For Each DVSet As DataRowView In FeedDB.DataView
+                If DVSet("FeedRef").ToString = ColData(iRef) Then DR = DVSet.Row
+            Next
+            If DR Is Nothing Then
+                DR = FeedDB.Insert
+            ElseIf Not Overwrite Or DR("FeedSource").ToString <> FeedSource Then
+                Continue For
+            End If
+            For iCol As Integer = 0 To Math.Min(ColNames.Length, ColData.Length) - 1
+                If ColNames(iCol) <> "FeedID" AndAlso ColData(iCol).Length > 0 AndAlso DR.Table.Columns.Contains(ColNames(iCol)) Then DR(ColNames(iCol)) = ColData(iCol).Replace("<TAB>", vbTab)
+            Next
+        Next
+        FeedDB.Save()
+        FeedDB.Dispose()
+        Exit Sub
+ErrorHandler:
+        Call LogError("DB_CustomZip.UpdateLibraryFeeds Line " & Err.Erl, Err.Number, Err.Description, False)
     End Sub
 
 End Class

@@ -349,7 +349,7 @@ ErrorHandler:
     ''' Indexed by parsed command. Get returns the cached DataTable instance itself, loading it on a
     ''' miss. Set caches the table and then either writes it now or queues it for saving.
     ''' </summary>
-    Private Default Property TableData(ByVal CommandDefs As dbCommandDefs) As DataTable
+    Friend Default Property TableData(ByVal CommandDefs As dbCommandDefs) As DataTable
         Get
             On Error GoTo ErrorHandler
             Dim TableName As String = CommandDefs.SQLTable

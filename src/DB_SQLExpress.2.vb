@@ -283,4 +283,20 @@ ErrorHandler:
         Logging.LogError("DB_SQLExpress.dbMaintenance.UpdateRepository Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
+    ''' <summary>
+    ''' A database last opened by an older program version takes the Commercial feeds shipped
+    ''' with this one.
+    ''' </summary>
+    Private Sub UpdateCommercialFeeds(ByVal CurrentVersion As String)
+        If Repository.VersionToInteger(CurrentVersion) < Repository.VersionToInteger(Application.ProductVersion) Then DB_CustomZip.UpdateLibraryFeeds(Me, "Commercial", True)
+    End Sub
+
+    ''' <summary>
+    ''' Standard feeds shipped with the program that the database lacks are added; those it holds
+    ''' keep their edits.
+    ''' </summary>
+    Private Sub UpdateStandardFeeds()
+        DB_CustomZip.UpdateLibraryFeeds(Me, "Standard", False)
+    End Sub
+
 End Class

@@ -14,9 +14,9 @@ Class Database
         On Error GoTo ErrorHandler
         _DatabaseType = DatabaseType
         Select Case _DatabaseType
-            Case eDatabaseType.eSQLExpress
+            Case eDatabaseType.SQLServer
                 _DatabaseInt = New DB_SQLExpress(DatabaseConn, DatabaseFile)
-            Case eDatabaseType.eCustomZip
+            Case eDatabaseType.CustomZip
                 _DatabaseInt = New DB_CustomZip(DatabaseFile, LoadTables, SaveType)
         End Select
         Exit Sub
@@ -197,11 +197,11 @@ ErrorHandler:
                       "TorroVik.exe").FileVersion.ToString
 
         Select Case _DatabaseType
-            Case eDatabaseType.eSQLExpress
+            Case eDatabaseType.SQLServer
                 ' The engine gets the version stored before this run, so it can act on the old
                 ' value before it is overwritten below.
                 _DatabaseInt.UpdateVersion(DataVs)
-            Case eDatabaseType.eCustomZip
+            Case eDatabaseType.CustomZip
                 _DatabaseInt.UpdateVersion(DataVs)
         End Select
 

@@ -37,23 +37,23 @@ Friend Class FeedRec
 			End If
 
 			Select Case iField.FieldType
-				Case eFieldType.Numeric, eFieldType.Calculated
+				Case eFieldType.eInteger, eFieldType.eDecimal
 					' Null or non-numeric values load as 0.
 					If Not IsNumeric(DataValue) Then DataValue = "0"
 					Dim newField As New iFieldNum(iField, _UOMInt, DataValue)
 					Fields.Add(newField, iField.FieldName)
-				Case eFieldType.Date
+				Case eFieldType.eDateTime
 					If Not IsDate(DataValue) Then DataValue = Today.ToString
 					' Unreadable dates and dates before 2000 load as today.
 					If Year(DataValue) < 2000 Then DataValue = Today.ToString
 					Dim newField As New iFieldDate(iField, DataValue)
 					Fields.Add(newField, iField.FieldName)
-				Case eFieldType.Boolean
+				Case eFieldType.eBoolean
 					' Null or empty values load as false.
 					If DataValue = Nothing Then DataValue = "0"
 					Dim newField As New iFieldBool(iField, DataValue)
 					Fields.Add(newField, iField.FieldName)
-				Case eFieldType.Text
+				Case eFieldType.eString
 					Dim iPrimaryKey As Boolean = False
 
 					If iField.FieldName = "FeedRef" Then FoundValue = DataValue
@@ -139,7 +139,7 @@ L0:     LogError("FeedRec.Delete Line " & Err.Erl, Err.Number, Err.Description, 
 		Return False
 	End Function
 
-	Default Public ReadOnly Property Field(ByVal FieldName As String) As Object
+	Default Public ReadOnly Property Item(ByVal FieldName As String) As Object
 		Get
 			Dim iRet As iFieldDef = Nothing
 			' Unknown field names return Nothing.

@@ -406,7 +406,7 @@ L0:
         ' left by the feeds trimmed before it.
         L = BalancerData.SortFeeds(eSortMethod.byAsFedCost, eSortOrder.HighestToLowest)
         For Each F As iBalancerFeed In L
-            R = BalancerData.FeedAvailable(F, eBalanceOperation.Remove, ConstrainBounds:=True)
+            R = BalancerData.FeedAvailable(F, eBalanceOperation.Remove, RestrictBounds:=True)
             ' R.TarAmt is a negative cut, applied only when the feed holds more than that. DMAmt
             ' 3.0 with TarAmt -0.8 becomes 2.2; TarAmt -3.5 skips the feed.
             If R.TarAmt < 0 And F.DMAmt > Math.Abs(R.TarAmt) Then

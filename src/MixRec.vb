@@ -48,10 +48,10 @@ Friend Class MixRec
     ''' <summary>
     ''' An unknown field name returns Nothing instead of throwing.
     ''' </summary>
-    Default Friend ReadOnly Property Field(ByVal FieldName As String) As Object
+    Default Friend ReadOnly Property Item(ByVal FieldName As String) As Object
         Get
-            Field = Nothing
-            If Fields.Contains(FieldName) Then Field = CType(Fields.Item(FieldName), iFieldDef)
+            Item = Nothing
+            If Fields.Contains(FieldName) Then Item = CType(Fields.Item(FieldName), iFieldDef)
         End Get
     End Property
 
@@ -61,7 +61,7 @@ Friend Class MixRec
             Case eFieldSource.Mix
                 _dbTable = "MixMixes"
                 _dbBind = Repository.ActiveRep.Database.DataBind("SELECT * FROM " & _dbTable & " WHERE MixID = " & _MixID)
-            Case eFieldSource.RatFeeds
+            Case eFieldSource.Ration
                 _dbTable = "RatFeeds"
                 ' Matches rows whose FeedMixed holds either 1 or -1.
                 _dbBind = Repository.ActiveRep.Database.DataBind("SELECT * FROM " & _dbTable & " WHERE RationID=" & _RationID & " AND FeedRef = '" & _MixRef.Replace("'", "''") & "' AND (FeedMixed=1 OR FeedMixed=-1)")
@@ -91,26 +91,26 @@ Friend Class MixRec
             End If
 
             Select Case iFieldDef.FieldType
-                Case eFieldType.Decimal, eFieldType.Integer
+                Case eFieldType.eDecimal, eFieldType.eInteger
                     ' A null or non-numeric value becomes 0.
                     If Not IsNumeric(FieldData) Then FieldData = 0
                     Dim iFieldValue As New iFieldNum(iFieldDef, _UOMInt, FieldData)
                     Fields.Add(iFieldValue, iFieldDef.FieldName)
 
-                Case eFieldType.FeedDate
+                Case eFieldType.eDateTime
                     If Not IsDate(FieldData) Then FieldData = Today.ToString
                     ' A missing date, or one before 2000, becomes today.
                     If Year(FieldData) < 2000 Then FieldData = Today.ToString
                     Dim iFieldValue As New iFieldDate(iFieldDef, FieldData)
                     Fields.Add(iFieldValue, iFieldDef.FieldName)
 
-                Case eFieldType.Bool
+                Case eFieldType.eBoolean
                     ' A null value becomes 0, which is false.
                     If FieldData = Nothing Then FieldData = 0
                     Dim iFieldValue As New iFieldBool(iFieldDef, FieldData)
                     Fields.Add(iFieldValue, iFieldDef.FieldName)
 
-                Case eFieldType.Alpha
+                Case eFieldType.eString
                     Dim iFieldValue As New iFieldStr(iFieldDef, FieldData, False, "")
                     Fields.Add(iFieldValue, iFieldDef.FieldName)
 

@@ -128,7 +128,7 @@ Friend Class PermissionDefs
     ''' in the catalogue. A Nothing PermissionName throws at StartsWith, and this property has no
     ''' handler.
     ''' </summary>
-    Default Friend ReadOnly Property [PermDef](ByVal PermissionName As String) As iPermissionDef
+    Default Friend ReadOnly Property Item(ByVal PermissionName As String) As iPermissionDef
         Get
             'for legacy reasons
             If PermissionName.StartsWith("SetFeeds.Lab") = True Then
@@ -138,7 +138,7 @@ Friend Class PermissionDefs
             End If
 
             ' Ensures Nothing is returned when the loop finds no match.
-            PermDef = Nothing
+            Item = Nothing
             For Each def As iPermissionDef In ePermissionDefs
                 If def.PermissionName = PermissionName Then
                     Return def
@@ -264,15 +264,15 @@ HandleError:
             ' this role keep their current state, and a null IsEnabled counts as disabled.
             dvPermissions = ActiveRep.Database.DataView("SELECT * FROM AppRolesPermissions WHERE RoleID = " & RoleId.ToString.Replace("'", "''"))
             For Each drPermission As DataRowView In dvPermissions
-                ' A PermRef with no matching catalogue entry makes PermDef return Nothing, and
+                ' A PermRef with no matching catalogue entry makes Item return Nothing, and
                 ' reading IsEnabled on it raises an error. The handler then logs the error and
                 ' leaves the sub, so the remaining role rows are not applied. A null PermRef fails
                 ' the same way in CStr.
-                If PermDef(CStr(drPermission("PermRef"))).IsEnabled = True Then
-                    If PermDef(CStr(drPermission("PermRef"))).PermissionLimit <= LoginLevel Then
-                        PermDef(CStr(drPermission("PermRef"))).IsEnabled = CBool(IIf(IsDBNull(drPermission("IsEnabled")), 0, drPermission("IsEnabled")))
+                If Item(CStr(drPermission("PermRef"))).IsEnabled = True Then
+                    If Item(CStr(drPermission("PermRef"))).PermissionLimit <= LoginLevel Then
+                        Item(CStr(drPermission("PermRef"))).IsEnabled = CBool(IIf(IsDBNull(drPermission("IsEnabled")), 0, drPermission("IsEnabled")))
                     Else
-                        PermDef(CStr(drPermission("PermRef"))).IsEnabled = False
+                        Item(CStr(drPermission("PermRef"))).IsEnabled = False
                     End If
                 End If
             Next
@@ -294,19 +294,19 @@ HandleError:
         On Error GoTo HandleError
 
         If ActiveRep.DatabaseType <> eDatabaseType.SQLServer Then
-            PermDef("UtilsZipDB").IsEnabled = False
+            Item("UtilsZipDB").IsEnabled = False
         End If
 
         If ActiveRep.DatabaseType <> eDatabaseType.SQLServer Then
-            PermDef("UtilsCleanup").IsEnabled = False
+            Item("UtilsCleanup").IsEnabled = False
         End If
 
         If ActiveRep.DatabaseType <> eDatabaseType.SQLServer Then
-            PermDef("UtilsBackup").IsEnabled = False
+            Item("UtilsBackup").IsEnabled = False
         End If
 
         If ActiveRep.DatabaseType <> eDatabaseType.CustomZip Then
-            PermDef("UtilsDBManager").IsEnabled = False
+            Item("UtilsDBManager").IsEnabled = False
         End If
 
         Exit Sub

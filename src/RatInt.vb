@@ -362,6 +362,14 @@ ErrorHandler:
             Return miCol
         End Get
     End Property
+    ''' <summary>
+    ''' CustomHeaders(RefBy), as the report forms index it.
+    ''' </summary>
+    Default Friend ReadOnly Property Fields(ByVal RefBy As eFieldSource) As Collection
+        Get
+            Return CustomHeaders(RefBy)
+        End Get
+    End Property
 #End Region
 #Region "Handlers"
     ''' <summary>

@@ -26,7 +26,7 @@ Friend Class RatRec
     ''' <summary>
     ''' Returns Nothing for an unknown name rather than throwing.
     ''' </summary>
-    Default Friend ReadOnly Property Field(ByVal FieldName As String) As Object
+    Default Friend ReadOnly Property Item(ByVal FieldName As String) As Object
         Get
             Dim tFld As iFieldDef = Nothing
             If Fields.Contains(FieldName) Then tFld = Fields.Item(FieldName)
@@ -58,18 +58,18 @@ Friend Class RatRec
             ' ration.
             If DefFld.FieldName = "RationType" Then tmpVar = _RationType
             Select Case DefFld.FieldType
-                Case eFieldType.NoneField
-                Case eFieldType.Amount, eFieldType.Energy
+                Case eFieldType.eIdentity
+                Case eFieldType.eInteger, eFieldType.eDecimal
                     If Not IsNumeric(tmpVar) Then tmpVar = "0"
                     Dim tFld As New iFieldNum(DefFld, _UOMInt, tmpVar)
                     Fields.Add(tFld, DefFld.FieldName)
-                Case eFieldType.DateField
+                Case eFieldType.eDateTime
                     If Not IsDate(tmpVar) Then tmpVar = DateAndTime.Today.ToString
                     ' Non-dates and years before 2000 both become today.
                     If DateAndTime.Year(tmpVar) < 2000 Then tmpVar = DateAndTime.Today.ToString
                     Dim tFld As New iFieldDate(DefFld, tmpVar)
                     Fields.Add(tFld, DefFld.FieldName)
-                Case eFieldType.BoolField
+                Case eFieldType.eBoolean
                     ' A missing or null CalculateNel or AdjustMP defaults to true. An empty string
                     ' still becomes false on the next line.
                     If DefFld.FieldName.ToUpper = "CalculateNel".ToUpper And IsNothing(tmpVar) Then tmpVar = "1"
@@ -77,7 +77,7 @@ Friend Class RatRec
                     If tmpVar = vbNullString Then tmpVar = "0"
                     Dim tFld As New iFieldBool(DefFld, CBool(tmpVar))
                     Fields.Add(tFld, DefFld.FieldName)
-                Case eFieldType.StrField
+                Case eFieldType.eString
                     Dim tFld As New iFieldStr(DefFld, tmpVar)
                     Fields.Add(tFld, DefFld.FieldName)
                 Case Else
@@ -114,7 +114,7 @@ ErrorHndlr:
         Dim LoadNeeded As Boolean = IIf(_RationID < 1, True, False)
         ' Doubled quotes keep the name a valid SQL literal. If names repeat, the highest RationID
         ' is taken.
-        If _RationID < 1 Then _RationID = ActiveRep.Database.DataValue("SELECT RationID FROM RatRations WHERE RationName='" & Me.Field("RationName").DataValue.Replace("'", "''") & "' ORDER BY RationID DESC")
+        If _RationID < 1 Then _RationID = ActiveRep.Database.DataValue("SELECT RationID FROM RatRations WHERE RationName='" & Me.Item("RationName").DataValue.Replace("'", "''") & "' ORDER BY RationID DESC")
         iRationID = _RationID
         ' The reload rebinds to the stored row, so a later Save updates it instead of adding
         ' another.

@@ -1,4 +1,4 @@
-Module ReportDefinitions
+Public Module ReportDefinitions
     ''' <summary>
     ''' One catalogue entry: the report file plus the names of the procedures that run it, set its
     ''' options, customise it and save it.

@@ -508,13 +508,13 @@ Partial Class TabInt
                     ' shows 1234.567 as 1,234.57. String fields limit input to Precision
                     ' characters. Other field types get no format or limit.
                     Select Case lOY.FeedField.FieldType
-                        Case Is = eFieldType.FeedWeight, eFieldType.FeedPercent
+                        Case Is = eFieldType.eInteger, eFieldType.eDecimal
                             FeedCol.DefaultCellStyle.Format = "N" & lOY.FeedField.Precision
                             FeedCol.MaxInputLength = 10
-                        Case Is = eFieldType.FeedLabel
+                        Case Is = eFieldType.eDateTime
                             FeedCol.DefaultCellStyle.Format = "d"
                             FeedCol.MaxInputLength = 20
-                        Case Is = eFieldType.FeedString
+                        Case Is = eFieldType.eString
                             FeedCol.DefaultCellStyle.Format = "S" & lOY.FeedField.Precision
                             FeedCol.MaxInputLength = lOY.FeedField.Precision
                     End Select
@@ -573,13 +573,13 @@ Partial Class TabInt
                 ConCol.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
 
                 Select Case lOY.ConField.FieldType
-                    Case Is = eFieldType.FeedWeight, eFieldType.FeedPercent
+                    Case Is = eFieldType.eInteger, eFieldType.eDecimal
                         ConCol.DefaultCellStyle.Format = "N" & lOY.ConField.Precision
                         ConCol.MaxInputLength = 10
-                    Case Is = eFieldType.FeedLabel
+                    Case Is = eFieldType.eDateTime
                         ConCol.DefaultCellStyle.Format = "d"
                         ConCol.MaxInputLength = 20
-                    Case Is = eFieldType.FeedString
+                    Case Is = eFieldType.eString
                         ConCol.DefaultCellStyle.Format = "S" & lOY.ConField.Precision
                         ConCol.MaxInputLength = lOY.ConField.Precision
                 End Select
@@ -627,13 +627,13 @@ Partial Class TabInt
                 TotCol.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
 
                 Select Case lOY.TotField.FieldType
-                    Case Is = eFieldType.FeedWeight, eFieldType.FeedPercent
+                    Case Is = eFieldType.eInteger, eFieldType.eDecimal
                         TotCol.DefaultCellStyle.Format = "N" & lOY.TotField.Precision
                         TotCol.MaxInputLength = 10
-                    Case Is = eFieldType.FeedLabel
+                    Case Is = eFieldType.eDateTime
                         TotCol.DefaultCellStyle.Format = "d"
                         TotCol.MaxInputLength = 20
-                    Case Is = eFieldType.FeedString
+                    Case Is = eFieldType.eString
                         TotCol.DefaultCellStyle.Format = "S" & lOY.TotField.Precision
                         TotCol.MaxInputLength = lOY.TotField.Precision
                 End Select
@@ -682,13 +682,13 @@ Partial Class TabInt
                     ReqCol.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
 
                     Select Case lOY.ReqField.FieldType
-                        Case Is = eFieldType.FeedWeight, eFieldType.FeedPercent
+                        Case Is = eFieldType.eInteger, eFieldType.eDecimal
                             ReqCol.DefaultCellStyle.Format = "N" & lOY.ReqField.Precision
                             ReqCol.MaxInputLength = 10
-                        Case Is = eFieldType.FeedLabel
+                        Case Is = eFieldType.eDateTime
                             ReqCol.DefaultCellStyle.Format = "d"
                             ReqCol.MaxInputLength = 20
-                        Case Is = eFieldType.FeedString
+                        Case Is = eFieldType.eString
                             ReqCol.DefaultCellStyle.Format = "S" & lOY.ReqField.Precision
                             ReqCol.MaxInputLength = lOY.ReqField.Precision
                     End Select
@@ -738,13 +738,13 @@ Partial Class TabInt
                     DifCol.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
 
                     Select Case lOY.DifField.FieldType
-                        Case Is = eFieldType.FeedWeight, eFieldType.FeedPercent
+                        Case Is = eFieldType.eInteger, eFieldType.eDecimal
                             DifCol.DefaultCellStyle.Format = "N" & lOY.DifField.Precision
                             DifCol.MaxInputLength = 10
-                        Case Is = eFieldType.FeedLabel
+                        Case Is = eFieldType.eDateTime
                             DifCol.DefaultCellStyle.Format = "d"
                             DifCol.MaxInputLength = 20
-                        Case Is = eFieldType.FeedString
+                        Case Is = eFieldType.eString
                             DifCol.DefaultCellStyle.Format = "S" & lOY.DifField.Precision
                             DifCol.MaxInputLength = lOY.DifField.Precision
                     End Select

@@ -25,22 +25,22 @@ ErrHandler:
         ' Every source gets the recalculate and entered/calculated value items. The order of the
         ' adds is the order of the menu.
         If _tbSource = eFieldSource.Ration Then
-            menuItem = New ToolStripMenuItem(Translation.Translate("Action.EditFeed", "Edit Feed", False), Nothing, AddressOf fgm_EditFeed_Click)
+            menuItem = New ToolStripMenuItem(Translation.Translate("Action.EditFeed", "Edit Feed", False), Nothing, AddressOf FeedMenu_EditFeed)
             menuItem.Name = "fgmEditFeed"
             menuItem.Visible = False
             _FeedMenu.Items.Add(menuItem)
 
-            menuItem = New ToolStripMenuItem(Translation.Translate("Action.UseLabSample", "Use Lab Sample", False), Nothing, AddressOf fgm_LabSample_Click)
+            menuItem = New ToolStripMenuItem(Translation.Translate("Action.UseLabSample", "Use Lab Sample", False), Nothing, AddressOf FeedMenu_LabSample)
             menuItem.Name = "fgmLabSample"
             menuItem.Visible = False
             _FeedMenu.Items.Add(menuItem)
 
-            menuItem = New ToolStripMenuItem(Translation.Translate("Action.SwapFeed", "Swap Feed", False), Nothing, AddressOf fgm_SwapFeed_Click)
+            menuItem = New ToolStripMenuItem(Translation.Translate("Action.SwapFeed", "Swap Feed", False), Nothing, AddressOf FeedMenu_SwapFeed)
             menuItem.Name = "fgmSwapFeed"
             menuItem.Visible = False
             _FeedMenu.Items.Add(menuItem)
 
-            menuItem = New ToolStripMenuItem(Translation.Translate("Action.DeleteFeed", "Delete Feed", False), Nothing, AddressOf fgm_DeleteFeed_Click)
+            menuItem = New ToolStripMenuItem(Translation.Translate("Action.DeleteFeed", "Delete Feed", False), Nothing, AddressOf FeedMenu_DeleteFeed)
             menuItem.Name = "fgmDeleteFeed"
             menuItem.Visible = False
             _FeedMenu.Items.Add(menuItem)
@@ -52,29 +52,29 @@ ErrHandler:
         End If
 
         If _tbSource = eFieldSource.Mix Then
-            menuItem = New ToolStripMenuItem(Translation.Translate("Action.DeleteFeed", "Delete Feed", False), Nothing, AddressOf fgm_DeleteFeed_Click)
+            menuItem = New ToolStripMenuItem(Translation.Translate("Action.DeleteFeed", "Delete Feed", False), Nothing, AddressOf FeedMenu_DeleteFeed)
             menuItem.Name = "fgmDeleteFeed"
             menuItem.Visible = False
             _FeedMenu.Items.Add(menuItem)
         End If
 
         If _tbSource = eFieldSource.Ration Then
-            menuItem = New ToolStripMenuItem(Translation.Translate("Action.CreateMix", "Create Mix", False), Nothing, AddressOf fgm_CreateMix_Click)
+            menuItem = New ToolStripMenuItem(Translation.Translate("Action.CreateMix", "Create Mix", False), Nothing, AddressOf FeedMenu_CreateMix)
             menuItem.Name = "fgmCreateMix"
             menuItem.Visible = False
             _FeedMenu.Items.Add(menuItem)
 
-            menuItem = New ToolStripMenuItem(Translation.Translate("Action.EditMix", "Edit Selected Mix", False), Nothing, AddressOf fgm_EditMix_Click)
+            menuItem = New ToolStripMenuItem(Translation.Translate("Action.EditMix", "Edit Selected Mix", False), Nothing, AddressOf FeedMenu_EditMix)
             menuItem.Name = "fgmEditMix"
             menuItem.Visible = False
             _FeedMenu.Items.Add(menuItem)
 
-            menuItem = New ToolStripMenuItem(Translation.Translate("Action.UnMix", "UnMix Selected Mix", False), Nothing, AddressOf fgm_UnMix_Click)
+            menuItem = New ToolStripMenuItem(Translation.Translate("Action.UnMix", "UnMix Selected Mix", False), Nothing, AddressOf FeedMenu_UnMix)
             menuItem.Name = "fgmUnMix"
             menuItem.Visible = False
             _FeedMenu.Items.Add(menuItem)
 
-            menuItem = New ToolStripMenuItem(Translation.Translate("Action.CloseMix", "Close Mix", False), Nothing, AddressOf fgm_CloseMix_Click)
+            menuItem = New ToolStripMenuItem(Translation.Translate("Action.CloseMix", "Close Mix", False), Nothing, AddressOf FeedMenu_CloseMix)
             menuItem.Name = "fgmCloseMix"
             menuItem.Visible = False
             _FeedMenu.Items.Add(menuItem)
@@ -84,12 +84,12 @@ ErrHandler:
             sepItem.Visible = False
             _FeedMenu.Items.Add(sepItem)
 
-            menuItem = New ToolStripMenuItem(Translation.Translate("Action.ShowMixed", "Show Feeds Mixed", False), Nothing, AddressOf fgm_ShowMixed_Click)
+            menuItem = New ToolStripMenuItem(Translation.Translate("Action.ShowMixed", "Show Feeds Mixed", False), Nothing, AddressOf FeedMenu_ShowMixed)
             menuItem.Name = "fgmShowMixed"
             menuItem.Visible = False
             _FeedMenu.Items.Add(menuItem)
 
-            menuItem = New ToolStripMenuItem(Translation.Translate("Action.ShowUnMixed", "Show Feeds Unmixed", False), Nothing, AddressOf fgm_ShowUnMixed_Click)
+            menuItem = New ToolStripMenuItem(Translation.Translate("Action.ShowUnMixed", "Show Feeds Unmixed", False), Nothing, AddressOf FeedMenu_ShowUnMixed)
             menuItem.Name = "fgmShowUnMixed"
             menuItem.Visible = False
             _FeedMenu.Items.Add(menuItem)
@@ -100,14 +100,14 @@ ErrHandler:
             _FeedMenu.Items.Add(sepItem)
         End If
 
-        menuItem = New ToolStripMenuItem(Translation.Translate("Action.RecalcFeed", "Recalculate Feed", False), Nothing, AddressOf fgm_Recalc_Click)
+        menuItem = New ToolStripMenuItem(Translation.Translate("Action.RecalcFeed", "Recalculate Feed", False), Nothing, AddressOf FeedMenu_RecalcFeed)
         menuItem.Name = "fgmRecalcFeed"
         menuItem.Visible = False
         _FeedMenu.Items.Add(menuItem)
 
         ' Recalculate Everything is the only feed-menu item that starts visible. Every other item,
         ' separators included, starts hidden.
-        menuItem = New ToolStripMenuItem(Translation.Translate("Action.RecalcAll", "Recalculate Everything", False), Nothing, AddressOf fgm_RecalcAll_Click)
+        menuItem = New ToolStripMenuItem(Translation.Translate("Action.RecalcAll", "Recalculate Everything", False), Nothing, AddressOf FeedMenu_RecalcAll)
         menuItem.Name = "fgmRecalcAll"
         _FeedMenu.Items.Add(menuItem)
 
@@ -116,12 +116,12 @@ ErrHandler:
         sepItem.Visible = False
         _FeedMenu.Items.Add(sepItem)
 
-        menuItem = New ToolStripMenuItem(Translation.Translate("Action.UseManual", "Use Entered Value", False), Nothing, AddressOf fgm_UseManual_Click)
+        menuItem = New ToolStripMenuItem(Translation.Translate("Action.UseManual", "Use Entered Value", False), Nothing, AddressOf FeedMenu_UseManual)
         menuItem.Name = "fgmUseManual"
         menuItem.Visible = False
         _FeedMenu.Items.Add(menuItem)
 
-        menuItem = New ToolStripMenuItem(Translation.Translate("Action.UseCalculated", "Use Calculated Value", False), Nothing, AddressOf fgm_UseCalculated_Click)
+        menuItem = New ToolStripMenuItem(Translation.Translate("Action.UseCalculated", "Use Calculated Value", False), Nothing, AddressOf FeedMenu_UseCalculated)
         menuItem.Name = "fgmUseCalculated"
         menuItem.Visible = False
         _FeedMenu.Items.Add(menuItem)
@@ -132,7 +132,7 @@ ErrHandler:
             sepItem.Visible = False
             _FeedMenu.Items.Add(sepItem)
 
-            menuItem = New ToolStripMenuItem(Translation.Translate("Action.RenameCol", "Rename Column", False), Nothing, AddressOf fgm_RenameColumn_Click)
+            menuItem = New ToolStripMenuItem(Translation.Translate("Action.RenameCol", "Rename Column", False), Nothing, AddressOf FeedMenu_RenameColumn)
             menuItem.Name = "fgmRenameColumn"
             menuItem.Visible = False
             _FeedMenu.Items.Add(menuItem)
@@ -165,7 +165,7 @@ ErrHandler:
         End If
 
         ' As on the feed menu, only Recalculate Everything starts visible here.
-        menuItem = New ToolStripMenuItem(Translation.Translate("Action.RecalcAll", "Recalculate Everything", False), Nothing, AddressOf SummMenu_RecalcAll)
+        menuItem = New ToolStripMenuItem(Translation.Translate("Action.RecalcAll", "Recalculate Everything", False), Nothing, AddressOf FeedMenu_RecalcAll)
         menuItem.Name = "sgmRecalcAll"
         _SummMenu.Items.Add(menuItem)
 

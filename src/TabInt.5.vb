@@ -619,6 +619,96 @@ Error_Handler:
         Logging.LogError("TabInt.CopyToMillMix Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
+    ''' <summary>
+    ''' The four Copy To items share this handler; the item's Name picks its routine.
+    ''' </summary>
+    Private Sub fgm_CopyTo_Click(ByVal sender As Object, ByVal e As EventArgs)
+
+        On Error GoTo Error_Handler
+
+        Select Case DirectCast(sender, ToolStripMenuItem).Name
+            Case "fgmCopyToUserFeed"
+                FeedMenu_CopyToUserFeed()
+            Case "fgmCopyToMillFeed"
+                FeedMenu_CopyToMillFeed()
+            Case "fgmCopyToUserMix"
+                FeedMenu_CopyToUserMix()
+            Case "fgmCopyToMillMix"
+                FeedMenu_CopyToMillMix()
+        End Select
+
+        Exit Sub
+
+Error_Handler:
+        Logging.LogError("TabInt.CopyTo Line " & Err.Erl, Err.Number, Err.Description, True)
+    End Sub
+
+#End Region
+
+#Region "Summary Menu Events"
+
+    ''' <summary>
+    ''' Use Entered Value and Use Calculated Value show only on an editable requirement cell.
+    ''' </summary>
+    Private Sub SummMenu_Opening(ByVal sender As Object, ByVal e As EventArgs) Handles _SummMenu.Opening
+
+        On Error GoTo Error_Handler
+
+        _SummMenu.Items("sgmUseValue").Visible = False
+        _SummMenu.Items("sgmUseManual").Visible = False
+        _SummMenu.Items("sgmUseCalculated").Visible = False
+
+        Dim sGrid As DataGridView = TryCast(_SummMenu.SourceControl, DataGridView)
+        If sGrid Is Nothing = False AndAlso sGrid Is ReqGrid AndAlso Not sGrid.ReadOnly And _GridRowNum >= 0 And _GridColNum >= 0 Then
+            If TypeOf (sGrid.Columns(_GridColNum).Tag) Is iTabLayout Then
+                Dim flr As iTabLayout = DirectCast(sGrid.Columns(_GridColNum).Tag, iTabLayout)
+                If flr.ReqField Is Nothing = False AndAlso flr.ReqField.IsEditable Then
+                    _SummMenu.Items("sgmUseValue").Visible = True
+                    _SummMenu.Items("sgmUseManual").Visible = True
+                    _SummMenu.Items("sgmUseCalculated").Visible = True
+                End If
+            End If
+        End If
+
+        Exit Sub
+
+Error_Handler:
+        Logging.LogError("TabInt.SummMenu.Opening Line " & Err.Erl, Err.Number, Err.Description, True)
+    End Sub
+
+    Private Sub SummMenu_UseManual()
+        SummMenu_UseValue(eValueDisplay.UserValue)
+    End Sub
+
+    Private Sub SummMenu_UseCalculated()
+        SummMenu_UseValue(eValueDisplay.CalcValue)
+    End Sub
+
+    ''' <summary>
+    ''' Raises UseValue for the summary grid's cell under the menu.
+    ''' </summary>
+    Private Sub SummMenu_UseValue(ByVal ValDisplay As eValueDisplay)
+
+        On Error GoTo Error_Handler
+
+        Dim sGrid As DataGridView = TryCast(_SummMenu.SourceControl, DataGridView)
+        If sGrid Is Nothing = False Then
+            If sGrid.CurrentCell Is Nothing = False Then
+                Dim flr As iTabLayout = Nothing
+                If TypeOf (sGrid.Columns(_GridColNum).Tag) Is iTabLayout Then
+                    flr = DirectCast(sGrid.Columns(_GridColNum).Tag, iTabLayout)
+                End If
+
+                RaiseEvent UseValue(sGrid, _GridRowNum, _GridColNum, flr, ValDisplay)
+            End If
+        End If
+
+        Exit Sub
+
+Error_Handler:
+        Logging.LogError("TabInt.SummMenu.UseValue Line " & Err.Erl, Err.Number, Err.Description, True)
+    End Sub
+
 #End Region
 
 End Class

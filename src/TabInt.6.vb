@@ -36,5 +36,21 @@ Partial Class TabInt
     Friend Delegate Sub UseValueEventHandler(ByRef GridView As DataGridView, _
         ByVal RowIndex As Integer, ByVal ColIndex As Integer, ByVal FldLayout As iTabLayout, _
         ByVal ValDisplay As eValueDisplay)
+    Friend Delegate Sub GridChangedEventHandler(ByRef GridView As DataGridView, _
+        ByVal RowIndex As Integer, ByVal ColIndex As Integer, ByVal FldLayout As iTabLayout)
+    Friend Delegate Sub DeleteEventHandler(ByRef GridView As DataGridView, _
+        ByVal RowIndex As List(Of Integer))
+    Friend Delegate Sub CreateMixEventHandler(ByRef GridView As DataGridView, _
+        ByRef GridRows As DataGridViewSelectedRowCollection, ByVal MixRef As String, _
+        ByVal MixName As String, ByVal FeedType As String, ByVal FeedClass As String)
+    Friend Delegate Sub CopyToSetFeedsEventHandler(ByRef GridView As DataGridView, _
+        ByVal RowIndex As List(Of Integer), ByVal FeedSource As String)
+    Friend Delegate Sub CopyToMixesEventHandler(ByRef GridView As DataGridView, _
+        ByVal RowIndex As List(Of Integer), ByVal FeedSource As String)
+    Friend Delegate Sub EditFeedEventHandler(ByRef GridView As DataGridView, _
+        ByVal RowIndex As Integer)
+    Friend Delegate Sub GridDataBoundEventHandler(ByRef GridView As DataGridView)
 
 End Class
+
+Friend Delegate Sub RationChangedEventHandler(ByVal sender As Object, ByVal e As EventArgs)

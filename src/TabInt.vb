@@ -75,10 +75,91 @@ Partial Friend Class TabInt
                 ' dragged smaller than its starting height.
                 hSc.Panel1MinSize = CInt(IIf(_tbSource = eFieldSource.Mix, 0, 40))
                 ' Every page's Panel2 shares this one handler.
-                AddHandler hSc.Panel2.Resize, AddressOf Panel2_Resize
+                AddHandler hSc.Panel2.Resize, Sub(sender As Object, e As EventArgs) GridView_Resize()
                 TabPg.Controls.Add(hSc)
                 _TabCtrl.TabPages.Add(TabPg)
             End If
         Next
     End Sub
+
+#Region "Tab Controls"
+    ''' <summary>
+    ''' Finds the control named Prefix plus the Tag of tab TabIndex; -1 means the selected tab.
+    ''' Returns Nothing where the control is not built.
+    ''' </summary>
+    Private Function TabCtrlFind(ByVal Prefix As String, ByVal TabIndex As Integer) As Control
+        On Error GoTo ErrHandler
+
+        If TabIndex = -1 Then TabIndex = _TabCtrl.SelectedIndex
+        If TabIndex < 0 Then Return Nothing
+
+        Dim tbCtrls() As Control = _TabCtrl.TabPages(TabIndex).Controls.Find(Prefix & CStr(_TabCtrl.TabPages(TabIndex).Tag), True)
+        If tbCtrls.Length = 0 Then Return Nothing
+        Return tbCtrls(0)
+
+ErrHandler:
+        LogError("TabInt.TabCtrlFind Line " & Err.Erl, CStr(Err.Number), Err.Description, True)
+        Return Nothing
+    End Function
+
+    Default Friend ReadOnly Property Item(ByVal TabIndex As Integer) As SplitContainer
+        Get
+            Return TryCast(TabCtrlFind("sc", TabIndex), SplitContainer)
+        End Get
+    End Property
+
+    Friend ReadOnly Property HdrPanel(Optional ByVal TabIndex As Integer = -1) As Panel
+        Get
+            Return TryCast(TabCtrlFind("hp", TabIndex), Panel)
+        End Get
+    End Property
+
+    Friend ReadOnly Property RationHeader(Optional ByVal TabIndex As Integer = -1) As Label
+        Get
+            Return TryCast(TabCtrlFind("hr", TabIndex), Label)
+        End Get
+    End Property
+
+    Friend ReadOnly Property CostHeader(Optional ByVal TabIndex As Integer = -1) As Label
+        Get
+            Return TryCast(TabCtrlFind("hc", TabIndex), Label)
+        End Get
+    End Property
+
+    Friend ReadOnly Property SummPanel(Optional ByVal TabIndex As Integer = -1) As Panel
+        Get
+            Return TryCast(TabCtrlFind("sp", TabIndex), Panel)
+        End Get
+    End Property
+
+    Friend ReadOnly Property FeedGrid(Optional ByVal TabIndex As Integer = -1) As DataGridView
+        Get
+            Return TryCast(TabCtrlFind("feed", TabIndex), DataGridView)
+        End Get
+    End Property
+
+    Friend ReadOnly Property ConGrid(Optional ByVal TabIndex As Integer = -1) As DataGridView
+        Get
+            Return TryCast(TabCtrlFind("con", TabIndex), DataGridView)
+        End Get
+    End Property
+
+    Friend ReadOnly Property TotGrid(Optional ByVal TabIndex As Integer = -1) As DataGridView
+        Get
+            Return TryCast(TabCtrlFind("tot", TabIndex), DataGridView)
+        End Get
+    End Property
+
+    Friend ReadOnly Property ReqGrid(Optional ByVal TabIndex As Integer = -1) As DataGridView
+        Get
+            Return TryCast(TabCtrlFind("req", TabIndex), DataGridView)
+        End Get
+    End Property
+
+    Friend ReadOnly Property DifGrid(Optional ByVal TabIndex As Integer = -1) As DataGridView
+        Get
+            Return TryCast(TabCtrlFind("dif", TabIndex), DataGridView)
+        End Get
+    End Property
+#End Region
 End Class

@@ -38,7 +38,7 @@ Friend Class TabDefs
     ''' With IncludeRationTabs False, Basic, Custom and Cost are left out and the order of the rest
     ''' is kept. A new list is built on each read.
     ''' </summary>
-    Friend ReadOnly Property List(Optional ByVal IncludeRationTabs As Boolean = True) As List(Of iTabDef)
+    Default Friend ReadOnly Property List(ByVal IncludeRationTabs As Boolean) As List(Of iTabDef)
         Get
             Dim R As New List(Of iTabDef)
             For Each Tab As iTabDef In eTabDefs

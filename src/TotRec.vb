@@ -47,22 +47,22 @@ Friend Class TotRec
             Dim tmpVar As String = Nothing
             If _dbBind.DataView().Table.Columns.Contains(DefFld.FieldName) AndAlso Not IsDBNull(_dbBind.DataView()(0)(DefFld.FieldName)) Then tmpVar = _dbBind.DataView()(0)(DefFld.FieldName)
             Select Case DefFld.FieldType
-                Case eFieldType.NoneField
-                Case eFieldType.Amount, eFieldType.Energy
+                Case eFieldType.eIdentity
+                Case eFieldType.eInteger, eFieldType.eDecimal
                     If Not IsNumeric(tmpVar) Then tmpVar = "0"
                     Dim tFld As New iFieldNum(DefFld, _UOMInt, tmpVar)
                     Fields.Add(tFld, DefFld.FieldName)
-                Case eFieldType.DateField
+                Case eFieldType.eDateTime
                     If Not IsDate(tmpVar) Then tmpVar = DateAndTime.Today.ToString
                     If DateAndTime.Year(tmpVar) < 2000 Then tmpVar = DateAndTime.Today.ToString
                     Dim tFld As New iFieldDate(DefFld, tmpVar)
                     Fields.Add(tFld, DefFld.FieldName)
-                Case eFieldType.BoolField
+                Case eFieldType.eBoolean
                     ' Unlike the ration record, every missing boolean defaults to false.
                     If tmpVar = vbNullString Then tmpVar = "0"
                     Dim tFld As New iFieldBool(DefFld, CBool(tmpVar))
                     Fields.Add(tFld, DefFld.FieldName)
-                Case eFieldType.StrField
+                Case eFieldType.eString
                     Dim tFld As New iFieldStr(DefFld, tmpVar)
                     Fields.Add(tFld, DefFld.FieldName)
                 Case Else
@@ -109,7 +109,7 @@ ErrorHndlr:
     ''' <summary>
     ''' Returns Nothing for an unknown name rather than throwing.
     ''' </summary>
-    Default Friend ReadOnly Property Field(ByVal FieldName As String) As Object
+    Default Friend ReadOnly Property Item(ByVal FieldName As String) As Object
         Get
             Dim tFld As iFieldDef = Nothing
             If Fields.Contains(FieldName) Then tFld = Fields.Item(FieldName)

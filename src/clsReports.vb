@@ -37,7 +37,7 @@ End Class
 ''' </summary>
 Class AnalysisReport
   Private _ReportDef As New ReportDef
-  Private _ReportType As ReportDef.iReportDef
+  Private _ReportType As iReportDef
   Private _DataInt As DataTable
 
   Friend Sub New(ByVal ReportType As String, ByVal DataInt As Object)

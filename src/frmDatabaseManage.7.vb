@@ -217,8 +217,8 @@ PROC_ERR:
             ' The backup archive is opened with the same password and encryption settings used for
             ' the active archive.
             Using objZip As New ZipFile(strFile)
-                objZip.Password = _ZipPwd
-                objZip.Encryption = _ZipEnc
+                objZip.Password = DB_CustomZip._ZipPwd
+                objZip.Encryption = DB_CustomZip._ZipEnc
                 For Each objEntry In objZip.Entries
                     ' Ration feed files are archive entries named with the RatFeeds_ prefix. In
                     ' select mode the name without the prefix is looked up as a key of
@@ -251,8 +251,8 @@ PROC_ERR:
             RestoreData("SELECT * FROM MixTotals", strSQL, "MixID")
 
             Using objZip As New ZipFile(strFile)
-                objZip.Password = _ZipPwd
-                objZip.Encryption = _ZipEnc
+                objZip.Password = DB_CustomZip._ZipPwd
+                objZip.Encryption = DB_CustomZip._ZipEnc
                 For Each objEntry In objZip.Entries
                     If ((rbRestoreMixAll.Checked And objEntry.FileName.StartsWith("MixFeeds_")) Or selRestoreMix.Contains(objEntry.FileName.Replace("MixFeeds_", ""))) AndAlso IsInsideFolder(strFolder, objEntry.FileName) Then
                         objEntry.Extract(strFolder)
@@ -370,9 +370,9 @@ PROC_ERR:
         On Error GoTo PROC_ERR
 
         Dim zipRestore As New ZipFile(ActiveRep.DatabaseFile)
-        zipRestore.Password = _ZipPwd
-        zipRestore.Encryption = _ZipEnc
-        zipRestore.CompressionLevel = _ZipCmpr
+        zipRestore.Password = DB_CustomZip._ZipPwd
+        zipRestore.Encryption = DB_CustomZip._ZipEnc
+        zipRestore.CompressionLevel = DB_CustomZip._ZipCmpr
 
         For Each strFileName As String In FileList
             ' UpdateFile with an empty directory puts each file at the archive root and replaces

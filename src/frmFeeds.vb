@@ -716,7 +716,7 @@ ErrorHandler:
         FeedSourceList.Clear()
         ddFeedSource.Items.Clear()
 
-        Dim TestSources As FeedSources = Feed.FeedSources
+        Dim TestSources As FeedSourceDefs = Feed.FeedSources
         For Each TestSource As iFeedSource In TestSources
             If Authorization.Permissions.Item("SetFeeds." & TestSource.SourceName).IsEnabled Then
                 FeedSourceList.Add(TestSource.SourceName)

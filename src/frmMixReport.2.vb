@@ -148,7 +148,7 @@ ErrorHandler:
             .Height = 20
             .Width = (panOptions.ClientSize.Width - 20) / 2
             .Text = Translation.Translate("Title.IncludeDisclaimer", "Include disclaimer on report", False)
-            AddHandler .CheckedChanged, AddressOf cbxDisclaimer_CheckedChanged
+            AddHandler .CheckedChanged, AddressOf OptionChanged
         End With
         panOptions.Controls.Add(cbxDisclaimer)
 
@@ -160,7 +160,7 @@ ErrorHandler:
             .Height = 20
             .Width = panOptions.ClientSize.Width - 20
             .Text = Translation.Translate("Title.ConAsFed", "Report concentrations on AsFed basis", False)
-            AddHandler .CheckedChanged, AddressOf cbxConAsFed_CheckedChanged
+            AddHandler .CheckedChanged, AddressOf OptionChanged
         End With
         panOptions.Controls.Add(cbxConAsFed)
 
@@ -187,7 +187,7 @@ ErrorHandler:
             ' Items are bound rows, so other methods read Item("TabName") from them.
             .ValueMember = "TabName"
             .DisplayMember = "TabTrans"
-            AddHandler .ItemCheck, AddressOf clbOptions_ItemCheck
+            AddHandler .ItemCheck, AddressOf OptionChanged
         End With
         panOptions.Controls.Add(clbOptions)
 

@@ -183,7 +183,7 @@ ErrorHandler:
         _txtSize.Left = _lblSize.Left + _lblSize.Width
         _txtSize.Width = 50
         _txtSize.TextAlign = HorizontalAlignment.Center
-        AddHandler _txtSize.TextChanged, AddressOf txtSize_TextChanged
+        AddHandler _txtSize.TextChanged, AddressOf OptionChanged
         panOptions.Controls.Add(_txtSize)
 
         'Precision
@@ -200,7 +200,7 @@ ErrorHandler:
         _txtPrecision.Left = _lblPrecision.Left + _lblPrecision.Width
         _txtPrecision.Width = 50
         _txtPrecision.TextAlign = HorizontalAlignment.Center
-        AddHandler _txtPrecision.TextChanged, AddressOf txtPrecision_TextChanged
+        AddHandler _txtPrecision.TextChanged, AddressOf OptionChanged
         panOptions.Controls.Add(_txtPrecision)
 
         'disclaimer
@@ -213,7 +213,7 @@ ErrorHandler:
             .Height = 20
             .Width = (panOptions.ClientSize.Width - 20) / 2
             .Text = Translation.Translate("Title.IncludeDisclaimer", "Include disclaimer on report", False)
-            AddHandler .CheckedChanged, AddressOf cbxDisclaimer_CheckedChanged
+            AddHandler .CheckedChanged, AddressOf OptionChanged
             panOptions.Controls.Add(_cbxDisclaimer)
         End With
 
@@ -225,7 +225,7 @@ ErrorHandler:
             .Height = 20
             .Width = panOptions.ClientSize.Width - 20
             .Text = Translation.Translate("Title.ConAsFed", "Report concentrations on AsFed basis", False)
-            AddHandler .CheckedChanged, AddressOf cbxConAsFed_CheckedChanged
+            AddHandler .CheckedChanged, AddressOf OptionChanged
             panOptions.Controls.Add(_cbxConAsFed)
         End With
 

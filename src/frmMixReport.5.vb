@@ -227,8 +227,8 @@ Partial Friend Class frmMixReport
             ' Every item starts unchecked and is checked only when a stored option for the field
             ' exists and is Enabled.
             clbOptions.SetItemChecked(ii, False)
-            If _ReportOpts(clbOptions.Items(ii)("FieldName")) IsNot Nothing Then
-                If _ReportOpts(clbOptions.Items(ii)("FieldName")).Enabled = True Then clbOptions.SetItemChecked(ii, True)
+            If _ReportOpts.Item(clbOptions.Items(ii)("FieldName")) IsNot Nothing Then
+                If _ReportOpts.Item(clbOptions.Items(ii)("FieldName")).Enabled = True Then clbOptions.SetItemChecked(ii, True)
             End If
 
         Next
@@ -278,7 +278,7 @@ ErrorHandler:
         blnChecked = clbOptions.CheckedItems.Contains(clbOptions.SelectedItem)
 
         If _ReportOpts(FieldName) Then
-            _ReportOpts(FieldName).Enabled = blnChecked
+            _ReportOpts.Item(FieldName).Enabled = blnChecked
         Else
             _ReportOpts.Add(ReportDefinitions.iReportSource.Mix, FieldName, TorroVik.Layout.TabFields(FieldName, eFieldSource.All).FieldTrans, blnChecked)
         End If
@@ -290,8 +290,8 @@ ErrorHandler:
 
         ' apply check mark based on enabled value
         For Ctr As Integer = 0 To lbOptions.Items.Count - 1
-            If _ReportOpts(lbOptions.Items(Ctr)("OptName")) IsNot Nothing Then
-                If _ReportOpts(lbOptions.Items(Ctr)("OptName")).Enabled = True Then lbOptions.SetItemChecked(Ctr, True)
+            If _ReportOpts.Item(lbOptions.Items(Ctr)("OptName")) IsNot Nothing Then
+                If _ReportOpts.Item(lbOptions.Items(Ctr)("OptName")).Enabled = True Then lbOptions.SetItemChecked(Ctr, True)
             End If
         Next
 
@@ -337,7 +337,7 @@ ErrorHandler:
         blnChecked = lbOptions.CheckedItems.Contains(lbOptions.SelectedItem)
 
         If _ReportOpts(FieldName) Then
-            _ReportOpts(FieldName).Enabled = blnChecked
+            _ReportOpts.Item(FieldName).Enabled = blnChecked
         Else
             _ReportOpts.Add(ReportDefinitions.iReportSource.Mix, FieldName, TorroVik.Layout.TabFields(FieldName, eFieldSource.All).FieldTrans, blnChecked)
         End If
@@ -400,7 +400,7 @@ ErrorHandler:
                 ' writes. The check boxes below compare case-insensitively.
                 blnEnabled = IIf(GetSetting(_ReportSel.ReportName, _ReportSel.StandardName, tLayout.TotField.FieldName) = "True", True, False)
                 If _ReportOpts(tLayout.TotField.FieldName) Then
-                    _ReportOpts(tLayout.TotField.FieldName).Enabled = blnEnabled
+                    _ReportOpts.Item(tLayout.TotField.FieldName).Enabled = blnEnabled
                 Else
                     _ReportOpts.Add(ReportDefinitions.iReportSource.Mix, tLayout.TotField.FieldName, TotTrans, blnEnabled)
                 End If

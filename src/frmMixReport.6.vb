@@ -221,7 +221,7 @@ errProc:
             .Height = 20
             .Width = (panOptions.ClientSize.Width - 20) / 2
             .Text = Translation.Translate("Title.IncludeDisclaimer", "Include disclaimer on report")
-            AddHandler .CheckedChanged, AddressOf TogDisclaimer
+            AddHandler .CheckedChanged, AddressOf OptionChanged
             panOptions.Controls.Add(cbxDis)
         End With
 
@@ -234,7 +234,7 @@ errProc:
             .Height = 20
             .Width = panOptions.ClientSize.Width - 20
             .Text = Translation.Translate("Title.ConAsFed", "Report concentrations on AsFed basis")
-            AddHandler .CheckedChanged, AddressOf TogConAsFed
+            AddHandler .CheckedChanged, AddressOf OptionChanged
             panOptions.Controls.Add(cbxConAsFed)
         End With
 
@@ -264,8 +264,8 @@ errProc:
             .DisplayMember = "TabTrans"
             panOptions.Controls.Add(ddOptions)
             ' The handler is attached after binding and adding, so the combo's initial selection
-            ' events do not reach TogOptions.
-            AddHandler .SelectedIndexChanged, AddressOf TogOptions
+            ' events do not reach MixCustom_Ctr.
+            AddHandler .SelectedIndexChanged, AddressOf MixCustom_Ctr
         End With
 
         Dim clbOptions As New CheckedListBox
@@ -277,8 +277,8 @@ errProc:
             .Height = panOptions.ClientSize.Height - 110
             .CheckOnClick = True
             panOptions.Controls.Add(clbOptions)
-            AddHandler .KeyUp, AddressOf ResetClbOptions
-            AddHandler .MouseUp, AddressOf ResetClbOptions
+            AddHandler .KeyUp, AddressOf MixCustom_Sel
+            AddHandler .MouseUp, AddressOf MixCustom_Sel
         End With
 
         Dim lblTwo As New Label
@@ -305,8 +305,8 @@ errProc:
             .ValueMember = "OptName"
             .DisplayMember = "OptTrans"
             panOptions.Controls.Add(lbOptions)
-            AddHandler .KeyUp, AddressOf ResetLbOptions
-            AddHandler .MouseUp, AddressOf ResetLbOptions
+            AddHandler .KeyUp, AddressOf MixCustom_Chk
+            AddHandler .MouseUp, AddressOf MixCustom_Chk
         End With
 
         Me.Cursor = Cursors.Default
@@ -354,7 +354,7 @@ errProc:
                         Select Case Conversion.UOMs.Item(strUOM).UOMType
                             Case eUOMType.Number
                                 ' A percent unit is appended bare, as "Name %". Other numeric
-                                ' units go in parentheses, as "Name (unit)". Units of type UOM
+                                ' units go in parentheses, as "Name (unit)". Other unit types
                                 ' leave the text unchanged.
                                 If Conversion.UOMs.Item(strUOM).UOMName = "%" Then
                                     strUOM = Conversion.UOMs.Item(strUOM).UOMTrans
@@ -363,7 +363,6 @@ errProc:
                                     strUOM = Conversion.UOMs.Item(strUOM).UOMTrans
                                     strDesc = strDesc & " (" & strUOM & ")"
                                 End If
-                            Case eUOMType.UOM
                         End Select
                     End If
                     ' This writes into the bound row, changing the text shown for the item.

@@ -34,7 +34,7 @@ Partial Friend Class frmMixReport
         If _ReportOpts(val) Then
             _ReportOpts.Item(val).Enabled = c_N
         Else
-            Dim fld As iTabLayout = TorroVik.Layout.TabFields(val, eFieldSource.All)
+            Dim fld As iFieldDef = TorroVik.Layout.TabFields(val, eFieldSource.All)
             _ReportOpts.Add(ReportDefinitions.iReportSource.Mix, val, fld.FieldTrans, c_N)
         End If
 
@@ -88,7 +88,7 @@ Catch_Clause:
             If _ReportOpts(val) Then
                 _ReportOpts.Item(val).Enabled = c_N
             Else
-                Dim fld As iTabLayout = TorroVik.Layout.TabFields(val, eFieldSource.All)
+                Dim fld As iFieldDef = TorroVik.Layout.TabFields(val, eFieldSource.All)
                 _ReportOpts.Add(ReportDefinitions.iReportSource.Mix, val, fld.FieldTrans, c_N)
             End If
 

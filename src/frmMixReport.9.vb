@@ -134,7 +134,7 @@ Partial Friend Class frmMixReport
                     strUOMName = lyrField.TotField.UOMName
                     ' VB "And" does not short-circuit, so the UOMs lookup runs even when the unit
                     ' is empty or "-". A "%" unit is appended after a space, as in "X %". Other
-                    ' Number units go in parentheses, as in "X (kg)". Time and other unit types
+                    ' Number units go in parentheses, as in "X (kg)". Other unit types
                     ' leave the label bare.
                     If strUOMName.Length > 0 And strUOMName <> "-" And Not Conversion.UOMs(_MixInt._UOMInt.Convert(strUOMName)) Is Nothing Then
                         Select Case Conversion.UOMs(_MixInt._UOMInt.Convert(strUOMName)).UOMType
@@ -146,10 +146,6 @@ Partial Friend Class frmMixReport
                                     strUOMName = Conversion.UOMs(_MixInt._UOMInt.Convert(strUOMName)).UOMTrans
                                     strFieldTrans = strFieldTrans & " (" & strUOMName & ")"
                                 End If
-                            Case eUOMType.Time_Days
-                            Case eUOMType.Time_Hours
-                            Case eUOMType.Time_Minutes
-                            Case eUOMType.Time_Seconds
                             Case Else
                         End Select
                     End If
@@ -161,8 +157,8 @@ Partial Friend Class frmMixReport
             ' Every item starts unchecked. Only fields with an existing, enabled option are
             ' re-checked.
             clbOptions.SetItemChecked(intIndex, False)
-            If Not _ReportOpts(clbOptions.Items(intIndex).Item("FieldName")) Is Nothing Then
-                If _ReportOpts(clbOptions.Items(intIndex).Item("FieldName")).Enabled Then
+            If Not _ReportOpts.Item(clbOptions.Items(intIndex).Item("FieldName")) Is Nothing Then
+                If _ReportOpts.Item(clbOptions.Items(intIndex).Item("FieldName")).Enabled Then
                     clbOptions.SetItemChecked(intIndex, True)
                 End If
             End If
@@ -205,7 +201,7 @@ HandleErr:
         Dim blnFlag As Boolean = clbOptions.CheckedItems.Contains(clbOptions.SelectedItem)
 
         If _ReportOpts(strFieldName) Then
-            _ReportOpts(strFieldName).Enabled = blnFlag
+            _ReportOpts.Item(strFieldName).Enabled = blnFlag
         Else
             _ReportOpts.Add(ReportDefinitions.iReportSource.Mix, strFieldName, TorroVik.Layout.TabFields(strFieldName, eFieldSource.All).FieldTrans, blnFlag)
         End If
@@ -214,8 +210,8 @@ HandleErr:
         lbSelected.ValueMember = "OptName"
         lbSelected.DisplayMember = "OptTrans"
         For intIndex = 0 To lbSelected.Items.Count - 1
-            If Not _ReportOpts(lbSelected.Items(intIndex).Item("OptName")) Is Nothing Then
-                If _ReportOpts(lbSelected.Items(intIndex).Item("OptName")).Enabled Then
+            If Not _ReportOpts.Item(lbSelected.Items(intIndex).Item("OptName")) Is Nothing Then
+                If _ReportOpts.Item(lbSelected.Items(intIndex).Item("OptName")).Enabled Then
                     lbSelected.SetItemChecked(intIndex, True)
                 End If
             End If
@@ -257,7 +253,7 @@ HandleErr:
         Dim blnFlag As Boolean = lbSelected.CheckedItems.Contains(lbSelected.SelectedItem)
 
         If _ReportOpts(strFieldName) Then
-            _ReportOpts(strFieldName).Enabled = blnFlag
+            _ReportOpts.Item(strFieldName).Enabled = blnFlag
         Else
             _ReportOpts.Add(ReportDefinitions.iReportSource.Mix, strFieldName, TorroVik.Layout.TabFields(strFieldName, eFieldSource.All).FieldTrans, blnFlag)
         End If
@@ -296,10 +292,6 @@ HandleErr:
                                 strUOMName = Conversion.UOMs(_MixInt._UOMInt.Convert(strUOMName)).UOMTrans
                                 strFieldTrans = strFieldTrans & " (" & strUOMName & ")"
                             End If
-                        Case eUOMType.Time_Days
-                        Case eUOMType.Time_Hours
-                        Case eUOMType.Time_Minutes
-                        Case eUOMType.Time_Seconds
                         Case Else
                     End Select
                 End If
@@ -308,7 +300,7 @@ HandleErr:
                 ' box.
                 blnSetting = IIf(GetSetting(_ReportSel.ReportName, _ReportSel.StandardName, lyrField.TotField.FieldName) = "True", True, False)
                 If _ReportOpts(lyrField.TotField.FieldName) Then
-                    _ReportOpts(lyrField.TotField.FieldName).Enabled = blnSetting
+                    _ReportOpts.Item(lyrField.TotField.FieldName).Enabled = blnSetting
                 Else
                     _ReportOpts.Add(ReportDefinitions.iReportSource.Mix, lyrField.TotField.FieldName, strFieldTrans, blnSetting)
                 End If

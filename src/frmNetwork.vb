@@ -99,7 +99,7 @@ ErrorHandler:
 
         ' Only network mode rebuilds the connection after saving. Other modes keep their current
         ' connection.
-        If Repository.Connection() = eConnectMode.Network Then
+        If Repository.Connection = eConnectMode.Network Then
             ResetConnection(eConnectMode.Network)
         End If
 

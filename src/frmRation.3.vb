@@ -36,12 +36,12 @@ Partial Friend Class frmRation
         _RationType = iRationType
         _FormInt = New FormInt(Me)
 
-        ' _RatInt must be created before _TabInt, which takes its UOM interface and feed records.
+        ' _RatInt must be created before _TabInt, which takes its UOM interface and custom headers.
         _RatInt = New RatInt(iRationID, , iRationType)
-        _TabInt = New TabInt(eFieldSource.Feed,
+        _TabInt = New TabInt(eFieldSource.Ration,
                              _RatInt._UOMInt,
                              tabNutrients,
-                             _RatInt.FeedRec,
+                             _RatInt.CustomHeaders,
                              Authorization.IsEnabled("RatRations.Edit"))
         ' The tag is the translation key LoadForm uses for the caption.
         If iRationType = eRationType.Formulation Then

@@ -281,7 +281,7 @@ ErrHandler:
         clbTabs.DataSource = TorroVik.Layout.Tabs.DataTable(True)
         clbTabs.ValueMember = "TabName"
         clbTabs.DisplayMember = "TabTrans"
-        AddHandler clbTabs.ItemCheck, AddressOf RationItemOpt_Checked
+        AddHandler clbTabs.ItemCheck, AddressOf OptionChanged
         Me.panOptions.Controls.Add(clbTabs)
 
         Dim cbx As New CheckBox
@@ -294,7 +294,7 @@ ErrHandler:
         ' wide, and the second starts at 200.
         cbxDisclaimer.Width = (Me.panOptions.ClientSize.Width - 20) / 2
         cbxDisclaimer.Text = Translate("Title.IncludeDisclaimer", "Include disclaimer on report", False)
-        AddHandler cbxDisclaimer.CheckedChanged, AddressOf IncludeDisclaimer_CheckedChanged
+        AddHandler cbxDisclaimer.CheckedChanged, AddressOf OptionChanged
         Me.panOptions.Controls.Add(cbxDisclaimer)
 
         cbx = New CheckBox
@@ -305,7 +305,7 @@ ErrHandler:
         cbxUnmixed.Height = 20
         cbxUnmixed.Width = (Me.panOptions.ClientSize.Width - 20) / 2
         cbxUnmixed.Text = Translate("Title.ShowUnmixed", "Show feeds un-mixed", False)
-        AddHandler cbxUnmixed.CheckedChanged, AddressOf ShowIngredients_CheckedChanged
+        AddHandler cbxUnmixed.CheckedChanged, AddressOf OptionChanged
         Me.panOptions.Controls.Add(cbxUnmixed)
 
         cbx = New CheckBox
@@ -316,7 +316,7 @@ ErrHandler:
         cbxConAsFed.Height = 20
         cbxConAsFed.Width = Me.panOptions.ClientSize.Width - 20
         cbxConAsFed.Text = Translate("Title.ConAsFed", "Report concentrations on AsFed basis", False)
-        AddHandler cbxConAsFed.CheckedChanged, AddressOf ConAsFed_CheckedChanged
+        AddHandler cbxConAsFed.CheckedChanged, AddressOf OptionChanged
         Me.panOptions.Controls.Add(cbxConAsFed)
 
         Me.Cursor = Cursors.Default

@@ -224,7 +224,7 @@ ErrorHandler:
             .Width = Me.panOptions.ClientSize.Width - 20
 
             .Text = Translation.Translate("Title.IncludeDisclaimer", "Include disclaimer on report", False)
-            AddHandler .CheckedChanged, AddressOf rf_OptionsChanged
+            AddHandler .CheckedChanged, AddressOf OptionChanged
 
             Me.panOptions.Controls.Add(ckDisclaimer)
         End With
@@ -246,7 +246,7 @@ ErrorHandler:
             ' The box starts at 110 and ends 10 px short of the right edge.
             .Width = Me.panOptions.ClientSize.Width - 20 - lblGroupName.Width
 
-            AddHandler .TextChanged, AddressOf rf_OptionsChanged
+            AddHandler .TextChanged, AddressOf OptionChanged
 
             Me.panOptions.Controls.Add(txtGroupName)
 
@@ -282,7 +282,7 @@ ErrorHandler:
 
             ' ItemCheck fires before the check state changes, so CheckedItems still shows the old
             ' state inside the handler.
-            AddHandler .ItemCheck, AddressOf rf_OptionsCheck
+            AddHandler .ItemCheck, AddressOf OptionChanged
             Me.panOptions.Controls.Add(clbSep)
         End With
 
@@ -298,7 +298,7 @@ ErrorHandler:
             .Left = Me.panOptions.ClientSize.Width - 10 - 40
             .Width = 40
             .TextAlign = HorizontalAlignment.Center
-            AddHandler .TextChanged, AddressOf rf_OptionsChanged
+            AddHandler .TextChanged, AddressOf OptionChanged
             Me.panOptions.Controls.Add(txtNoofFeeds)
 
             lblNoofFeeds.Top = 37
@@ -318,7 +318,7 @@ ErrorHandler:
             .Left = Me.panOptions.ClientSize.Width - 10 - 40
             .Width = 40
             .TextAlign = HorizontalAlignment.Center
-            AddHandler .TextChanged, AddressOf rf_OptionsChanged
+            AddHandler .TextChanged, AddressOf OptionChanged
             Me.panOptions.Controls.Add(txtNoofCows)
 
             lblNoofCows.Top = 62
@@ -338,7 +338,7 @@ ErrorHandler:
             .Left = Me.panOptions.ClientSize.Width - 10 - 40
             .Width = 40
             .TextAlign = HorizontalAlignment.Center
-            AddHandler .TextChanged, AddressOf rf_OptionsChanged
+            AddHandler .TextChanged, AddressOf OptionChanged
             Me.panOptions.Controls.Add(txtDev)
 
             lblDev.Top = 87

@@ -306,7 +306,7 @@ Err_Handler:
             .DisplayMember = "FeedName"
             ' The handler is attached after DataSource is set, so selection changes made during
             ' binding do not raise it.
-            AddHandler .SelectedIndexChanged, AddressOf ddMix_SelectedIndexChanged
+            AddHandler .SelectedIndexChanged, AddressOf OptionChanged
             Me.panOptions.Controls.Add(dd_Mix)
         End With
 
@@ -326,7 +326,7 @@ Err_Handler:
             .Left = la_MixSize.Left + la_MixSize.Width
             .Width = 50
             .TextAlign = HorizontalAlignment.Center
-            AddHandler .TextChanged, AddressOf mixsize_TextChanged
+            AddHandler .TextChanged, AddressOf OptionChanged
             Me.panOptions.Controls.Add(txta_Opt)
         End With
 
@@ -344,7 +344,7 @@ Err_Handler:
             .Left = la_Prec.Left + la_Prec.Width
             .Width = 50
             .TextAlign = HorizontalAlignment.Center
-            AddHandler .TextChanged, AddressOf precision_TextChanged
+            AddHandler .TextChanged, AddressOf OptionChanged
             Me.panOptions.Controls.Add(txta_Opt)
         End With
 
@@ -358,7 +358,7 @@ Err_Handler:
             .Height = 20
             .Width = CInt((Me.panOptions.ClientSize.Width - 20) / 2)
             .Text = Translation.Translate("Title.IncludeDisclaimer", "Include disclaimer on report", False)
-            AddHandler .CheckedChanged, AddressOf cbxLact_CheckedChanged
+            AddHandler .CheckedChanged, AddressOf OptionChanged
             Me.panOptions.Controls.Add(cbx_Lact)
         End With
 
@@ -371,7 +371,7 @@ Err_Handler:
             .Width = Me.panOptions.ClientSize.Width - 20
             .Text = Translation.Translate("Title.ConAsFed", _
                                           "Report concentrations on AsFed basis", False)
-            AddHandler .CheckedChanged, AddressOf chkConAsFed_CheckedChanged
+            AddHandler .CheckedChanged, AddressOf OptionChanged
             Me.panOptions.Controls.Add(cbx_Lact)
         End With
 

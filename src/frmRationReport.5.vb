@@ -271,7 +271,7 @@ ErrorHandler:
     panOptions.Controls.Add(cmbTabs)
     ' The handler is attached after DataSource is set, so the selection changes raised by binding
     ' do not reach it during setup.
-    AddHandler cmbTabs.SelectedIndexChanged, AddressOf ReportTabChangedHandler
+    AddHandler cmbTabs.SelectedIndexChanged, AddressOf RationCustom_Ctr
 
     Dim clbOptions As New CheckedListBox()
     clbOptions.Name = "clbOptions"
@@ -283,8 +283,8 @@ ErrorHandler:
     clbOptions.Height = panOptions.ClientSize.Height - 110
     clbOptions.CheckOnClick = True
     panOptions.Controls.Add(clbOptions)
-    AddHandler clbOptions.KeyUp, AddressOf FieldKeyUpHandler
-    AddHandler clbOptions.MouseUp, AddressOf FieldMouseUpHandler
+    AddHandler clbOptions.KeyUp, AddressOf RationCustom_Sel
+    AddHandler clbOptions.MouseUp, AddressOf RationCustom_Sel
 
     Dim labSelect As New Label()
     labSelect.Top = 35
@@ -306,8 +306,8 @@ ErrorHandler:
     lstSelect.ValueMember = "OptName"
     lstSelect.DisplayMember = "OptTrans"
     panOptions.Controls.Add(lstSelect)
-    AddHandler lstSelect.KeyUp, AddressOf OptionKeyUp
-    AddHandler lstSelect.MouseUp, AddressOf OptionMouseUp
+    AddHandler lstSelect.KeyUp, AddressOf RationCustom_Chk
+    AddHandler lstSelect.MouseUp, AddressOf RationCustom_Chk
 
     Dim cbxDisclaimer As New CheckBox()
     cbxDisclaimer.Name = "cbxDisclaimer"
@@ -316,7 +316,7 @@ ErrorHandler:
     cbxDisclaimer.Height = 20
     cbxDisclaimer.Width = CInt((panOptions.ClientSize.Width - 20) / 2)
     cbxDisclaimer.Text = Translate("Title.IncludeDisclaimer", "Include disclaimer on report", False)
-    AddHandler cbxDisclaimer.CheckedChanged, AddressOf OptionsChangedHandler
+    AddHandler cbxDisclaimer.CheckedChanged, AddressOf OptionChanged
     panOptions.Controls.Add(cbxDisclaimer)
 
     cbxDisclaimer = New CheckBox()
@@ -328,7 +328,7 @@ ErrorHandler:
     cbxDisclaimer.Height = 20
     cbxDisclaimer.Width = CInt((panOptions.ClientSize.Width - 20) / 2)
     cbxDisclaimer.Text = Translate("Title.ShowUnmixed", "Show feeds un-mixed", False)
-    AddHandler cbxDisclaimer.CheckedChanged, AddressOf UnmixedChangedHandler
+    AddHandler cbxDisclaimer.CheckedChanged, AddressOf OptionChanged
     panOptions.Controls.Add(cbxDisclaimer)
 
     cbxDisclaimer = New CheckBox()
@@ -338,7 +338,7 @@ ErrorHandler:
     cbxDisclaimer.Height = 20
     cbxDisclaimer.Width = panOptions.ClientSize.Width - 20
     cbxDisclaimer.Text = Translate("Title.ConAsFed", "Report concentrations on AsFed basis", False)
-    AddHandler cbxDisclaimer.CheckedChanged, AddressOf ConAsFedChangedHandler
+    AddHandler cbxDisclaimer.CheckedChanged, AddressOf OptionChanged
     panOptions.Controls.Add(cbxDisclaimer)
 
     Cursor = Cursors.Default

@@ -228,7 +228,7 @@ Partial Friend Class frmRationReport
                 ' found, the loop runs out and TabCount ends as the tab count. Format "00" keeps
                 ' the sort correct only up to 99 tabs.
                 TabCount = 0
-                For Each tab In TorroVik.Layout.Tabs.List(True) 'get the tab place
+                For Each tab As iTabDef In TorroVik.Layout.Tabs.List(True) 'get the tab place
                     TabCount = TabCount + 1
                     If tab.TabName = iTabLayoutObj.TabName Then Exit For
                 Next

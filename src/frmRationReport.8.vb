@@ -53,8 +53,8 @@ Partial Friend Class frmRationReport
             .Height = panOptions.ClientSize.Height - 110
             .CheckOnClick = True
             panOptions.Controls.Add(clbRation)
-            AddHandler clbRation.KeyUp, AddressOf clbRation_Keyed
-            AddHandler clbRation.MouseUp, AddressOf clbRation_Clicked
+            AddHandler clbRation.KeyUp, AddressOf RationSummary_Sel
+            AddHandler clbRation.MouseUp, AddressOf RationSummary_Sel
         End With
         Dim clbAnalysis As New CheckedListBox()
         clbAnalysis.Name = "clbAnalysis"
@@ -67,8 +67,8 @@ Partial Friend Class frmRationReport
             .CheckOnClick = True
             .Visible = False
             panOptions.Controls.Add(clbAnalysis)
-            AddHandler clbAnalysis.KeyUp, AddressOf clbAnalysis_Keyed
-            AddHandler clbAnalysis.MouseUp, AddressOf clbAnalysis_Clicked
+            AddHandler clbAnalysis.KeyUp, AddressOf RationSummary_Sel
+            AddHandler clbAnalysis.MouseUp, AddressOf RationSummary_Sel
         End With
         lab1 = New Label
         With lab1
@@ -88,8 +88,8 @@ Partial Friend Class frmRationReport
             .ValueMember = "OptName"
             .DisplayMember = "OptTrans"
             panOptions.Controls.Add(lbRation)
-            AddHandler lbRation.KeyUp, AddressOf lbRation_Keyed
-            AddHandler lbRation.MouseUp, AddressOf lbRation_Clicked
+            AddHandler lbRation.KeyUp, AddressOf RationSummary_Chk
+            AddHandler lbRation.MouseUp, AddressOf RationSummary_Chk
         End With
         Dim lbAnalysis As New CheckedListBox()
         lbAnalysis.Name = "lbAnalysis"
@@ -102,8 +102,8 @@ Partial Friend Class frmRationReport
             .DisplayMember = "OptTrans"
             .Visible = False
             panOptions.Controls.Add(lbAnalysis)
-            AddHandler lbAnalysis.KeyUp, AddressOf lbAnalysis_Keyed
-            AddHandler lbAnalysis.MouseUp, AddressOf lbAnalysis_Clicked
+            AddHandler lbAnalysis.KeyUp, AddressOf RationSummary_Chk
+            AddHandler lbAnalysis.MouseUp, AddressOf RationSummary_Chk
         End With
 
         Dim cbxDisclaimer As New CheckBox
@@ -112,7 +112,7 @@ Partial Friend Class frmRationReport
             .Top = panOptions.ClientSize.Height - 50 : .Left = 10 : .Height = 20
             .Width = (panOptions.ClientSize.Width - 20) / 2
             .Text = Translation.Translate("Title.IncludeDisclaimer", "Include disclaimer on report", False)
-            AddHandler .CheckedChanged, AddressOf cbxDisclaimer_CheckedChanged
+            AddHandler .CheckedChanged, AddressOf OptionChanged
             panOptions.Controls.Add(cbxDisclaimer)
         End With
         Dim cbxUnmixed As New CheckBox
@@ -123,7 +123,7 @@ Partial Friend Class frmRationReport
             .Top = panOptions.ClientSize.Height - 50 : .Left = 10 + ((panOptions.ClientSize.Width - 20) / 2) : .Height = 20
             .Width = (panOptions.ClientSize.Width - 20) / 2
             .Text = Translation.Translate("Title.ShowUnmixed", "Show feeds un-mixed", False)
-            AddHandler .CheckedChanged, AddressOf cbxUnmixed_CheckedChanged
+            AddHandler .CheckedChanged, AddressOf OptionChanged
             panOptions.Controls.Add(cbxUnmixed)
         End With
         Dim cbxConAsFed As New CheckBox
@@ -132,7 +132,7 @@ Partial Friend Class frmRationReport
             .Top = panOptions.ClientSize.Height - 25 : .Left = 10 : .Height = 20
             .Width = panOptions.ClientSize.Width - 20
             .Text = Translation.Translate("Title.ConAsFed", "Report concentrations on AsFed basis", False)
-            AddHandler .CheckedChanged, AddressOf cbxConAsFed_CheckedChanged
+            AddHandler .CheckedChanged, AddressOf OptionChanged
             panOptions.Controls.Add(cbxConAsFed)
         End With
 

@@ -147,8 +147,8 @@ Partial Friend Class frmRationReport
     Private _HasChanged As Boolean = False
 
     'Variables
-    Private _ReportDefs As iReportDefs = ReportDefs
-    Private _ReportOpts As iReportOpts = ReportOpts
+    Private _ReportDefs As RationReports.iReportDefs = RationReports.ReportDefs
+    Private _ReportOpts As iReportOpts = RationReports.ReportOpts
     Private _ReportSel As iReportDef = Nothing
 
     'Objects
@@ -280,8 +280,8 @@ ErrorHandler:
             If _ReportSel.CustProcedure.Length > 0 Then CallByName(Me, _ReportSel.CustProcedure, CallType.Method)
 
             'Enable Delete Button
-            If (_ReportSel.ReportFile = "RationCustom.rdlc" And _ReportSel.ReportName <> StandardDefs("RationCustom.rdlc").ReportName) Or _
-                (_ReportSel.ReportFile = "RationSummary.rdlc" And _ReportSel.ReportName <> StandardDefs("RationSummary.rdlc").ReportName) Then
+            If (_ReportSel.ReportFile = "RationCustom.rdlc" And _ReportSel.ReportName <> RationReports.StandardDefs("RationCustom.rdlc").ReportName) Or _
+                (_ReportSel.ReportFile = "RationSummary.rdlc" And _ReportSel.ReportName <> RationReports.StandardDefs("RationSummary.rdlc").ReportName) Then
                 ' A report using a standard custom or summary layout file under a different name
                 ' is user-made, so only those can be deleted.
                 butDelete.Enabled = True

@@ -35,7 +35,7 @@ Class iFieldDef
     ''' iIsEditable and iIsVisible arrive as strings and go through CBool, so they must read "True",
     ''' "False" or a number. Any other text throws InvalidCastException.
     ''' </summary>
-    Public Sub New(ByVal iFieldSource As eFieldSource, ByVal iFieldName As String, ByVal iIsCalculated As Boolean, ByVal iIsEditable As String, ByVal iIsVisible As String, ByVal iDoTranslation As Boolean, ByVal iDoCalculation As Boolean, ByVal iFieldType As eFieldType, ByVal iPrecision As Integer, ByVal iUOMName As String, Optional ByVal FieldNameForTranslation As String = "")
+    Public Sub New(ByVal iFieldSource As eFieldSource, ByVal iFieldName As String, ByVal iIsCalculated As Boolean, ByVal iIsEditable As String, ByVal iIsVisible As String, ByVal iDoTranslation As Boolean, ByVal iDoCalculation As Boolean, ByVal iFieldType As eFieldType, ByVal iPrecision As Integer, Optional ByVal iUOMName As String = "", Optional ByVal FieldNameForTranslation As String = "")
         Me.FieldSource = iFieldSource
         Me.FieldName = iFieldName
         Me.FieldTrans = iFieldName
@@ -54,7 +54,7 @@ Class iFieldDef
         ' A type with no matching case leaves SystemType as Decimal.
         Select Case iFieldType
             Case eFieldType.eBoolean : Me.SystemType = GetType(Boolean)
-            Case eFieldType.eDate : Me.SystemType = GetType(Date)
+            Case eFieldType.eDateTime : Me.SystemType = GetType(Date)
             Case eFieldType.eDecimal : Me.SystemType = GetType(Decimal)
             Case eFieldType.eInteger : Me.SystemType = GetType(Integer)
             Case eFieldType.eString : Me.SystemType = GetType(String)

@@ -43,7 +43,7 @@ Friend Class dbFieldDef
         Select Case iFieldType
             Case eFieldType.eBoolean
                 SystemType = GetType(Boolean)
-            Case eFieldType.eDate
+            Case eFieldType.eDateTime
                 SystemType = GetType(DateTime)
             Case eFieldType.eDecimal
                 SystemType = GetType(Decimal)

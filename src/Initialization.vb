@@ -1,0 +1,99 @@
+''' <summary>
+''' Start and end of the program. Initialize builds the repositories, the permissions, the user,
+''' the licence and the catalog, client and mill lists in the order their readers need, and may
+''' run again after the connection or the database changes.
+''' </summary>
+Module Initialization
+
+    Friend Sub Initialize()
+        On Error GoTo ErrorHandler
+
+        'Release the repositories of an earlier run, writing their queued changes
+        If Repository.ActiveRep IsNot Nothing Then Repository.ActiveRep.Dispose()
+        If Repository.LocalRep IsNot Nothing Then Repository.LocalRep.Dispose()
+
+        'Local repository and the saved connection mode
+        Repository.LocalRep = New RepositoryObj(True)
+        Dim iConnection As String = Repository.LocalRep.Database.DataValue("SELECT Connection FROM AppSetup", "0").ToString
+        If IsNumeric(iConnection) Then Repository.Connection = CInt(iConnection) Else Repository.Connection = eConnectMode.Local
+
+        'Active repository, then permissions, user and licence
+        Repository.ActiveRep = New RepositoryObj(False)
+        Authorization.Permissions = New PermissionDefs
+        Authorization.User = New UserObj
+        Authorization.License = New LicenseObj
+
+        'Lists that depend on the user
+        CatalogObj.Catalogs = New CatalogDefs
+        ClientObj.Clients = New ClientDefs
+        MillObj.Mills = New MillDefs
+
+        If Repository.LocalRep.ReqLogin Then
+            Dim iLogin As New frmLogin
+            iLogin.ShowDialog()
+        End If
+
+        If Repository.Disclaimer = False Then
+            Dim iDisclaimer As New frmDisclaimer
+            iDisclaimer.ShowDialog()
+        End If
+
+        UpdateStatus()
+        Exit Sub
+ErrorHandler:
+        LogError("Initialization.Initialize Line " & Err.Erl, Err.Number, Err.Description, True)
+    End Sub
+
+    ''' <summary>
+    ''' Disposes the active, then the local repository, so the zip store writes its queued changes,
+    ''' and ends the program.
+    ''' </summary>
+    Friend Sub CloseProgram()
+        On Error Resume Next
+        If Repository.ActiveRep IsNot Nothing Then Repository.ActiveRep.Dispose()
+        Repository.ActiveRep = Nothing
+        If Repository.LocalRep IsNot Nothing Then Repository.LocalRep.Dispose()
+        Repository.LocalRep = Nothing
+        End
+    End Sub
+
+    ''' <summary>
+    ''' Closes the open child forms, except the one named, and returns False if one refuses.
+    ''' </summary>
+    Friend Function CloseOpenForms(ByVal KeepForm As String) As Boolean
+        On Error GoTo ErrorHandler
+        Dim iForms As New List(Of Form)
+        For Each iForm As Form In Application.OpenForms
+            If iForm.IsMdiChild AndAlso iForm.Name <> KeepForm Then iForms.Add(iForm)
+        Next
+        For Each iForm As Form In iForms
+            iForm.Close()
+            If Not iForm.IsDisposed AndAlso iForm.Visible Then Return False
+        Next
+        Return True
+ErrorHandler:
+        LogError("Initialization.CloseOpenForms Line " & Err.Erl, Err.Number, Err.Description, True)
+        Return False
+    End Function
+
+    ''' <summary>
+    ''' Fills the main window's status bar from its tokens.
+    ''' </summary>
+    Friend Sub UpdateStatus()
+        On Error GoTo ErrorHandler
+        Dim iMain As mdiMain = TryCast(Application.OpenForms("mdiMain"), mdiMain)
+        If iMain Is Nothing Then Exit Sub
+        iMain.statVersion.Text = Translation.Translate("", "$APPVERSION$", True)
+        iMain.statConnection.Text = Translation.Translate("", "$CONNECTION$", True)
+        iMain.statUser.Text = Translation.Translate("", "$APPUSER$", True)
+        iMain.statLicense.Text = Translation.Translate("", "$LICENSETYPE$", True)
+        iMain.statExpire.Text = Translation.Translate("", "$LICENSEEXPIRE$", True)
+        Exit Sub
+ErrorHandler:
+        LogError("Initialization.UpdateStatus Line " & Err.Erl, Err.Number, Err.Description, False)
+    End Sub
+
+    Friend Sub UpdateProgram()
+    End Sub
+
+End Module
