@@ -15,12 +15,26 @@ Module Assistance
 
         If Topic.Trim.Length = 0 Or Not File.Exists(HelpFile) Then HelpFile = HelpFolder & "\contents.htm"
 
-        ' The page opens with the shell's default handler, as other links in the program do.
-        Process.Start(HelpFile)
+        ' The page opens with the shell's default handler, as other links in the program do. The
+        ' handler is given the path with this system's own separators.
+        OpenTarget(HelpFile.Replace("\", Path.DirectorySeparatorChar))
 
         Exit Sub
 ErrorHandler:
         LogError("Assistance.LoadHelp Line " & Err.Erl, Err.Number, Err.Description, True)
+    End Sub
+
+    ''' <summary>
+    ''' Opens a page, file or web address with the desktop's default handler. On Linux, Mono's
+    ''' shell start never reaches that handler (xdg-open), so xdg-open is started for it there.
+    ''' Errors go to the caller.
+    ''' </summary>
+    Friend Sub OpenTarget(ByVal Target As String)
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & Target & """")
+        Else
+            Process.Start(Target)
+        End If
     End Sub
 
     ''' <summary>

@@ -23,6 +23,15 @@ Module Authorization
         ' Until Permissions is assigned, the form is left exactly as designed and the function
         ' still returns True.
         If Not Permissions Is Nothing Then
+            ' While a grid is read-only, .NET ignores ReadOnly set on its columns (as the designer
+            ' files do); Mono keeps it, so those column flags are cleared to the same state.
+            For Each iGrid As DataGridView In FormRef.Controls.Find("gvAppData", True)
+                If iGrid.ReadOnly Then
+                    For Each iColumn As DataGridViewColumn In iGrid.Columns
+                        iColumn.ReadOnly = False
+                    Next
+                End If
+            Next
             ' Select Case True runs only the first case whose condition holds, so order matters.
             ' The first-time cases must stay above the name cases. Outside first-time mode,
             ' frmLogin, frmLicense and frmSettings fall through to the Tag branch. The Tag branch
@@ -44,28 +53,28 @@ Module Authorization
                     FormRef.Controls.Find("butDelete", True)(0).Enabled = Permissions("AppUsers.Delete").IsEnabled
                 Case FormRef.Name = "frmCatalogs"
                     With CType(FormRef.Controls.Find("toolForm", True)(0), ToolStrip)
-                        .Items.Find("mnuRecordAdd", True)(0).Enabled = Permissions("RatCatalogs.Add").IsEnabled
-                        .Items.Find("mnuRecordEdit", True)(0).Enabled = Permissions("RatCatalogs.Edit").IsEnabled
-                        .Items.Find("mnuRecordDelete", True)(0).Enabled = Permissions("RatCatalogs.Delete").IsEnabled
-                        .Items.Find("mnuRecordAccess", True)(0).Enabled = Permissions("RatCatalogs.Access").IsEnabled
-                        .Items.Find("mnuViewRations", True)(0).Enabled = Permissions("RatRations").IsEnabled
-                        .Items.Find("mnuSave", True)(0).Enabled = Permissions("RatCatalogs.Edit").IsEnabled
+                        FindItems(.Items, "mnuRecordAdd")(0).Enabled = Permissions("RatCatalogs.Add").IsEnabled
+                        FindItems(.Items, "mnuRecordEdit")(0).Enabled = Permissions("RatCatalogs.Edit").IsEnabled
+                        FindItems(.Items, "mnuRecordDelete")(0).Enabled = Permissions("RatCatalogs.Delete").IsEnabled
+                        FindItems(.Items, "mnuRecordAccess")(0).Enabled = Permissions("RatCatalogs.Access").IsEnabled
+                        FindItems(.Items, "mnuViewRations")(0).Enabled = Permissions("RatRations").IsEnabled
+                        FindItems(.Items, "mnuSave")(0).Enabled = Permissions("RatCatalogs.Edit").IsEnabled
                     End With
                     ' The grid is read-only exactly when Edit is denied.
                     CType(FormRef.Controls.Find("gvAppData", True)(0), DataGridView).ReadOnly = IIf(Permissions("RatCatalogs.Edit").IsEnabled, False, True)
                 Case FormRef.Name = "frmCatalogsUsers"
                     ' Items("...") looks up only top-level items and returns Nothing when the key
-                    ' is absent. Items.Find(..., True) also searches drop-downs. Use Find if the
-                    ' item moves into a submenu.
+                    ' is absent. FindItems also searches drop-downs. Use it if the item moves
+                    ' into a submenu.
                     CType(FormRef.Controls.Find("toolForm", True)(0), ToolStrip).Items("mnuSave").Enabled = Permissions("RatCatalogs.Edit").IsEnabled
                     CType(FormRef.Controls.Find("gvAppData", True)(0), DataGridView).ReadOnly = IIf(Permissions("RatCatalogs.Edit").IsEnabled, False, True)
                 Case FormRef.Name = "frmClients"
                     With CType(FormRef.Controls.Find("toolForm", True)(0), ToolStrip)
-                        .Items.Find("mnuRecordAdd", True)(0).Enabled = Permissions("SetClients.Add").IsEnabled
-                        .Items.Find("mnuRecordEdit", True)(0).Enabled = Permissions("SetClients.Edit").IsEnabled
-                        .Items.Find("mnuRecordDelete", True)(0).Enabled = Permissions("SetClients.Delete").IsEnabled
-                        .Items.Find("mnuRecordAccess", True)(0).Enabled = Permissions("SetClients.Access").IsEnabled
-                        .Items.Find("mnuSave", True)(0).Enabled = Permissions("SetClients.Edit").IsEnabled
+                        FindItems(.Items, "mnuRecordAdd")(0).Enabled = Permissions("SetClients.Add").IsEnabled
+                        FindItems(.Items, "mnuRecordEdit")(0).Enabled = Permissions("SetClients.Edit").IsEnabled
+                        FindItems(.Items, "mnuRecordDelete")(0).Enabled = Permissions("SetClients.Delete").IsEnabled
+                        FindItems(.Items, "mnuRecordAccess")(0).Enabled = Permissions("SetClients.Access").IsEnabled
+                        FindItems(.Items, "mnuSave")(0).Enabled = Permissions("SetClients.Edit").IsEnabled
                     End With
                     CType(FormRef.Controls.Find("gvAppData", True)(0), DataGridView).ReadOnly = IIf(Permissions("SetClients.Edit").IsEnabled, False, True)
                 Case FormRef.Name = "frmClientsUsers"
@@ -73,11 +82,11 @@ Module Authorization
                     CType(FormRef.Controls.Find("gvAppData", True)(0), DataGridView).ReadOnly = IIf(Permissions("SetClients.Edit").IsEnabled, False, True)
                 Case FormRef.Name = "frmMills"
                     With CType(FormRef.Controls.Find("toolForm", True)(0), ToolStrip)
-                        .Items.Find("mnuRecordAdd", True)(0).Enabled = Permissions("SetMills.Add").IsEnabled
-                        .Items.Find("mnuRecordEdit", True)(0).Enabled = Permissions("SetMills.Edit").IsEnabled
-                        .Items.Find("mnuRecordDelete", True)(0).Enabled = Permissions("SetMills.Delete").IsEnabled
-                        .Items.Find("mnuRecordAccess", True)(0).Enabled = Permissions("SetMills.Access").IsEnabled
-                        .Items.Find("mnuSave", True)(0).Enabled = Permissions("SetMills.Edit").IsEnabled
+                        FindItems(.Items, "mnuRecordAdd")(0).Enabled = Permissions("SetMills.Add").IsEnabled
+                        FindItems(.Items, "mnuRecordEdit")(0).Enabled = Permissions("SetMills.Edit").IsEnabled
+                        FindItems(.Items, "mnuRecordDelete")(0).Enabled = Permissions("SetMills.Delete").IsEnabled
+                        FindItems(.Items, "mnuRecordAccess")(0).Enabled = Permissions("SetMills.Access").IsEnabled
+                        FindItems(.Items, "mnuSave")(0).Enabled = Permissions("SetMills.Edit").IsEnabled
                     End With
                     CType(FormRef.Controls.Find("gvAppData", True)(0), DataGridView).ReadOnly = IIf(Permissions("SetMills.Edit").IsEnabled, False, True)
                 Case FormRef.Name = "frmMillsUsers"
@@ -85,11 +94,11 @@ Module Authorization
                     CType(FormRef.Controls.Find("gvAppData", True)(0), DataGridView).ReadOnly = IIf(Permissions("SetMills.Edit").IsEnabled, False, True)
                 Case FormRef.Name = "frmRoles"
                     With CType(FormRef.Controls.Find("toolForm", True)(0), ToolStrip)
-                        .Items.Find("mnuRecordAdd", True)(0).Enabled = Permissions("AppRoles.Add").IsEnabled
-                        .Items.Find("mnuRecordEdit", True)(0).Enabled = Permissions("AppRoles.Edit").IsEnabled
-                        .Items.Find("mnuRecordDelete", True)(0).Enabled = Permissions("AppRoles.Delete").IsEnabled
-                        .Items.Find("mnuRecordAccess", True)(0).Enabled = Permissions("AppRoles.Edit").IsEnabled
-                        .Items.Find("mnuSave", True)(0).Enabled = Permissions("AppRoles.Edit").IsEnabled
+                        FindItems(.Items, "mnuRecordAdd")(0).Enabled = Permissions("AppRoles.Add").IsEnabled
+                        FindItems(.Items, "mnuRecordEdit")(0).Enabled = Permissions("AppRoles.Edit").IsEnabled
+                        FindItems(.Items, "mnuRecordDelete")(0).Enabled = Permissions("AppRoles.Delete").IsEnabled
+                        FindItems(.Items, "mnuRecordAccess")(0).Enabled = Permissions("AppRoles.Edit").IsEnabled
+                        FindItems(.Items, "mnuSave")(0).Enabled = Permissions("AppRoles.Edit").IsEnabled
                     End With
                     CType(FormRef.Controls.Find("gvAppData", True)(0), DataGridView).ReadOnly = IIf(Permissions("AppRoles.Edit").IsEnabled, False, True)
                 Case FormRef.Name = "frmRolesPermissions"
@@ -106,18 +115,18 @@ Module Authorization
                         ' Parameter supplies the middle of every permission name in this branch.
                         ' With Parameter "Mill" this reads SetFeeds.Mill.Add. The empty default
                         ' would produce SetFeeds..Add, so callers must pass the group.
-                        .Items.Find("mnuRecordAdd", True)(0).Enabled = Permissions("SetFeeds." & Parameter & ".Add").IsEnabled
-                        .Items.Find("mnuRecordEdit", True)(0).Enabled = Permissions("SetFeeds." & Parameter & ".Edit").IsEnabled
-                        .Items.Find("mnuRecordDelete", True)(0).Enabled = Permissions("SetFeeds." & Parameter & ".Delete").IsEnabled
-                        .Items.Find("mnuRecordClearSamples", True)(0).Enabled = Permissions("SetFeeds." & Parameter & ".Delete").IsEnabled
+                        FindItems(.Items, "mnuRecordAdd")(0).Enabled = Permissions("SetFeeds." & Parameter & ".Add").IsEnabled
+                        FindItems(.Items, "mnuRecordEdit")(0).Enabled = Permissions("SetFeeds." & Parameter & ".Edit").IsEnabled
+                        FindItems(.Items, "mnuRecordDelete")(0).Enabled = Permissions("SetFeeds." & Parameter & ".Delete").IsEnabled
+                        FindItems(.Items, "mnuRecordClearSamples")(0).Enabled = Permissions("SetFeeds." & Parameter & ".Delete").IsEnabled
                         ' Save is allowed with Edit or Cost alone, so a user limited to prices can
                         ' still store cost changes.
-                        .Items.Find("mnuSave", True)(0).Enabled = Permissions("SetFeeds." & Parameter & ".Edit").IsEnabled Or Permissions("SetFeeds." & Parameter & ".Cost").IsEnabled
+                        FindItems(.Items, "mnuSave")(0).Enabled = Permissions("SetFeeds." & Parameter & ".Edit").IsEnabled Or Permissions("SetFeeds." & Parameter & ".Cost").IsEnabled
                         ' Copy checks the User group's Add permission whatever Parameter names.
-                        .Items.Find("mnuOptionsCopy", True)(0).Enabled = Permissions("SetFeeds.User.Add").IsEnabled
-                        .Items.Find("mnuOptionsImport", True)(0).Enabled = Permissions("SetFeeds." & Parameter & ".Edit").IsEnabled
-                        .Items.Find("mnuOptionsExport", True)(0).Enabled = Permissions("SetFeeds." & Parameter & ".Edit").IsEnabled
-                        .Items.Find("mnuOptionsLabSamples", True)(0).Enabled = Permissions("LabSamples").IsEnabled
+                        FindItems(.Items, "mnuOptionsCopy")(0).Enabled = Permissions("SetFeeds.User.Add").IsEnabled
+                        FindItems(.Items, "mnuOptionsImport")(0).Enabled = Permissions("SetFeeds." & Parameter & ".Edit").IsEnabled
+                        FindItems(.Items, "mnuOptionsExport")(0).Enabled = Permissions("SetFeeds." & Parameter & ".Edit").IsEnabled
+                        FindItems(.Items, "mnuOptionsLabSamples")(0).Enabled = Permissions("LabSamples").IsEnabled
                     End With
                     ' The grid is editable if either Edit or Cost is granted, and the column flags
                     ' below narrow it. For example, with Edit off and Cost on, the grid opens but
@@ -149,13 +158,13 @@ Module Authorization
                     End If
                 Case FormRef.Name = "frmMixes"
                     With CType(FormRef.Controls.Find("toolForm", True)(0), ToolStrip)
-                        .Items.Find("mnuRecordAdd", True)(0).Enabled = Permissions("MixMixes." & Parameter & ".Add").IsEnabled
-                        .Items.Find("mnuRecordEdit", True)(0).Enabled = Permissions("MixMixes." & Parameter & ".Edit").IsEnabled
-                        .Items.Find("mnuRecordDelete", True)(0).Enabled = Permissions("MixMixes." & Parameter & ".Delete").IsEnabled
-                        .Items.Find("mnuSave", True)(0).Enabled = Permissions("MixMixes." & Parameter & ".Edit").IsEnabled Or Permissions("MixMixes." & Parameter & ".Cost").IsEnabled
-                        .Items.Find("mnuOptionsCopy", True)(0).Enabled = Permissions("MixMixes.User.Add").IsEnabled
-                        .Items.Find("mnuOptionsImport", True)(0).Enabled = Permissions("MixMixes." & Parameter & ".Edit").IsEnabled
-                        .Items.Find("mnuOptionsExport", True)(0).Enabled = Permissions("MixMixes." & Parameter & ".Edit").IsEnabled
+                        FindItems(.Items, "mnuRecordAdd")(0).Enabled = Permissions("MixMixes." & Parameter & ".Add").IsEnabled
+                        FindItems(.Items, "mnuRecordEdit")(0).Enabled = Permissions("MixMixes." & Parameter & ".Edit").IsEnabled
+                        FindItems(.Items, "mnuRecordDelete")(0).Enabled = Permissions("MixMixes." & Parameter & ".Delete").IsEnabled
+                        FindItems(.Items, "mnuSave")(0).Enabled = Permissions("MixMixes." & Parameter & ".Edit").IsEnabled Or Permissions("MixMixes." & Parameter & ".Cost").IsEnabled
+                        FindItems(.Items, "mnuOptionsCopy")(0).Enabled = Permissions("MixMixes.User.Add").IsEnabled
+                        FindItems(.Items, "mnuOptionsImport")(0).Enabled = Permissions("MixMixes." & Parameter & ".Edit").IsEnabled
+                        FindItems(.Items, "mnuOptionsExport")(0).Enabled = Permissions("MixMixes." & Parameter & ".Edit").IsEnabled
                     End With
                     CType(FormRef.Controls.Find("gvAppData", True)(0), DataGridView).ReadOnly = IIf(Permissions("MixMixes." & Parameter & ".Edit").IsEnabled Or Permissions("MixMixes." & Parameter & ".Cost").IsEnabled, False, True)
                     CType(FormRef.Controls.Find("gvAppData", True)(0), DataGridView).Columns("FeedRef").ReadOnly = IIf(Permissions("MixMixes." & Parameter & ".Edit").IsEnabled, False, True)
@@ -165,39 +174,39 @@ Module Authorization
                 Case FormRef.Name = "frmMix"
                     With CType(FormRef.Controls.Find("toolForm", True)(0), ToolStrip)
                         ' This form has no grid settings, only toolbar items.
-                        .Items.Find("mnuSave", True)(0).Enabled = Permissions("MixMixes." & Parameter & ".Edit").IsEnabled Or Permissions("MixMixes." & Parameter & ".Cost").IsEnabled
-                        .Items.Find("mnuFeedsAdd", True)(0).Enabled = Permissions("MixMixes." & Parameter & ".Add").IsEnabled
-                        .Items.Find("mnuMixesAdd", True)(0).Enabled = Permissions("MixMixes." & Parameter & ".Add").IsEnabled
-                        .Items.Find("mnuFeedsDelete", True)(0).Enabled = Permissions("MixMixes." & Parameter & ".Delete").IsEnabled
-                        .Items.Find("mnuOptionsCopy", True)(0).Enabled = Permissions("MixMixes.User.Add").IsEnabled
-                        .Items.Find("mnuOptionsImport", True)(0).Enabled = Permissions("MixMixes." & Parameter & ".Edit").IsEnabled
-                        .Items.Find("mnuOptionsExport", True)(0).Enabled = Permissions("MixMixes." & Parameter & ".Edit").IsEnabled
+                        FindItems(.Items, "mnuSave")(0).Enabled = Permissions("MixMixes." & Parameter & ".Edit").IsEnabled Or Permissions("MixMixes." & Parameter & ".Cost").IsEnabled
+                        FindItems(.Items, "mnuFeedsAdd")(0).Enabled = Permissions("MixMixes." & Parameter & ".Add").IsEnabled
+                        FindItems(.Items, "mnuMixesAdd")(0).Enabled = Permissions("MixMixes." & Parameter & ".Add").IsEnabled
+                        FindItems(.Items, "mnuFeedsDelete")(0).Enabled = Permissions("MixMixes." & Parameter & ".Delete").IsEnabled
+                        FindItems(.Items, "mnuOptionsCopy")(0).Enabled = Permissions("MixMixes.User.Add").IsEnabled
+                        FindItems(.Items, "mnuOptionsImport")(0).Enabled = Permissions("MixMixes." & Parameter & ".Edit").IsEnabled
+                        FindItems(.Items, "mnuOptionsExport")(0).Enabled = Permissions("MixMixes." & Parameter & ".Edit").IsEnabled
                     End With
                 Case FormRef.Name = "frmRations"
                     With CType(FormRef.Controls.Find("toolForm", True)(0), ToolStrip)
-                        .Items.Find("mnuRecordAdd", True)(0).Enabled = Permissions("RatRations.Add").IsEnabled
-                        .Items.Find("mnuRecordEdit", True)(0).Enabled = Permissions("RatRations.Edit").IsEnabled
-                        .Items.Find("mnuRecordDelete", True)(0).Enabled = Permissions("RatRations.Delete").IsEnabled
-                        .Items.Find("mnuSave", True)(0).Enabled = Permissions("RatRations.Edit").IsEnabled
-                        .Items.Find("mnuOptionsCopy", True)(0).Enabled = Permissions("RatRations.Add").IsEnabled
-                        .Items.Find("mnuOptionsImport", True)(0).Enabled = Permissions("RatRations.Edit").IsEnabled
-                        .Items.Find("mnuOptionsExport", True)(0).Enabled = Permissions("RatRations.Edit").IsEnabled
-                        .Items.Find("mnuOptionsImportC", True)(0).Enabled = Permissions("RatRations.Edit").IsEnabled
-                        .Items.Find("mnuOptionsExportC", True)(0).Enabled = Permissions("RatRations.Edit").IsEnabled
+                        FindItems(.Items, "mnuRecordAdd")(0).Enabled = Permissions("RatRations.Add").IsEnabled
+                        FindItems(.Items, "mnuRecordEdit")(0).Enabled = Permissions("RatRations.Edit").IsEnabled
+                        FindItems(.Items, "mnuRecordDelete")(0).Enabled = Permissions("RatRations.Delete").IsEnabled
+                        FindItems(.Items, "mnuSave")(0).Enabled = Permissions("RatRations.Edit").IsEnabled
+                        FindItems(.Items, "mnuOptionsCopy")(0).Enabled = Permissions("RatRations.Add").IsEnabled
+                        FindItems(.Items, "mnuOptionsImport")(0).Enabled = Permissions("RatRations.Edit").IsEnabled
+                        FindItems(.Items, "mnuOptionsExport")(0).Enabled = Permissions("RatRations.Edit").IsEnabled
+                        FindItems(.Items, "mnuOptionsImportC")(0).Enabled = Permissions("RatRations.Edit").IsEnabled
+                        FindItems(.Items, "mnuOptionsExportC")(0).Enabled = Permissions("RatRations.Edit").IsEnabled
                     End With
                     CType(FormRef.Controls.Find("gvAppData", True)(0), DataGridView).ReadOnly = IIf(Permissions("RatRations.Edit").IsEnabled, False, True)
                 Case FormRef.Name = "frmRation"
                     With CType(FormRef.Controls.Find("toolForm", True)(0), ToolStrip)
-                        .Items.Find("mnuSave", True)(0).Enabled = Permissions("RatRations.Edit").IsEnabled
-                        .Items.Find("mnuSaveAs", True)(0).Enabled = Permissions("RatRations.Edit").IsEnabled
-                        .Items.Find("mnuFeedsAdd", True)(0).Enabled = Permissions("RatRations.Add").IsEnabled
-                        .Items.Find("mnuMixesAdd", True)(0).Enabled = Permissions("RatRations.Add").IsEnabled
-                        .Items.Find("mnuFeedsDelete", True)(0).Enabled = Permissions("RatRations.Delete").IsEnabled
-                        .Items.Find("mnuOptionsBalance", True)(0).Enabled = Permissions("RatRations.Balance").IsEnabled
-                        .Items.Find("mnuOptionsFinish", True)(0).Enabled = Permissions("RatRations.Balance").IsEnabled
-                        .Items.Find("mnuOptionsCopy", True)(0).Enabled = Permissions("RatRations.Add").IsEnabled
-                        .Items.Find("mnuOptionsImport", True)(0).Enabled = Permissions("RatRations.Edit").IsEnabled
-                        .Items.Find("mnuOptionsExport", True)(0).Enabled = Permissions("RatRations.Edit").IsEnabled
+                        FindItems(.Items, "mnuSave")(0).Enabled = Permissions("RatRations.Edit").IsEnabled
+                        FindItems(.Items, "mnuSaveAs")(0).Enabled = Permissions("RatRations.Edit").IsEnabled
+                        FindItems(.Items, "mnuFeedsAdd")(0).Enabled = Permissions("RatRations.Add").IsEnabled
+                        FindItems(.Items, "mnuMixesAdd")(0).Enabled = Permissions("RatRations.Add").IsEnabled
+                        FindItems(.Items, "mnuFeedsDelete")(0).Enabled = Permissions("RatRations.Delete").IsEnabled
+                        FindItems(.Items, "mnuOptionsBalance")(0).Enabled = Permissions("RatRations.Balance").IsEnabled
+                        FindItems(.Items, "mnuOptionsFinish")(0).Enabled = Permissions("RatRations.Balance").IsEnabled
+                        FindItems(.Items, "mnuOptionsCopy")(0).Enabled = Permissions("RatRations.Add").IsEnabled
+                        FindItems(.Items, "mnuOptionsImport")(0).Enabled = Permissions("RatRations.Edit").IsEnabled
+                        FindItems(.Items, "mnuOptionsExport")(0).Enabled = Permissions("RatRations.Edit").IsEnabled
                     End With
                 Case FormRef.Name = "mdiMain"
                     With CType(FormRef.Controls("mnuMain"), MenuStrip)
@@ -270,8 +279,8 @@ Module Authorization
                     If Not Permissions(FormRef.Tag.ToString.Remove(0, 5) & ".Add") Is Nothing Then
                         If FormRef.Controls.Find("toolForm", True).Length > 0 Then
                             With CType(FormRef.Controls.Find("toolForm", True)(0), ToolStrip)
-                                If .Items.Find("mnuRecordAdd", True).Length > 0 Then _
-                                    .Items.Find("mnuRecordAdd", True)(0).Enabled = Permissions(FormRef.Tag.ToString.Remove(0, 5) & ".Add").IsEnabled
+                                If FindItems(.Items, "mnuRecordAdd").Length > 0 Then _
+                                    FindItems(.Items, "mnuRecordAdd")(0).Enabled = Permissions(FormRef.Tag.ToString.Remove(0, 5) & ".Add").IsEnabled
                             End With
                         End If
                     End If
@@ -285,10 +294,10 @@ Module Authorization
                             FormRef.Controls.Find("butSave", True)(0).Enabled = Permissions(FormRef.Tag.ToString.Remove(0, 5) & ".Edit").IsEnabled
                         If FormRef.Controls.Find("toolForm", True).Length > 0 Then
                             With CType(FormRef.Controls.Find("toolForm", True)(0), ToolStrip)
-                                If .Items.Find("mnuSave", True).Length > 0 Then _
-                                    .Items.Find("mnuSave", True)(0).Enabled = Permissions(FormRef.Tag.ToString.Remove(0, 5) & ".Edit").IsEnabled
-                                If .Items.Find("mnuRecordEdit", True).Length > 0 Then _
-                                    .Items.Find("mnuRecordEdit", True)(0).Enabled = Permissions(FormRef.Tag.ToString.Remove(0, 5) & ".Edit").IsEnabled
+                                If FindItems(.Items, "mnuSave").Length > 0 Then _
+                                    FindItems(.Items, "mnuSave")(0).Enabled = Permissions(FormRef.Tag.ToString.Remove(0, 5) & ".Edit").IsEnabled
+                                If FindItems(.Items, "mnuRecordEdit").Length > 0 Then _
+                                    FindItems(.Items, "mnuRecordEdit")(0).Enabled = Permissions(FormRef.Tag.ToString.Remove(0, 5) & ".Edit").IsEnabled
                             End With
                         End If
                         If FormRef.Controls.Find("gvAppData", True).Length > 0 Then _
@@ -306,16 +315,16 @@ Module Authorization
                             FormRef.Controls.Find("butDelete", True)(0).Enabled = Permissions(FormRef.Tag.ToString.Remove(0, 5) & ".Delete").IsEnabled
                         If FormRef.Controls.Find("toolForm", True).Length > 0 Then
                             With CType(FormRef.Controls.Find("toolForm", True)(0), ToolStrip)
-                                If .Items.Find("mnuRecordDelete", True).Length > 0 Then _
-                                    .Items.Find("mnuRecordDelete", True)(0).Enabled = Permissions(FormRef.Tag.ToString.Remove(0, 5) & ".Delete").IsEnabled
+                                If FindItems(.Items, "mnuRecordDelete").Length > 0 Then _
+                                    FindItems(.Items, "mnuRecordDelete")(0).Enabled = Permissions(FormRef.Tag.ToString.Remove(0, 5) & ".Delete").IsEnabled
                             End With
                         End If
                     End If
                     If Not Permissions(FormRef.Tag.ToString.Remove(0, 5) & ".Import") Is Nothing Then
                         If FormRef.Controls.Find("toolForm", True).Length > 0 Then
                             With CType(FormRef.Controls.Find("toolForm", True)(0), ToolStrip)
-                                If .Items.Find("mnuOptionsImport", True).Length > 0 Then _
-                                    .Items.Find("mnuOptionsImport", True)(0).Enabled = Permissions(FormRef.Tag.ToString.Remove(0, 5) & ".Import").IsEnabled
+                                If FindItems(.Items, "mnuOptionsImport").Length > 0 Then _
+                                    FindItems(.Items, "mnuOptionsImport")(0).Enabled = Permissions(FormRef.Tag.ToString.Remove(0, 5) & ".Import").IsEnabled
                             End With
                         End If
                     End If
@@ -327,6 +336,18 @@ Module Authorization
 Err_EnableForm:
         LogError("Authorization.EnableForm Line " & Err.Erl, Err.Number, Err.Description, True)
         EnableForm = False
+    End Function
+
+    ''' <summary>
+    ''' Items.Find(ItemName, True) as .NET does it: Mono's Find skips the drop-downs of items whose
+    ''' own name differs, so each drop-down is searched here.
+    ''' </summary>
+    Private Function FindItems(ByVal Items As ToolStripItemCollection, ByVal ItemName As String) As ToolStripItem()
+        Dim iFound As New List(Of ToolStripItem)(Items.Find(ItemName, False))
+        For Each iItem As ToolStripItem In Items
+            If TypeOf iItem Is ToolStripDropDownItem Then iFound.AddRange(FindItems(CType(iItem, ToolStripDropDownItem).DropDownItems, ItemName))
+        Next
+        Return iFound.ToArray
     End Function
 
     ''' <summary>

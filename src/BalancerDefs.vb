@@ -80,7 +80,7 @@ Public Class BalnListDefs
 
             For Each iListDef As iBalnListDef In eBalnListDefs
                 'check for changes in balancer list, instead of stored list.
-                iFeedRef = CStr(Repository.ActiveRep.Database.DataValue("SELECT FeedRef FROM SetBalnFeeds WHERE NutrientRef='" & iListDef.NutrientRef.Replace("'", "''") & "'"))
+                iFeedRef = CStr(Repository.ActiveRep.Database.DataValue("SELECT FeedRef FROM SetBalnFeeds WHERE NutrientRef='" & iListDef.NutrientRef.Replace("'", "''") & "'", ""))
                 ' Only a non-empty reference that differs from the current one replaces it. The
                 ' shared entry itself is changed, so the new feed stays in place for later calls
                 ' and enumerations.

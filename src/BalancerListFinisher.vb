@@ -203,6 +203,7 @@ Friend Class BalancerListFinisher
 ' Every finisher ends this way. A runtime error is logged and the sub returns normally, so the
 ' constructor goes on to the next finisher.
 ErrorHandler:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerList.FinishAASrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     ''' <summary>
@@ -252,6 +253,7 @@ ErrorHandler:
 
         Exit Sub
 ErrorHandler:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishLysSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     ''' <summary>
@@ -296,6 +298,7 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishMetSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     ''' <summary>
@@ -321,6 +324,7 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishFatSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     ''' <summary>
@@ -361,6 +365,7 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishCaPSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     ''' <summary>
@@ -386,6 +391,7 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishCaSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     ''' <summary>
@@ -411,6 +417,7 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishPSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     Private Sub FinishMgSrc()
@@ -432,6 +439,7 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishMgSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     Private Sub FinishKSrc()
@@ -453,6 +461,7 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishKSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     Private Sub FinishSSrc()
@@ -474,6 +483,7 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishSSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     Private Sub FinishClSrc()
@@ -495,6 +505,7 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishClSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     Private Sub FinishNaSrc()
@@ -516,6 +527,7 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishNaSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     ''' <summary>
@@ -541,6 +553,7 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishTMSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     Private Sub FinishSeSrc()
@@ -562,6 +575,7 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishSeSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     ''' <summary>
@@ -586,6 +600,7 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishVitADSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     Private Sub FinishVitESrc()
@@ -607,6 +622,7 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishVitESrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     ''' <summary>
@@ -638,6 +654,7 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.AddFeed Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     ''' <summary>
@@ -682,6 +699,7 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.AddAmount Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
 End Class

@@ -78,6 +78,7 @@ ErrorHandler:
     Friend Sub Dispose() Implements intDataBind.Dispose
       On Error Resume Next
       _DataTable.Dispose()
+      _SQLConnection.Dispose()
     End Sub
 
     '''=========================================================================
@@ -127,9 +128,8 @@ ErrorHandler:
     Friend Sub Delete(ByRef DelRow As DataRow) Implements intDataBind.Delete
       On Error GoTo ErrorHandler
 
-      ' The row must belong to _DataTable; a row from another table raises an error that is only
-      ' logged.
-      _DataTable.Rows.Remove(DelRow)
+      ' Marked deleted, not removed, so the next Save sends its DELETE.
+      DelRow.Delete()
 
       Exit Sub
 

@@ -247,7 +247,7 @@ On Error GoTo SubError
                     End If
                 Next
             End If
-            _Interface(New dbCommandDefs With {.SQLType = eCommandType.TBLPost}) = _DataTable
+            _Interface(New dbCommandDefs With {.SQLType = eCommandType.TBLPost, .SQLWhere = _CommandDefs.SQLWhere}) = _DataTable
             Exit Sub
 SubError:
             LogError("DB_CustomZip.iDataBind.Save Line " & Err().Erl, Err().Number, Err().Description, True)

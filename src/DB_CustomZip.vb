@@ -59,6 +59,8 @@ ErrorHandler:
     Friend Sub Dispose() Implements intDatabase.Dispose
         On Error Resume Next
         _EnableBkgLoader = False
+        ' The loader stops after the table it is reading, whose temp file is gone once it is read.
+        Do While _BkgTableLoading.Length > 0 : Threading.Thread.Sleep(10) : Loop
         ' The saver loop stops after its current table once the mode is InBackground. Whatever is
         ' left in the queue is written below on this thread.
         _EnableBkgSaver = BkgSaverType.InBackground
@@ -97,6 +99,7 @@ ErrorHandler:
             ' Names already cached are skipped. A table with no rows is not cached here, so the
             ' getter loads it when it is first used.
             For Each aTblName In _BkgLoadTables.Split("|")
+                If _EnableBkgLoader = False Then Exit For
                 _BkgTableLoading = aTblName
                 If _ZipTables.Contains(aTblName) = False Then
                     aTblData = GetTableData(aTblName, "")
@@ -108,7 +111,8 @@ ErrorHandler:
                                 .iTableFile = aTblName
                                 .iUpdated = False
                             End With
-                            _ZipTables.Add(oTblDef, aTblName)
+                            ' The getter may have loaded the same table meanwhile.
+                            If _ZipTables.Contains(aTblName) = False Then _ZipTables.Add(oTblDef, aTblName)
                         End If
                     End If
                 End If
@@ -393,7 +397,8 @@ Reset:
                         .iTableFile = TableName
                         .iUpdated = False
                     End With
-                    _ZipTables.Add(oTblDef, TableName)
+                    ' The loader may have added the table while this copy was read.
+                    If _ZipTables.Contains(TableName) = False Then _ZipTables.Add(oTblDef, TableName)
                 End If
             End If
 

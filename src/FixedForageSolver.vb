@@ -68,6 +68,7 @@ Public Class FixedForageSolver
         If BalancerHalt = True Then frmRun.Dispose() : Exit Sub
 
         'find solution
+        System.IO.File.AppendAllText("/tmp/h10/prog.txt", "FF FindSolution " & Now.ToString("HH:mm:ss") & vbLf) 'H10DBG
         FindSolution()
         Application.DoEvents()
         If BalancerHalt = True Then frmRun.Dispose() : Exit Sub
@@ -77,27 +78,32 @@ Public Class FixedForageSolver
             ' This runs only when FindSolution recorded no solution. The lowest-deviation stored
             ' result that breaks no maximum becomes the starting point; otherwise the current
             ' amounts carry on.
+            System.IO.File.AppendAllText("/tmp/h10/prog.txt", "FF LoadBestSolution " & Now.ToString("HH:mm:ss") & vbLf) 'H10DBG
             LoadBestSolution()
         End If
         Application.DoEvents()
         If BalancerHalt = True Then frmRun.Dispose() : Exit Sub
 
         'finalize solution
+        System.IO.File.AppendAllText("/tmp/h10/prog.txt", "FF FinalizeSolution " & Now.ToString("HH:mm:ss") & vbLf) 'H10DBG
         FinalizeSolution()
         Application.DoEvents()
         If BalancerHalt = True Then frmRun.Dispose() : Exit Sub
 
         'constrain solution
+        System.IO.File.AppendAllText("/tmp/h10/prog.txt", "FF ConstrainSolution " & Now.ToString("HH:mm:ss") & vbLf) 'H10DBG
         ConstrainSolution()
         Application.DoEvents()
         If BalancerHalt = True Then frmRun.Dispose() : Exit Sub
 
         'improve solution
+        System.IO.File.AppendAllText("/tmp/h10/prog.txt", "FF ImproveSolution " & Now.ToString("HH:mm:ss") & vbLf) 'H10DBG
         ImproveSolution()
         Application.DoEvents()
         If BalancerHalt = True Then frmRun.Dispose() : Exit Sub
 
         'finalize solution
+        System.IO.File.AppendAllText("/tmp/h10/prog.txt", "FF FinalizeSolution " & Now.ToString("HH:mm:ss") & vbLf) 'H10DBG
         FinalizeSolution()
         Application.DoEvents()
         If BalancerHalt = True Then frmRun.Dispose() : Exit Sub
@@ -105,6 +111,7 @@ Public Class FixedForageSolver
         Exit Sub
 
 EH:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.FixedForageSolver.Balance Line " & CStr(Err.Erl), CStr(Err.Number), Err.Description, True)
     End Sub
     '
@@ -198,10 +205,7 @@ DoneBalance:
         Dim VerifyCnt As Integer
         Dim NoChangeStop As Boolean
         NoChangeStop = False
-        ' Iterations is raised only in ImproveSolution, which runs after FindSolution. On the
-        ' first Balance of an instance it is 0, so VerifyCnt >= Iterations holds after the first
-        ' pass and this loop runs exactly once. A later Balance on the same instance uses the
-        ' count left by the previous ImproveSolution.
+        ' The loop is capped by the iterations set in the balancer settings.
         VerifyCnt = 0
 
         'balance solution loop
@@ -260,7 +264,7 @@ DoneBalance:
             If Changed = False Then NoChangeStop = True
 
             'exit if loop becomes large
-            If VerifyCnt >= Iterations Then NoChangeStop = True
+            If VerifyCnt >= BalancerIterations Then NoChangeStop = True
 
         Loop Until NoChangeStop = True
 
@@ -274,8 +278,7 @@ DoneBalance:
         Dim SwapVerifyCnt As Integer
         Dim SwapNoChangeStop As Boolean
         SwapNoChangeStop = False
-        ' This loop has the same cap as the one above, so with Iterations at 0 the swap loop also
-        ' makes a single pass.
+        ' This loop has the same cap as the one above.
         SwapVerifyCnt = 0
 
         Do
@@ -343,7 +346,7 @@ DoneBalance:
             If SwapChanged = False Then SwapNoChangeStop = True
 
             'exit if loop becomes large
-            If SwapVerifyCnt >= Iterations Then SwapNoChangeStop = True
+            If SwapVerifyCnt >= BalancerIterations Then SwapNoChangeStop = True
 
         Loop Until SwapNoChangeStop = True
 
@@ -351,6 +354,7 @@ Complete:
         Exit Sub
 
 EH:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.FixedForageSolver.FindSolution Line " & CStr(Err.Erl), CStr(Err.Number), Err.Description, True)
     End Sub
     '
@@ -409,6 +413,7 @@ EH:
         Exit Sub
 
 EH:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.FixedForageSolver.LoadBestSolution Line " & CStr(Err.Erl), CStr(Err.Number), Err.Description, True)
 
 
@@ -436,12 +441,13 @@ EH:
 
 ReRun:
         ' Each pass rechecks every constraint after the removals and VerifySolution. The method
-        ' ends only when a pass finds no ConstValue above ConstMax, or when the user halts.
+        ' ends when a pass finds no ConstValue above ConstMax (rounded to Precision, as
+        ' VerifySolution compares), when no feed can be removed, or when the user halts.
         Change = False
 
         'check for exceeded constraints
         For Each Constraint As iBalancerConst In BalancerData.AllConstraints
-            If Constraint.ConstValue > Constraint.ConstMax Then
+            If Math.Round(Constraint.ConstValue, Constraint.Precision) > Math.Round(Constraint.ConstMax, Constraint.Precision) Then
                 Change = True : Exit For
             End If
         Next
@@ -451,7 +457,15 @@ ReRun:
             ' This removal uses bounds-based deviation. Removals are scored only on how far
             ' constraints sit outside ConstMin to ConstMax, so a removal that stays inside the
             ' bounds adds no deviation.
-            RemoveFeeds(eConstraintTarget.MaxAmt, False, eDeviationMethod.UseConstraintBounds, False, eCostMethod.DMCost)
+            Change = RemoveFeeds(eConstraintTarget.MaxAmt, False, eDeviationMethod.UseConstraintBounds, False, eCostMethod.DMCost)
+            Dim dbgR As Boolean = Change 'H10DBG
+            Static dbgN As Integer : dbgN += 1 'H10DBG
+            If dbgN < 4 Then 'H10DBG
+                Dim dbgS As String = "removed=" & dbgR 'H10DBG
+                For Each C As iBalancerConst In BalancerData.AllConstraints : dbgS &= " | " & C.ConstRef & " " & C.ConstMin & "<" & C.ConstValue & "<" & C.ConstMax : Next 'H10DBG
+                For Each F As iBalancerFeed In BalancerData.AllFeeds : Dim R As iBalancerRange = BalancerData.FeedAvailable(F, eBalanceOperation.Remove, False, 100, 100) : dbgS &= vbLf & F.FeedRef & " dm=" & F.DMAmt & " min=" & F.FeedMin & " max=" & F.FeedMax & " R=" & R.MinAmt & "/" & R.TarAmt & "/" & R.MaxAmt : For Each C As iBalancerConst In BalancerData.AllConstraints : dbgS &= " y" & C.ConstRef & "=" & BalancerData.FeedYield(F, C) : Next : Next 'H10DBG
+                System.IO.File.AppendAllText("/tmp/h10/prog.txt", dbgS & vbLf) 'H10DBG
+            End If 'H10DBG
         End If
         Application.DoEvents()
         If BalancerHalt = True Then Exit Sub
@@ -466,6 +480,7 @@ ReRun:
         Exit Sub
 
 EH:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.FixedForageSolver.ConstrainSolution Line " & CStr(Err.Erl), CStr(Err.Number), Err.Description, True)
     End Sub
     '
@@ -519,8 +534,8 @@ EH:
             Application.DoEvents()
             If BalancerHalt = True Then Exit Sub
 
-            ' Iterations is a field, so the count carries over between calls on this instance and
-            ' also caps the FindSolution loops. The exit test uses >, so BalancerIterations = 50
+            ' Iterations is a field, so the count carries over between calls on this instance. The
+            ' exit test uses >, so BalancerIterations = 50
             ' allows up to 51 passes if the solution count is not reached first.
             Iterations += 1
 
@@ -530,6 +545,7 @@ EH:
         Exit Sub
 
 EH:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.FixedForageSolver.ImproveSolution Line " & CStr(Err.Erl), CStr(Err.Number), Err.Description, True)
 
     End Sub
@@ -585,6 +601,7 @@ EH:
         Exit Sub
 
 EH:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.FixedForageSolver.FinalizeSolution Line " & CStr(Err.Erl), CStr(Err.Number), Err.Description, True)
     End Sub
     '
@@ -736,6 +753,7 @@ ParseForages:
         Exit Sub
 
 EH:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.FixedForageSolver.SetForages Line " & CStr(Err.Erl), CStr(Err.Number), Err.Description, True)
 
     End Sub
@@ -882,6 +900,7 @@ ParseFeeds:
         Exit Sub
 
 EH:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.FixedForageSolver.SetNonForages Line " & CStr(Err.Erl) _
         , CStr(Err.Number), Err.Description, True)
 
@@ -1560,6 +1579,7 @@ EH:
         Exit Sub
 
 EH:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.FixedForageSolver.SwapFeeds Line " & CStr(Err.Erl) _
         , CStr(Err.Number), Err.Description, True)
     End Sub

@@ -93,7 +93,34 @@ ErrorHandler:
         LogError("Initialization.UpdateStatus Line " & Err.Erl, Err.Number, Err.Description, False)
     End Sub
 
+    ''' <summary>
+    ''' Help, Check for Updates. Reports the running version and asks the versioning service for a
+    ''' newer one. Its package is downloaded into the updates folder and unpacked there; the program
+    ''' then starts again as an UPDATE run, whose start imports the update files without the licence
+    ''' prompts, and this run ends.
+    ''' </summary>
     Friend Sub UpdateProgram()
+        On Error GoTo ErrorHandler
+        Dim iZipFile As String = ""
+        Dim iUpdates As String = Repository.LocalRep.DataFolder & "\updates"
+        WebServices.LogVersion(Application.ProductName, Application.ProductVersion, Authorization.License.LicenseUser, Authorization.License.LicenseCompany)
+        If Not WebServices.CheckForUpdates(Application.ProductVersion, iZipFile) Then
+            MsgBox(Translation.Translate("Message.Update.None", "No newer version of the program is available.", False), MsgBoxStyle.OkOnly, Translation.Translate("Title.Update", "Check for Updates", False))
+            Exit Sub
+        End If
+        If MsgBox(Translation.Translate("Message.Update.Found", "A newer version of the program is available. Download and install it now? The program will restart.", False), MsgBoxStyle.YesNo, Translation.Translate("Title.Update", "Check for Updates", False)) = MsgBoxResult.No Then Exit Sub
+        If Not WebServices.DownloadUpdates(iZipFile, iUpdates) Then
+            MsgBox(Translation.Translate("Error.Update.Download", "The update could not be downloaded. Please check your Internet connection and try again.", False), MsgBoxStyle.OkOnly, Translation.Translate("Title.Failed", "Failed", False))
+            Exit Sub
+        End If
+        Dim iZip As Ionic.Zip.ZipFile = Ionic.Zip.ZipFile.Read(iUpdates & "\" & iZipFile)
+        iZip.ExtractAll(iUpdates, Ionic.Zip.ExtractExistingFileAction.OverwriteSilently)
+        iZip.Dispose()
+        Process.Start(Application.ExecutablePath, "UPDATE")
+        CloseProgram()
+        Exit Sub
+ErrorHandler:
+        LogError("Initialization.UpdateProgram Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
 End Module

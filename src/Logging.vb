@@ -23,7 +23,7 @@ Module Logging
             If Repository.Improvement Then
                 Dim objWriter As New System.IO.StreamWriter(Repository.LocalRep.DataFolder & "\improve\errorlog.txt", True, System.Text.Encoding.Default)
                 ' Newlines are flattened so that each error takes exactly one line of the log.
-                objWriter.WriteLine(Format(Now(), "MM/dd/yyyy hh:mm:ss") & " - " & ErrSource & " - " & ErrCode & " - " & ErrDesc.Replace(ControlChars.NewLine, " "))
+                objWriter.WriteLine(Now.ToString("MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture) & " - " & ErrSource & " - " & ErrCode & " - " & ErrDesc.Replace(ControlChars.NewLine, " "))
                 objWriter.Close()
                 objWriter.Dispose()
                 objWriter = Nothing

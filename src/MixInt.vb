@@ -55,17 +55,20 @@ ErrorHandler:
         Return MixName + "0"
     End Function
 
-    Friend Function ImportMix() As Boolean
+    ''' <summary>
+    ''' With an empty MixFileName the user is asked for the file to import.
+    ''' </summary>
+    Friend Function ImportMix(Optional ByVal MixFileName As String = "") As Boolean
         On Error GoTo ErrorHandler
 
-        Dim MixFileOpen As New OpenFileDialog
-        Dim MixFileName As String = ""
         'Prompt the user to choose the file to import
-
-        MixFileOpen.InitialDirectory = Repository.LocalRep.DataFolder
-        MixFileOpen.Filter = "Mix Files (*.ncm)|*.ncm|All Files (*.*)|*.*"
-        MixFileOpen.ShowDialog(mdiMain)
-        MixFileName = MixFileOpen.FileName.ToString
+        If MixFileName.Length = 0 Then
+            Dim MixFileOpen As New OpenFileDialog
+            MixFileOpen.InitialDirectory = Repository.LocalRep.DataFolder
+            MixFileOpen.Filter = "Mix Files (*.ncm)|*.ncm|All Files (*.*)|*.*"
+            MixFileOpen.ShowDialog(mdiMain)
+            MixFileName = MixFileOpen.FileName.ToString
+        End If
 
         If MixFileName.ToString.Length = 0 Then Exit Function
 
@@ -124,9 +127,7 @@ ErrorHandler:
                     End If
 
                     If ObjectType = "MixData" And iKeyValue.Key.ToUpper = "FEEDREF" Then FeedRef = iKeyValue.Value
-                    ' MixName is taken from either section, so a "MixName" key inside a feed
-                    ' block overwrites the name kept for the next mix saved.
-                    If iKeyValue.Key.ToUpper = "MIXNAME" Then MixName = iKeyValue.Value
+                    If ObjectType = "MixData" And iKeyValue.Key.ToUpper = "FEEDNAME" Then MixName = iKeyValue.Value
                     If ObjectType = "FeedData" And iKeyValue.Key.ToUpper = "FEEDREF" Then MixRef = iKeyValue.Value
                 End If
 
@@ -165,7 +166,7 @@ ErrorHandler:
                                         If MixColumn.ColumnName.ToString.ToUpper = "FEEDREF" Then
                                             MixRow(MixObject.Key) = FeedRef
                                         Else
-                                            If MixColumn.ColumnName.ToString.ToUpper = "MIXNAME" Then
+                                            If MixColumn.ColumnName.ToString.ToUpper = "FEEDNAME" Then
                                                 MixRow(MixObject.Key) = MixName
                                             Else
                                                 ' "$vbCrLf$" is the token Export writes for a line
@@ -382,9 +383,8 @@ ErrorHandler:
         Dim FeedColumn As DataColumn
 
         For Each Feed As iFeedRec In _FeedInt.FeedDataValues
-            ' This filter matches no rows, so the binding starts empty and serves only to
-            ' insert one new feed row.
-            FeedTable = Repository.ActiveRep.Database.DataBind("SELECT * FROM MixFeeds WHERE FeedID IS NULL")
+            ' The binding holds the new mix's feeds saved so far, so each Save keeps them.
+            FeedTable = Repository.ActiveRep.Database.DataBind("SELECT * FROM MixFeeds WHERE MixID=" & iMixID)
             FeedRow = FeedTable.Insert
 
             For Each FeedColumn In FeedTable.DataView.Table.Columns
@@ -419,18 +419,20 @@ ErrorHandler:
         Return False
     End Function
 
-    Friend Function Export() As Boolean
+    ''' <summary>
+    ''' With an empty ExportFileName the user is asked for the file to write.
+    ''' </summary>
+    Friend Function Export(Optional ByVal ExportFileName As String = "") As Boolean
         On Error GoTo ErrorHandler
 
-        Dim ExportFileSave As New SaveFileDialog
-        Dim ExportFileName As String = ""
-
         'Prompt the user choose the file to export
-
-        ExportFileSave.InitialDirectory = Repository.LocalRep.DataFolder
-        ExportFileSave.Filter = "Mix Files (*.ncm)|*.ncm"
-        ExportFileSave.ShowDialog(mdiMain)
-        ExportFileName = ExportFileSave.FileName.ToString
+        If ExportFileName.Length = 0 Then
+            Dim ExportFileSave As New SaveFileDialog
+            ExportFileSave.InitialDirectory = Repository.LocalRep.DataFolder
+            ExportFileSave.Filter = "Mix Files (*.ncm)|*.ncm"
+            ExportFileSave.ShowDialog(mdiMain)
+            ExportFileName = ExportFileSave.FileName.ToString
+        End If
 
         If ExportFileName.Length = 0 Then Exit Function
 

@@ -533,8 +533,8 @@ ErrorHandler:
                 MsgBox(Translation.Translate("Message.Database.Update", "Update completed successfully"), MsgBoxStyle.OkOnly, Translation.Translate("Title.Complete", "Complete"))
 
                 'Move file
-                If File.Exists(Me.DataFolder & "\backups\updates\" & UpdFile.Split("\")(UpdFile.Split("\").GetUpperBound(0))) Then File.Delete(Me.DataFolder & "\backups\updates\" & UpdFile.Split("\")(UpdFile.Split("\").GetUpperBound(0)))
-                File.Move(UpdFile, Me.DataFolder & "\backups\updates\" & UpdFile.Split("\")(UpdFile.Split("\").GetUpperBound(0)))
+                If File.Exists(Me.DataFolder & "\backups\updates\" & Path.GetFileName(UpdFile)) Then File.Delete(Me.DataFolder & "\backups\updates\" & Path.GetFileName(UpdFile))
+                File.Move(UpdFile, Me.DataFolder & "\backups\updates\" & Path.GetFileName(UpdFile))
             End If
         End If
 
@@ -615,8 +615,8 @@ ErrorHandler:
                     If languageCommandList.Count > 0 Then Database.BatchUpdate("AppTranslations", languageCommandList)
 
                     MsgBox(Translation.Translate("Message.Database.Update", "Update completed successfully"), MsgBoxStyle.OkOnly, Translation.Translate("Title.Complete", "Complete"))
-                    If File.Exists(Me.DataFolder & "\backups\updates\" & LangFile.Split("\")(LangFile.Split("\").GetUpperBound(0))) Then File.Delete(Me.DataFolder & "\backups\updates\" & LangFile.Split("\")(LangFile.Split("\").GetUpperBound(0)))
-                    File.Move(LangFile, Me.DataFolder & "\backups\updates\" & LangFile.Split("\")(LangFile.Split("\").GetUpperBound(0)))
+                    If File.Exists(Me.DataFolder & "\backups\updates\" & Path.GetFileName(LangFile)) Then File.Delete(Me.DataFolder & "\backups\updates\" & Path.GetFileName(LangFile))
+                    File.Move(LangFile, Me.DataFolder & "\backups\updates\" & Path.GetFileName(LangFile))
 
                     mdiMain.Cursor = Cursors.Default
                 End If

@@ -25,42 +25,45 @@ Partial Class TabInt
         Dim dgyReq As DataGridView = Nothing
         Dim dgyDif As DataGridView = Nothing
 
-        Dim pnlHdrs As New Panel
-        ' Control names combine a prefix with the tab's Tag, and column names below combine the
-        ' grid name with a field name, so each tab's controls carry their own names.
-        pnlHdrs.Name = "hp" & _TabCtrl.TabPages(_TabCtrl.SelectedIndex).Tag
-        pnlHdrs.AutoSize = False
-        pnlHdrs.Dock = DockStyle.Fill
-        pnlHdrs.BorderStyle = BorderStyle.FixedSingle
-        pnlHdrs.Padding = New Padding With {.All = 5}
-        split.Panel1.Controls.Add(pnlHdrs)
+        ' A tab visited again keeps the header panel and labels it already has.
+        If Me.HdrPanel(_TabCtrl.SelectedIndex) Is Nothing Then
+            Dim pnlHdrs As New Panel
+            ' Control names combine a prefix with the tab's Tag, and column names below combine the
+            ' grid name with a field name, so each tab's controls carry their own names.
+            pnlHdrs.Name = "hp" & _TabCtrl.TabPages(_TabCtrl.SelectedIndex).Tag
+            pnlHdrs.AutoSize = False
+            pnlHdrs.Dock = DockStyle.Fill
+            pnlHdrs.BorderStyle = BorderStyle.FixedSingle
+            pnlHdrs.Padding = New Padding With {.All = 5}
+            split.Panel1.Controls.Add(pnlHdrs)
 
-        Dim lblConLbl As New Label
-        lblConLbl.Name = "hc" & _TabCtrl.TabPages(_TabCtrl.SelectedIndex).Tag
-        lblConLbl.AutoSize = False
-        lblConLbl.TextAlign = ContentAlignment.MiddleRight
-        lblConLbl.Padding = New Padding With {.All = 0}
-        ' Both labels leave 5 px above and below inside the header panel.
-        lblConLbl.Height = pnlHdrs.ClientSize.Height - 10
-        lblConLbl.Width = 150
-        lblConLbl.Top = 5
-        ' Right-aligns the 150 px label with a 5 px margin. For a client width of 800 it sits at
-        ' Left 645.
-        lblConLbl.Left = pnlHdrs.ClientSize.Width - lblConLbl.Width - 5
-        pnlHdrs.Controls.Add(lblConLbl)
+            Dim lblConLbl As New Label
+            lblConLbl.Name = "hc" & _TabCtrl.TabPages(_TabCtrl.SelectedIndex).Tag
+            lblConLbl.AutoSize = False
+            lblConLbl.TextAlign = ContentAlignment.MiddleRight
+            lblConLbl.Padding = New Padding With {.All = 0}
+            ' Both labels leave 5 px above and below inside the header panel.
+            lblConLbl.Height = pnlHdrs.ClientSize.Height - 10
+            lblConLbl.Width = 150
+            lblConLbl.Top = 5
+            ' Right-aligns the 150 px label with a 5 px margin. For a client width of 800 it sits at
+            ' Left 645.
+            lblConLbl.Left = pnlHdrs.ClientSize.Width - lblConLbl.Width - 5
+            pnlHdrs.Controls.Add(lblConLbl)
 
-        Dim lblConUnit As New Label
-        lblConUnit.Name = "hr" & _TabCtrl.TabPages(_TabCtrl.SelectedIndex).Tag
-        lblConUnit.AutoSize = False
-        lblConUnit.TextAlign = ContentAlignment.MiddleLeft
-        lblConUnit.Padding = New Padding With {.All = 0}
-        lblConUnit.Height = pnlHdrs.ClientSize.Height - 10
-        ' The unit label runs from Left 5 to exactly where the concentration label starts. With
-        ' that label at 645, it is 640 wide.
-        lblConUnit.Width = lblConLbl.Left - 5
-        lblConUnit.Top = 5
-        lblConUnit.Left = 5
-        pnlHdrs.Controls.Add(lblConUnit)
+            Dim lblConUnit As New Label
+            lblConUnit.Name = "hr" & _TabCtrl.TabPages(_TabCtrl.SelectedIndex).Tag
+            lblConUnit.AutoSize = False
+            lblConUnit.TextAlign = ContentAlignment.MiddleLeft
+            lblConUnit.Padding = New Padding With {.All = 0}
+            lblConUnit.Height = pnlHdrs.ClientSize.Height - 10
+            ' The unit label runs from Left 5 to exactly where the concentration label starts. With
+            ' that label at 645, it is 640 wide.
+            lblConUnit.Width = lblConLbl.Left - 5
+            lblConUnit.Top = 5
+            lblConUnit.Left = 5
+            pnlHdrs.Controls.Add(lblConUnit)
+        End If
 
         ' The summary panel height fits its stacked grids: 55 + 55 = 110 for mixes, plus 20 + 20
         ' for the requirement and difference rows = 150 for rations, with 3 px to spare in each
@@ -535,7 +538,7 @@ Partial Class TabInt
                 ' And does not short-circuit in VB, so the UOMs lookup is evaluated for every
                 ' unit, including "" and "-". Custom units are shown as given; others are swapped
                 ' for their translated name when the lookup finds one.
-                If unit.Length > 0 And Not unit = "-" And Not UOMs(_UOMInt.Convert(unit)) Is Nothing And Not lOY.FeedField.FieldName.StartsWith("Custom") Then unit = UOMs(_UOMInt.Convert(unit)).UOMTrans
+                If unit.Length > 0 And Not unit = "-" And Not UOMs.Item(_UOMInt.Convert(unit)) Is Nothing And Not lOY.FeedField.FieldName.StartsWith("Custom") Then unit = UOMs.Item(_UOMInt.Convert(unit)).UOMTrans
                 ' An empty unit or "-" means no unit line. Example: header "Cost" with unit "kg"
                 ' becomes "Cost", a line break, then "(kg)".
                 If unit.Length > 0 And Not unit = "-" Then
@@ -596,7 +599,7 @@ Partial Class TabInt
                 End If
 
                 ConCol.HeaderText = family
-                If unit.Length > 0 And Not unit = "-" And Not UOMs(_UOMInt.Convert(unit)) Is Nothing And Not lOY.ConField.FieldName.StartsWith("Custom") Then unit = UOMs(_UOMInt.Convert(unit)).UOMTrans
+                If unit.Length > 0 And Not unit = "-" And Not UOMs.Item(_UOMInt.Convert(unit)) Is Nothing And Not lOY.ConField.FieldName.StartsWith("Custom") Then unit = UOMs.Item(_UOMInt.Convert(unit)).UOMTrans
                 If unit.Length > 0 And Not unit = "-" Then
                     ConCol.HeaderText = ConCol.HeaderText & vbCrLf & "(" & unit & ")"
                 End If
@@ -648,7 +651,7 @@ Partial Class TabInt
                 End If
 
                 TotCol.HeaderText = family
-                If unit.Length > 0 And Not unit = "-" And Not UOMs(_UOMInt.Convert(unit)) Is Nothing And Not lOY.TotField.FieldName.StartsWith("Custom") Then unit = UOMs(_UOMInt.Convert(unit)).UOMTrans
+                If unit.Length > 0 And Not unit = "-" And Not UOMs.Item(_UOMInt.Convert(unit)) Is Nothing And Not lOY.TotField.FieldName.StartsWith("Custom") Then unit = UOMs.Item(_UOMInt.Convert(unit)).UOMTrans
                 If unit.Length > 0 And Not unit = "-" Then
                     TotCol.HeaderText = TotCol.HeaderText & vbCrLf & "(" & unit & ")"
                 End If
@@ -705,7 +708,7 @@ Partial Class TabInt
                     End If
 
                     ReqCol.HeaderText = family
-                    If unit.Length > 0 And Not unit = "-" And Not UOMs(_UOMInt.Convert(unit)) Is Nothing And Not lOY.ReqField.FieldName.StartsWith("Custom") Then unit = UOMs(_UOMInt.Convert(unit)).UOMTrans
+                    If unit.Length > 0 And Not unit = "-" And Not UOMs.Item(_UOMInt.Convert(unit)) Is Nothing And Not lOY.ReqField.FieldName.StartsWith("Custom") Then unit = UOMs.Item(_UOMInt.Convert(unit)).UOMTrans
                     If unit.Length > 0 And Not unit = "-" Then
                         ReqCol.HeaderText = ReqCol.HeaderText & vbCrLf & "(" & unit & ")"
                     End If
@@ -760,7 +763,7 @@ Partial Class TabInt
                     End If
 
                     DifCol.HeaderText = family
-                    If unit.Length > 0 And Not unit = "-" And Not UOMs(_UOMInt.Convert(unit)) Is Nothing And Not lOY.DifField.FieldName.StartsWith("Custom") Then unit = UOMs(_UOMInt.Convert(unit)).UOMTrans
+                    If unit.Length > 0 And Not unit = "-" And Not UOMs.Item(_UOMInt.Convert(unit)) Is Nothing And Not lOY.DifField.FieldName.StartsWith("Custom") Then unit = UOMs.Item(_UOMInt.Convert(unit)).UOMTrans
                     If unit.Length > 0 And Not unit = "-" Then
                         DifCol.HeaderText = DifCol.HeaderText & vbCrLf & "(" & unit & ")"
                     End If

@@ -119,7 +119,7 @@ Partial Friend Class TabInt
             Else
                 fld = CType(sender, DataGridView).Columns(e.ColumnIndex).Tag
             End If
-            RaiseEvent GridSort(sender, CType(sender, DataGridView).Columns(e.ColumnIndex).Tag, _GridSortOrder(e.ColumnIndex))
+            RaiseEvent GridSort(sender, fld, _GridSortOrder(e.ColumnIndex))
         End If
 
         Exit Sub

@@ -34,9 +34,12 @@ Partial Class TabInt
 
         ' CellValidated also fires when focus leaves a cell that was never edited. Only an active
         ' edit is committed, so the bound item holds the new value before GridChanged handlers
-        ' read it.
-        If DirectCast(sender, DataGridView).IsCurrentCellInEditMode = True Then
+        ' read it. Some runtimes raise CellValidated again from inside CommitEdit; that inner
+        ' call is skipped so the commit does not recurse.
+        If DirectCast(sender, DataGridView).IsCurrentCellInEditMode = True And Not _GridValidating Then
+            _GridValidating = True
             DirectCast(sender, DataGridView).CommitEdit(DataGridViewDataErrorContexts.Commit)
+            _GridValidating = False
             DirectCast(sender, DataGridView).UpdateCellValue(e.ColumnIndex, e.RowIndex)
 
             ' Columns without an iTabLayout Tag pass Nothing to GridChanged.

@@ -18,6 +18,7 @@ Partial Friend Class TabInt
     Private _GridColNum As Integer = -1
     Private _GridDragRow As Integer = -1
     Private _GridChanging As Boolean = False
+    Private _GridValidating As Boolean = False
     Private _GridResizing As Boolean = False
     Private _GridScrolling As Boolean = False
     Private _GridSortOrder() As ListSortDirection = Nothing

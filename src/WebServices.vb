@@ -31,7 +31,7 @@ L0:
             With strLogText
                 dtMessage = Now
                 If .Split(New Char() {"-"}).Length > 0 Then
-                    dtMessage = CType(.Split(New Char() {"-"})(0).Trim, Date)
+                    dtMessage = Date.ParseExact(.Split(New Char() {"-"})(0).Trim, "MM/dd/yyyy HH:mm:ss", Globalization.CultureInfo.InvariantCulture)
                 End If
                 strErrorSource = ""
                 If .Split(New Char() {"-"}).Length > 1 Then

@@ -130,7 +130,7 @@ err_Handler:
                             Case "C181".ToLower : SecName = "C181Pct"
                             Case "C182".ToLower : SecName = "C182Pct"
                             Case "C183".ToLower : SecName = "C183Pct"
-                            Case "OtherFA ".ToLower : SecName = "FatOPct"
+                            Case "OtherFA".ToLower : SecName = "FatOPct"
 
                             Case "Ash".ToLower : SecName = "AshPct"
                             Case "Ca".ToLower : SecName = "CaPct"

@@ -18,6 +18,7 @@ Friend Class frmBalnFeeds
 
     Exit Sub
 Err_Handler:
+    System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
     Call LogError("frmBalnFeeds.Load Line " & Err.Erl, Err.Number, Err.Description, True)
   End Sub
 
@@ -45,6 +46,7 @@ ExitGracefullyNoClose:
     e.Cancel = True
     Exit Sub
 Err_Handler:
+    System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
     Call LogError("frmBalnFeeds.FormClosing Line " & Err.Erl, Err.Number, Err.Description, True)
   End Sub
 
@@ -74,6 +76,7 @@ Err_Handler:
 
     Exit Sub
 Err_Handler:
+    System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
     Call LogError("frmBalnFeeds.CellClick Line " & Err.Erl, Err.Number, Err.Description, True)
   End Sub
 
@@ -114,6 +117,7 @@ Err_Handler:
 
     Exit Sub
 Err_Handler:
+    System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
     Call LogError("frmBalnFeeds.mnuSave.Click Line " & Err.Erl, Err.Number, Err.Description, True)
   End Sub
 
@@ -138,6 +142,7 @@ Err_Handler:
 
     Exit Sub
 Err_Handler:
+    System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
     Call LogError("frmBalnFeeds.mnuRefresh.Click Line " & Err.Erl, Err.Number, Err.Description, True)
   End Sub
 
@@ -148,6 +153,7 @@ Err_Handler:
 
     Exit Sub
 Err_Handler:
+    System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
     Call LogError("frmBalnFeeds.mnuHelp.Click Line " & Err.Erl, Err.Number, Err.Description, True)
   End Sub
 
@@ -158,6 +164,7 @@ Err_Handler:
 
     Exit Sub
 Err_Handler:
+    System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
     Call LogError("frmBalnFeeds.mnuExit.Click Line " & Err.Erl, Err.Number, Err.Description, True)
   End Sub
 

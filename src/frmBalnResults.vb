@@ -14,6 +14,7 @@ Friend Class frmBalnResults
 
         Exit Sub
 FormError:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Logging.LogError("frmResults.New Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
@@ -41,6 +42,7 @@ FormError:
 
         Exit Sub
 LoadFormERror:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Logging.LogError("frmResults.Load Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
@@ -52,6 +54,7 @@ LoadFormERror:
 
         Exit Sub
 ClosingError:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Logging.LogError("frmResults.Closing Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
@@ -89,6 +92,7 @@ ClosingError:
 
         Exit Sub
 SolError:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Logging.LogError("frmResults.LoadSolution.Click Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
@@ -111,6 +115,7 @@ SolError:
         Exit Sub
 OkError:
         Cursor = Cursors.Default
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Logging.LogError("frmResults.butOk.Click Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 End Class

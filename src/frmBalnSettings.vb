@@ -26,6 +26,7 @@ Friend Class frmBalnSettings
         Exit Sub
 
 L0:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("frmSettings.Load " & "Line " & Err.Erl, Err.Number, Err.Description, True)
         Exit Sub
     End Sub
@@ -145,6 +146,7 @@ L0:
         Exit Sub
 
 L0:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("frmSettings.LoadGrids " & "Line " & Err.Erl, Err.Number, Err.Description, True)
         Exit Sub
     End Sub
@@ -171,6 +173,7 @@ L0:
 
         Exit Sub
 L0:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("frmSettings.GridView_CellContentClick " & "Line " & Err.Erl, Err.Number, Err.Description, True)
         Exit Sub
     End Sub
@@ -188,6 +191,7 @@ L0:
 
         Exit Sub
 L0:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("frmSettings.GridView_CellValidating " & "Line " & Err.Erl, Err.Number, Err.Description, True)
         Exit Sub
     End Sub
@@ -235,11 +239,11 @@ L0:
             End Select
         End If
 
-        CType(sender, DataGridView).CommitEdit(DataGridViewDataErrorContexts.Commit)
         CType(sender, DataGridView).UpdateCellValue(e.ColumnIndex, e.RowIndex)
 
         Exit Sub
 L0:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("frmSettings.GridView_CellValidated " & "Line " & Err.Erl, Err.Number, Err.Description, True)
         Exit Sub
     End Sub
@@ -282,10 +286,10 @@ L0:
                 decMin = CType(gvFeeds.Rows(intDGVRecNum).Cells("FeedMin"), DataGridViewTextBoxCell).Value
                 ' Converts from the display amount unit shown in the column header into the Amount
                 ' UOM.
-                decMin = Conversion.ConvertUOMValue(decMin, BalancerRation._UOMInt.AmountUOM, Conversion.UOMs.Item(eUOMType.Amount).UOMName, 15)
+                decMin = Conversion.ConvertUOMValue(decMin, BalancerRation._UOMInt.AmountUOM, Conversion.UOMs.GetDefault(eUOMType.Amount).UOMName, 15)
 
                 decMax = CType(gvFeeds.Rows(intDGVRecNum).Cells("FeedMax"), DataGridViewTextBoxCell).Value
-                decMax = Conversion.ConvertUOMValue(decMax, BalancerRation._UOMInt.AmountUOM, Conversion.UOMs.Item(eUOMType.Amount).UOMName, 15)
+                decMax = Conversion.ConvertUOMValue(decMax, BalancerRation._UOMInt.AmountUOM, Conversion.UOMs.GetDefault(eUOMType.Amount).UOMName, 15)
 
                 iFeedInputs.Add(New iFeedInput(iFeedRec._FeedRec, decMin, decMax))
             End If
@@ -359,6 +363,7 @@ L1:
         frmRun = Nothing
         Me.Cursor = Cursors.Default
         BalancerHalt = True
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("frmSettings.butSolve.Click " & "Line " & Err.Erl, Err.Number, Err.Description, True)
         Exit Sub
     End Sub
@@ -374,6 +379,7 @@ L1:
 
         Exit Sub
 L0:
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("frmSettings.butCancel.Click " & "Line " & Err.Erl, Err.Number, Err.Description, True)
         Exit Sub
     End Sub

@@ -124,7 +124,6 @@ Partial Class frmBalnSolutions
         '
         'butAccept
         '
-        Me.butAccept.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.butAccept.Location = New System.Drawing.Point(427, 15)
         Me.butAccept.Name = "butAccept"
         Me.butAccept.Size = New System.Drawing.Size(63, 21)

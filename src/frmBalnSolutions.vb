@@ -40,6 +40,8 @@ Friend Class frmBalnSolutions
 
 ErrHandler:
 
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
+
         Logging.LogError("frmSolutions.Load Line " & Err.Erl, Err.Number, Err.Description, True)
 
     End Sub
@@ -56,6 +58,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
 
         Logging.LogError("frmSolutions.Closing Line " & Err.Erl, Err.Number, Err.Description, True)
 
@@ -116,6 +120,8 @@ ErrHandler:
 
 ErrHandler:
 
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
+
         Logging.LogError("frmSolutions.LoadSolution.Click Line " & Err.Erl, Err.Number, Err.Description, True)
 
     End Sub
@@ -139,6 +145,8 @@ ErrHandler:
 
 ErrHandler:
 
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
+
         Logging.LogError("frmSolutions.New Line " & Err.Erl, Err.Number, Err.Description, True)
 
     End Sub
@@ -159,6 +167,8 @@ ErrHandler:
 
 ErrHandler:
 
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
+
         Logging.LogError("frmSolutions.butPrev.Click Line " & Err.Erl, Err.Number, Err.Description, True)
 
     End Sub
@@ -173,6 +183,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
 
         Logging.LogError("frmSolutions.butNext.Click Line " & Err.Erl, Err.Number, Err.Description, True)
 
@@ -217,6 +229,8 @@ ErrHandler:
 
         Me.Cursor = Cursors.Default
 
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
+
         Logging.LogError("frmSolutions.butAccept.Click Line " & Err.Erl, Err.Number, Err.Description, True)
 
     End Sub
@@ -231,6 +245,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
 
         Logging.LogError("frmSolutions.butRetry.Click Line " & Err.Erl, Err.Number, Err.Description, True)
 
@@ -247,6 +263,8 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
+
+        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
 
         Logging.LogError("frmSolutions.butCancel.Click Line " & Err.Erl, Err.Number, Err.Description, True)
 

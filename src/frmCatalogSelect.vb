@@ -148,6 +148,9 @@ ErrorCatch:
         Me.ddCatalog.DisplayMember = "CatalogName"
         Me.ddCatalog.ValueMember = "CatalogID"
 
+        ' The catalog passed to New is selected when it is in the list.
+        If SelCatID > 0 Then Me.ddCatalog.SelectedValue = SelCatID
+
         ' If binding leaves nothing selected, the first entry after index 0 is chosen. With only
         ' one entry, new-catalog mode is chosen.
         If Me.ddCatalog.SelectedIndex < 0 Then

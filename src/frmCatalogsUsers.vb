@@ -69,7 +69,7 @@ ErrorLabel:
     ''' Keeps at most one row marked as default. Checking one row's default clears it on every other
     ''' row.
     ''' </summary>
-    Private Sub gvAppData_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs)
+    Private Sub gvAppData_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles gvAppData.CellValidating
         On Error GoTo ErrorLabel
         If gvAppData.Columns(e.ColumnIndex).DataPropertyName = "IsDefault" Then
             If CBool(e.FormattedValue) Then
@@ -143,8 +143,8 @@ ErrorLabel:
         For Each oRowView In Repository.ActiveRep.Database.DataView("SELECT * FROM AppUsers ORDER BY UserName")
             L = gvAppData.Rows.Add
             gvAppData.Rows(L).Cells("UserName").Value = oRowView("UserName")
-            gvAppData.Rows(L).Cells("IsEnabled").Value = Repository.ActiveRep.Database.DataValue("SELECT IsEnabled FROM SetCatalogsUsers WHERE CatalogID=" & Me.CatalogID & " AND UserName='" & oRowView("UserName").ToString.Replace("'", "''") & "'", False)
-            gvAppData.Rows(L).Cells("IsDefault").Value = Repository.ActiveRep.Database.DataValue("SELECT IsDefault FROM SetCatalogsUsers WHERE CatalogID=" & Me.CatalogID & " AND UserName='" & oRowView("UserName").ToString.Replace("'", "''") & "'", False)
+            gvAppData.Rows(L).Cells("IsEnabled").Value = Repository.ActiveRep.Database.DataValue("SELECT IsEnabled FROM RatCatalogsUsers WHERE CatalogID=" & Me.CatalogID & " AND UserName='" & oRowView("UserName").ToString.Replace("'", "''") & "'", False)
+            gvAppData.Rows(L).Cells("IsDefault").Value = Repository.ActiveRep.Database.DataValue("SELECT IsDefault FROM RatCatalogsUsers WHERE CatalogID=" & Me.CatalogID & " AND UserName='" & oRowView("UserName").ToString.Replace("'", "''") & "'", False)
         Next
 
         Me.HasChanged = False

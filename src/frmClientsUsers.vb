@@ -56,12 +56,12 @@ ErrorHandler:
     Private Sub gvAppData_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellCancelEventArgs) Handles gvAppData.CellBeginEdit
         HasChanged = True
     End Sub
-    Private Sub gvAppData_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs)
+    Private Sub gvAppData_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles gvAppData.CellValidating
         On Error GoTo ErrorHandler
         'default yes only on one
         If gvAppData.Columns(e.ColumnIndex).DataPropertyName = "IsDefault" Then
             If e.FormattedValue Then
-                For iRow As Long = 1 To gvAppData.Rows.Count
+                For iRow As Long = 0 To gvAppData.Rows.Count - 1
                     'sets all other as unselected
                     If iRow <> e.RowIndex And gvAppData.Rows(iRow).Cells("IsDefault").Value = True Then gvAppData.Rows(iRow).Cells("IsDefault").Value = False
                 Next

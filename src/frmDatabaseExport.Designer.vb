@@ -74,7 +74,6 @@ Partial Class frmDatabaseExport
         '
         'butSave
         '
-        Me.butSave.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.butSave.Location = New System.Drawing.Point(173, 10)
         Me.butSave.Name = "butSave"
         Me.butSave.Size = New System.Drawing.Size(63, 21)

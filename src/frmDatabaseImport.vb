@@ -23,9 +23,8 @@ PROC_ERR:
     Private Sub frmDatabaseImport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         On Error GoTo PROC_ERR
 
-        ' The Import button's DialogResult closes the form after its click, so declining the
-        ' warning sets _Halt and the close is cancelled here, keeping the dialog open for a new
-        ' selection.
+        ' Declining the warning sets _Halt, and a close is then cancelled here, keeping the dialog
+        ' open for a new selection.
         If _Halt Then
             e.Cancel = True
             Exit Sub

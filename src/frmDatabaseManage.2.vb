@@ -10,7 +10,8 @@ Partial Class frmDatabaseManage
     ''' column names are that name plus a suffix. It keeps the matching selection collection, keyed
     ''' by record ID, in step with the check column.
     ''' </summary>
-    Private Sub BackupGrid_CheckChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub BackupGrid_CheckChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gvBackupRation.CellValueChanged, gvBackupMix.CellValueChanged, gvBackupFeed.CellValueChanged, gvBackupSample.CellValueChanged,
+            gvBackupClient.CellValueChanged, gvBackupMill.CellValueChanged
         On Error GoTo ErrorHandler
 
         ' Ration grid
@@ -137,7 +138,7 @@ Partial Class frmDatabaseManage
 ErrorHandler:
         Logging.LogError("frmDatabaseManager.BackupGrid.CheckChanged Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
-    Private Sub butBackupFile_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub butBackupFile_Click(ByVal sender As Object, ByVal e As EventArgs) Handles butBackupFile.Click
         On Error GoTo ErrorHandler
         ' The dialog result is not read. A cancelled dialog returns an empty FileName, which
         ' leaves the current path unchanged.
@@ -155,7 +156,8 @@ ErrorHandler:
         Logging.LogError("frmDatabaseManager.butBackupFile.Click Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
-    Private Sub butBackupNext_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub butBackupNext_Click(ByVal sender As Object, ByVal e As EventArgs) Handles butBackupBegin.Click, butBackupRationNext.Click, butBackupMixNext.Click, butBackupFeedNext.Click,
+            butBackupSampleNext.Click, butBackupClientNext.Click, butBackupMillNext.Click
         On Error GoTo ErrorHandler
         ' On the first page, a full backup disables every selection panel and jumps to the final
         ' page. A selective backup enables them and starts at the ration page.
@@ -187,7 +189,8 @@ ErrorHandler:
         Logging.LogError("frmDatabaseManager.butBackupNext.Click Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
-    Private Sub butBackupPrev_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub butBackupPrev_Click(ByVal sender As Object, ByVal e As EventArgs) Handles butBackupRationPrev.Click, butBackupMixPrev.Click, butBackupFeedPrev.Click, butBackupSamplePrev.Click,
+            butBackupClientPrev.Click, butBackupMillPrev.Click, butBackupFinalPrev.Click
         On Error GoTo ErrorHandler
         ' Prev steps back one tab in tab order and skips nothing.
         tabBackup.SelectedIndex -= 1
@@ -196,7 +199,7 @@ ErrorHandler:
         Logging.LogError("frmDatabaseManager.butBackupPrev.Click Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
-    Private Sub butBackupFinish_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub butBackupFinish_Click(ByVal sender As Object, ByVal e As EventArgs) Handles butBackupFinish.Click
         On Error GoTo ErrorHandler
         ' _Halt stays True on every path that leaves the form open. Only the success path and
         ' Cancel reset it to False before closing.
@@ -240,7 +243,8 @@ ErrorHandler:
         Logging.LogError("frmDatabaseManager.Finish.Click Line " & Err.Erl, Err.Number, Err.Description, True)
         Exit Sub
     End Sub
-    Private Sub butBackupCancel_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub butBackupCancel_Click(ByVal sender As Object, ByVal e As EventArgs) Handles butBackupCancel.Click, butBackupRationCancel.Click, butBackupMixCancel.Click, butBackupFeedCancel.Click,
+            butBackupSampleCancel.Click, butBackupClientCancel.Click, butBackupMillCancel.Click, butBackupFinalCancel.Click
         On Error GoTo ErrorHandler
         _Halt = False
         Me.Close()

@@ -204,14 +204,14 @@ ErrorHandler:
             strSQL = strSQL & strFilter
         End If
         If strUseClient.Length > 0 Then
-            strSQL = strSQL & " AND ClientRef=" & strUseClient.ToString
+            strSQL = strSQL & " AND ClientRef='" & strUseClient.Replace("'", "''") & "'"
         ElseIf strClientRead.Length > 0 Then
             ' With no client chosen, rows with no client, a blank client, 'All', or a client in
             ' the readable list are kept. An empty list adds no client filter.
             strSQL = strSQL & " AND (ClientRef IS NULL OR ClientRef='' OR ClientRef='All' OR ClientRef IN (" & strClientRead & "))"
         End If
         If strUseMill.Length > 0 Then
-            strSQL = strSQL & " AND MillRef=" & strUseMill.ToString
+            strSQL = strSQL & " AND MillRef='" & strUseMill.Replace("'", "''") & "'"
         ElseIf strMillRead.Length > 0 Then
             ' Same rule as for clients: blank, null and 'All' mill refs always pass.
             strSQL = strSQL & " AND (MillRef IS NULL OR MillRef='' OR MillRef='All' OR MillRef IN (" & strMillRead & "))"
@@ -293,12 +293,12 @@ ErrorHandler:
         ' A type filter still keeps rows whose FeedType is null or blank.
         If strUseType.Length > 0 Then strSQL = strSQL & " AND (FeedType IS NULL OR FeedType='' OR FeedType IN ('" & strUseType.Replace("'", "''") & "'))"
         If strUseClient.Length > 0 Then
-            strSQL = strSQL & " AND ClientRef=" & strUseClient.ToString
+            strSQL = strSQL & " AND ClientRef='" & strUseClient.Replace("'", "''") & "'"
         ElseIf strClientRead.Length > 0 Then
             strSQL = strSQL & " AND (ClientRef IS NULL OR ClientRef='' OR ClientRef='All' OR ClientRef IN (" & strClientRead & "))"
         End If
         If strUseMill.Length > 0 Then
-            strSQL = strSQL & " AND MillRef=" & strUseMill.ToString
+            strSQL = strSQL & " AND MillRef='" & strUseMill.Replace("'", "''") & "'"
         ElseIf strMillRead.Length > 0 Then
             strSQL = strSQL & " AND (MillRef IS NULL OR MillRef='' OR MillRef='All' OR MillRef IN (" & strMillRead & "))"
         End If
@@ -367,12 +367,12 @@ ErrorHandler:
         End If
         If strUseType.Length > 0 Then strSQL = strSQL & " AND (FeedType IS NULL OR FeedType='' OR FeedType IN ('" & strUseType.Replace("'", "''") & "'))"
         If strUseClient.Length > 0 Then
-            strSQL = strSQL & " AND ClientRef=" & strUseClient.ToString
+            strSQL = strSQL & " AND ClientRef='" & strUseClient.Replace("'", "''") & "'"
         ElseIf strClientRead.Length > 0 Then
             strSQL = strSQL & " AND (ClientRef IS NULL OR ClientRef='' OR ClientRef='All' OR ClientRef IN (" & strClientRead & "))"
         End If
         If strUseMill.Length > 0 Then
-            strSQL = strSQL & " AND MillRef=" & strUseMill.ToString
+            strSQL = strSQL & " AND MillRef='" & strUseMill.Replace("'", "''") & "'"
         ElseIf strMillRead.Length > 0 Then
             strSQL = strSQL & " AND (MillRef IS NULL OR MillRef='' OR MillRef='All' OR MillRef IN (" & strMillRead & "))"
         End If
@@ -444,12 +444,12 @@ ErrorHandler:
         End If
         If strUseType.Length > 0 Then strSQL = strSQL & " AND (FeedType IS NULL OR FeedType='' OR FeedType IN ('" & strUseType.Replace("'", "''") & "'))"
         If strUseClient.Length > 0 Then
-            strSQL = strSQL & " AND ClientRef=" & strUseClient.ToString
+            strSQL = strSQL & " AND ClientRef='" & strUseClient.Replace("'", "''") & "'"
         ElseIf strClientRead.Length > 0 Then
             strSQL = strSQL & " AND (ClientRef IS NULL OR ClientRef='' OR ClientRef='All' OR ClientRef IN (" & strClientRead & "))"
         End If
         If strUseMill.Length > 0 Then
-            strSQL = strSQL & " AND MillRef=" & strUseMill.ToString
+            strSQL = strSQL & " AND MillRef='" & strUseMill.Replace("'", "''") & "'"
         ElseIf strMillRead.Length > 0 Then
             strSQL = strSQL & " AND (MillRef IS NULL OR MillRef='' OR MillRef='All' OR MillRef IN (" & strMillRead & "))"
         End If

@@ -65,8 +65,8 @@ Partial Friend Class frmDatabaseManage
                 strCatalogData &= IIf(strCatalogData.Length > 0, ",", "") & foo
             Next
             ' The catalog IDs are joined the same way as the ration keys, so catalogs 1 and 4 give
-            ' " WHERE CatalogID IN (1,4)".
-            strCatalogQuery = " WHERE CatalogID IN (" & strCatalogData & ")"
+            ' " WHERE CatalogID IN (1,4)". With no rations there is no list, and every catalog is taken.
+            If strCatalogData.Length > 0 Then strCatalogQuery = " WHERE CatalogID IN (" & strCatalogData & ")"
 
             tData = ActiveRep.Database.DataView("SELECT * FROM RatCatalogs" & strCatalogQuery)
             If ActiveRep.Database.ExtactToFile(tData, strDataFolder & "RatCatalogs") Then
@@ -288,7 +288,8 @@ PROC_ERR:
                 z.Password = DB_CustomZip._ZipPwd
                 z.Encryption = DB_CustomZip._ZipEnc
 
-                For Each ze As ZipEntry In z.Entries
+                ' A copy of the entries is walked, since RemoveEntry changes the archive's own list.
+                For Each ze As ZipEntry In z.Entries.ToList
                     ' Same precedence and key matching as in the backup: (All And prefix) Or
                     ' selection contains the ID.
                     If Me.rbBackupRationAll.Checked And ze.FileName.StartsWith("RatFeeds_") Or selBackupRation.Contains(ze.FileName.Replace("RatFeeds_", "")) Then
@@ -322,7 +323,7 @@ PROC_ERR:
             Using z As ZipFile = New ZipFile(strRestoreFolder)
                 z.Password = DB_CustomZip._ZipPwd
                 z.Encryption = DB_CustomZip._ZipEnc
-                For Each ze As ZipEntry In z.Entries
+                For Each ze As ZipEntry In z.Entries.ToList
                     If Me.rbBackupMixAll.Checked And ze.FileName.StartsWith("MixFeeds_") Or selBackupMix.Contains(ze.FileName.Replace("MixFeeds_", "")) Then
                         z.RemoveEntry(ze.FileName)
                     End If
@@ -416,7 +417,10 @@ PROC_ERR:
     ''' The restore grid reloads only when a real item is selected. SelectedIndex is -1 when the box
     ''' is cleared. The sender must be a ComboBox, or CType throws and the error is logged.
     ''' </summary>
-    Private Sub RestoreOption_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RestoreOption_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles ddRestoreRationCatalog.SelectedIndexChanged, ddRestoreRationType.SelectedIndexChanged, ddRestoreRationClient.SelectedIndexChanged, ddRestoreRationMill.SelectedIndexChanged,
+            ddRestoreMixSource.SelectedIndexChanged, ddRestoreMixType.SelectedIndexChanged, ddRestoreMixClient.SelectedIndexChanged, ddRestoreMixMill.SelectedIndexChanged,
+            ddRestoreFeedSource.SelectedIndexChanged, ddRestoreFeedType.SelectedIndexChanged, ddRestoreFeedClient.SelectedIndexChanged, ddRestoreFeedMill.SelectedIndexChanged,
+            ddRestoreSampleLab.SelectedIndexChanged, ddRestoreSampleType.SelectedIndexChanged, ddRestoreSampleClient.SelectedIndexChanged, ddRestoreSampleMill.SelectedIndexChanged
         On Error GoTo PROC_ERR
         If CType(sender, ComboBox).SelectedIndex >= 0 Then
             LoadRestoreGrid()
@@ -433,7 +437,9 @@ PROC_ERR:
     ''' renaming a button stops it from affecting its grid. Checked is never read, so the action
     ''' depends only on which button raised the event.
     ''' </summary>
-    Private Sub RestoreOption_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub RestoreOption_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles rbRestoreRationAll.CheckedChanged, rbRestoreRationSelect.CheckedChanged, rbRestoreMixAll.CheckedChanged, rbRestoreMixSelect.CheckedChanged,
+            rbRestoreFeedAll.CheckedChanged, rbRestoreFeedSelect.CheckedChanged, rbRestoreSampleAll.CheckedChanged, rbRestoreSampleSelect.CheckedChanged,
+            rbRestoreClientAll.CheckedChanged, rbRestoreClientSelect.CheckedChanged, rbRestoreMillAll.CheckedChanged, rbRestoreMillSelect.CheckedChanged
         On Error GoTo PROC_ERR
 
         If sender.Name = "rbRestoreRationAll" Then

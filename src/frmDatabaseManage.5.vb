@@ -13,7 +13,8 @@ Partial Friend Class frmDatabaseManage
     ''' grid's Name and its column names must follow the "&lt;gridName&gt;_Check",
     ''' "&lt;gridName&gt;_&lt;X&gt;ID" and "&lt;gridName&gt;_&lt;X&gt;Name" pattern.
     ''' </summary>
-    Private Sub RestoreGrid_CheckChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub RestoreGrid_CheckChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gvRestoreRation.CellValueChanged, gvRestoreMix.CellValueChanged, gvRestoreFeed.CellValueChanged, gvRestoreSample.CellValueChanged,
+            gvRestoreClient.CellValueChanged, gvRestoreMill.CellValueChanged
         On Error GoTo ErrorHandler
 
         If sender.Name = "gvRestoreRation" Then
@@ -155,7 +156,7 @@ ErrorHandler:
         Call Logging.LogError("frmDatabaseManager.RestoreGrid.CheckChanged Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
-    Private Sub butRestoreFile_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub butRestoreFile_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butRestoreFile.Click
         On Error GoTo ErrorHandler
 
         Dim oDialog As New OpenFileDialog
@@ -176,7 +177,8 @@ ErrorHandler:
         Call Logging.LogError("frmDatabaseManager.butRestoreFile.Click Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
-    Private Sub butRestoreNext_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub butRestoreNext_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butRestoreBegin.Click, butRestoreRationNext.Click, butRestoreMixNext.Click, butRestoreFeedNext.Click,
+            butRestoreSampleNext.Click, butRestoreClientNext.Click, butRestoreMillNext.Click
         On Error GoTo ErrorHandler
 
         If tabRestore.SelectedTab.Name Is tpRestoreBegin.Name Then
@@ -210,7 +212,8 @@ ErrorHandler:
         Call Logging.LogError("frmDatabaseManager.butRestoreNext.Click Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
-    Private Sub butRestorePrev_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub butRestorePrev_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butRestoreRationPrev.Click, butRestoreMixPrev.Click, butRestoreFeedPrev.Click, butRestoreSamplePrev.Click,
+            butRestoreClientPrev.Click, butRestoreMillPrev.Click, butRestoreFinalPrev.Click
         On Error GoTo ErrorHandler
 
         tabRestore.SelectedIndex = tabRestore.SelectedIndex - 1
@@ -220,7 +223,7 @@ ErrorHandler:
         Call Logging.LogError("frmDatabaseManager.butRestorePrev.Click Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
-    Private Sub butRestoreFinish_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub butRestoreFinish_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butRestoreFinish.Click
         On Error GoTo ErrorHandler
 
         ' _Halt stays True on every exit except a successful restore or Cancel.
@@ -266,7 +269,8 @@ ErrorHandler:
         Call Logging.LogError("frmDatabaseManager.Finish.Click Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
-    Private Sub butRestoreCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub butRestoreCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles butRestoreCancel.Click, butRestoreRationCancel.Click, butRestoreMixCancel.Click, butRestoreFeedCancel.Click,
+            butRestoreSampleCancel.Click, butRestoreClientCancel.Click, butRestoreMillCancel.Click, butRestoreFinalCancel.Click
         On Error GoTo ErrorHandler
 
         _Halt = False

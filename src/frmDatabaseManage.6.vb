@@ -299,7 +299,7 @@ ErrHandler:
         End If
 
         If strCatalogClient.Length > 0 Then
-            strCat = strCat & " AND ClientRef=" & strCatalogClient.ToString()
+            strCat = strCat & " AND ClientRef='" & strCatalogClient.Replace("'", "''") & "'"
         Else
             If strRatCatClient.Length > 0 Then
                 ' Records with no client, an empty client or the literal 'All' are always kept,
@@ -308,7 +308,7 @@ ErrHandler:
             End If
         End If
         If strCatalogMill.Length > 0 Then
-            strCat = strCat & " AND MillRef=" & strCatalogMill.ToString()
+            strCat = strCat & " AND MillRef='" & strCatalogMill.Replace("'", "''") & "'"
         Else
             If strRatCatMill.Length > 0 Then
                 strCat = strCat & " AND (MillRef IS NULL OR MillRef='' OR MillRef='All' OR MillRef IN (" & strRatCatMill & "))"
@@ -390,14 +390,14 @@ ErrHandler:
         End If
 
         If strMixClient.Length > 0 Then
-            strFilter = strFilter & " AND ClientRef=" & strMixClient.ToString()
+            strFilter = strFilter & " AND ClientRef='" & strMixClient.Replace("'", "''") & "'"
         Else
             If strMixClientList.Length > 0 Then
                 strFilter = strFilter & " AND (ClientRef IS NULL OR ClientRef='' OR ClientRef='All' OR ClientRef IN (" & strMixClientList & "))"
             End If
         End If
         If strCatalogMill.Length > 0 Then
-            strFilter = strFilter & " AND MillRef=" & strCatalogMill.ToString()
+            strFilter = strFilter & " AND MillRef='" & strCatalogMill.Replace("'", "''") & "'"
         Else
             If strMixMill.Length > 0 Then
                 strFilter = strFilter & " AND (MillRef IS NULL OR MillRef='' OR MillRef='All' OR MillRef IN (" & strMixMill & "))"
@@ -472,14 +472,14 @@ ErrHandler:
             strFilter = strFilter & " AND (FeedType IS NULL OR FeedType='' OR FeedType IN ('" & strTyp.Replace("'", "''") & "'))"
         End If
         If strFeedsClient.Length > 0 Then
-            strFilter = strFilter & " AND ClientRef=" & strFeedsClient.ToString()
+            strFilter = strFilter & " AND ClientRef='" & strFeedsClient.Replace("'", "''") & "'"
         Else
             If strFeedsClientList.Length > 0 Then
                 strFilter = strFilter & " AND (ClientRef IS NULL OR ClientRef='' OR ClientRef='All' OR ClientRef IN (" & strFeedsClientList & "))"
             End If
         End If
         If strCatalogMill.Length > 0 Then
-            strFilter = strFilter & " AND MillRef=" & strCatalogMill.ToString()
+            strFilter = strFilter & " AND MillRef='" & strCatalogMill.Replace("'", "''") & "'"
         Else
             If strFeedsMill.Length > 0 Then
                 strFilter = strFilter & " AND (MillRef IS NULL OR MillRef='' OR MillRef='All' OR MillRef IN (" & strFeedsMill & "))"

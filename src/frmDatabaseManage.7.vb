@@ -68,7 +68,7 @@ Partial Friend Class frmDatabaseManage
         End If
 
         If strFilterClientRef.Length > 0 Then
-            strSQL &= " AND ClientRef=" & strFilterClientRef.ToString
+            strSQL &= " AND ClientRef='" & strFilterClientRef.Replace("'", "''") & "'"
         Else
             ' With no client chosen, samples with no client, a blank client or 'All' are listed
             ' together with those in the client list. An empty list adds no client condition at
@@ -77,7 +77,7 @@ Partial Friend Class frmDatabaseManage
         End If
 
         If strFilterMillRef.Length > 0 Then
-            strSQL &= " AND MillRef=" & strFilterMillRef.ToString
+            strSQL &= " AND MillRef='" & strFilterMillRef.Replace("'", "''") & "'"
         Else
             If strMillList.Length > 0 Then strSQL &= " AND (MillRef IS NULL OR MillRef='' OR MillRef='All' OR MillRef IN (" & strMillList & "))"
         End If
@@ -209,7 +209,8 @@ PROC_ERR:
                 strCatalogList &= IIf(strCatalogList.Length > 0, ",", "") & strItem
             Next
 
-            strCatalog = " WHERE CatalogID IN (" & strCatalogList & ")"
+            ' With no rations there is no list, and every catalog in the backup is restored.
+            If strCatalogList.Length > 0 Then strCatalog = " WHERE CatalogID IN (" & strCatalogList & ")"
             RestoreData("SELECT * FROM RatCatalogs", strCatalog, "CatalogID")
             RestoreData("SELECT * FROM RatRations", strSQL, "RationID")
             RestoreData("SELECT * FROM RatTotals", strSQL, "RationID")

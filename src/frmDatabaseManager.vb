@@ -7,7 +7,7 @@ Partial Class frmDatabaseManage
     ''' <summary>
     ''' Setup errors are logged rather than raised, so the form can still open partly initialised.
     ''' </summary>
-    Private Sub frmDatabaseManager_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmDatabaseManager_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error GoTo EH
 
         Authorization.EnableForm(Me, "")
@@ -23,35 +23,35 @@ Partial Class frmDatabaseManage
 EH:     LogError("frmDatabaseManager.Load Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
-    Private Sub frmDatabaseManager_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmDatabaseManager_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         On Error GoTo EH
 
         ' Return before any disposal, so the grid data is still there for the running operation.
         If _Halt = True Then e.Cancel = True : Return
 
-        ' BackupRep is created only after the restore tab finds an existing file, so it may be
+        ' BackupRep and each grid's data are made only when their tab is first shown, so any may be
         ' Nothing here.
         If BackupRep IsNot Nothing Then BackupRep.Dispose() : BackupRep = Nothing
-        dbBackupRation.Dispose() : dbBackupRation = Nothing
-        dbBackupMix.Dispose() : dbBackupMix = Nothing
-        dbBackupFeed.Dispose() : dbBackupFeed = Nothing
-        dbBackupSample.Dispose() : dbBackupSample = Nothing
-        dtBackupClient.Dispose() : dtBackupClient = Nothing
-        dtBackupMill.Dispose() : dtBackupMill = Nothing
-        dbRestoreRation.Dispose() : dbRestoreRation = Nothing
-        dbRestoreMix.Dispose() : dbRestoreMix = Nothing
-        dbRestoreFeed.Dispose() : dbRestoreFeed = Nothing
-        dbRestoreSample.Dispose() : dbRestoreSample = Nothing
-        dtRestoreCatalog.Dispose() : dtRestoreCatalog = Nothing
-        dtRestoreClient.Dispose() : dtRestoreClient = Nothing
-        dtRestoreMill.Dispose() : dtRestoreMill = Nothing
+        dbBackupRation?.Dispose() : dbBackupRation = Nothing
+        dbBackupMix?.Dispose() : dbBackupMix = Nothing
+        dbBackupFeed?.Dispose() : dbBackupFeed = Nothing
+        dbBackupSample?.Dispose() : dbBackupSample = Nothing
+        dtBackupClient?.Dispose() : dtBackupClient = Nothing
+        dtBackupMill?.Dispose() : dtBackupMill = Nothing
+        dbRestoreRation?.Dispose() : dbRestoreRation = Nothing
+        dbRestoreMix?.Dispose() : dbRestoreMix = Nothing
+        dbRestoreFeed?.Dispose() : dbRestoreFeed = Nothing
+        dbRestoreSample?.Dispose() : dbRestoreSample = Nothing
+        dtRestoreCatalog?.Dispose() : dtRestoreCatalog = Nothing
+        dtRestoreClient?.Dispose() : dtRestoreClient = Nothing
+        dtRestoreMill?.Dispose() : dtRestoreMill = Nothing
         Me.Dispose()
 
         Exit Sub
 EH:     LogError("frmDatabaseManager.FormClosing Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
-    Private Sub Tab_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Tab_SelectionChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles tabMain.SelectedIndexChanged, tabBackup.SelectedIndexChanged, tabRestore.SelectedIndexChanged
         On Error GoTo EH
 
         ' Tabs are matched by Name, so renaming a tab page in the designer stops its data from
@@ -79,7 +79,7 @@ EH:     LogError("frmDatabaseManager.FormClosing Line " & Err.Erl, Err.Number, E
 
             ' The backup file is opened only once; while BackupRep is set, a different path typed
             ' later is not opened.
-            If BackupRep Is Nothing Then BackupRep = New Database(eDatabaseType.CustomZip, "", txtRestoreFile.Text, False, BkgSaverType.OnDispose)
+            If BackupRep Is Nothing Then BackupRep = New Database(eDatabaseType.CustomZip, "", txtRestoreFile.Text, "", BkgSaverType.OnDispose)
 
             ' Catalogs, sources, types, clients and mills must be loaded before LoadRestoreGrid,
             ' which runs every time.
@@ -99,7 +99,10 @@ EH:     LogError("frmDatabaseManager.FormClosing Line " & Err.Erl, Err.Number, E
 EH:     LogError("frmDatabaseManager.Tab.SelectionChanged Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
-    Private Sub BackupOption_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BackupOption_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ddBackupRationCatalog.SelectedIndexChanged, ddBackupRationType.SelectedIndexChanged, ddBackupRationClient.SelectedIndexChanged, ddBackupRationMill.SelectedIndexChanged,
+            ddBackupMixSource.SelectedIndexChanged, ddBackupMixType.SelectedIndexChanged, ddBackupMixClient.SelectedIndexChanged, ddBackupMixMill.SelectedIndexChanged,
+            ddBackupFeedSource.SelectedIndexChanged, ddBackupFeedType.SelectedIndexChanged, ddBackupFeedClient.SelectedIndexChanged, ddBackupFeedMill.SelectedIndexChanged,
+            ddBackupSampleLab.SelectedIndexChanged, ddBackupSampleType.SelectedIndexChanged, ddBackupSampleClient.SelectedIndexChanged, ddBackupSampleMill.SelectedIndexChanged
         On Error GoTo EH
 
         ' SelectedIndex is -1 while a list has no selection, so the grid is rebuilt only when an
@@ -110,7 +113,9 @@ EH:     LogError("frmDatabaseManager.Tab.SelectionChanged Line " & Err.Erl, Err.
 EH:     LogError("frmDatabaseManager.BackupOption.SelectionChanged Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
-    Private Sub BackupOption_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub BackupOption_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rbBackupRationAll.CheckedChanged, rbBackupRationSelect.CheckedChanged, rbBackupMixAll.CheckedChanged, rbBackupMixSelect.CheckedChanged,
+            rbBackupFeedAll.CheckedChanged, rbBackupFeedSelect.CheckedChanged, rbBackupSampleAll.CheckedChanged, rbBackupSampleSelect.CheckedChanged,
+            rbBackupClientAll.CheckedChanged, rbBackupClientSelect.CheckedChanged, rbBackupMillAll.CheckedChanged, rbBackupMillSelect.CheckedChanged
         On Error GoTo EH
 
         ' sender is late bound, so this needs Option Strict Off. Each name string must match a

@@ -73,7 +73,6 @@ Partial Class frmDatabaseRestore
         '
         'butSave
         '
-        Me.butSave.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.butSave.Location = New System.Drawing.Point(57, 10)
         Me.butSave.Name = "butSave"
         Me.butSave.Size = New System.Drawing.Size(63, 21)

@@ -39,8 +39,7 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         If lbSettings.SelectedItem Is Nothing Then
-            ' Keeps the dialog open with nothing selected: butSave's OK result would otherwise
-            ' close it, and FormClosing cancels while _Halt is set.
+            ' Keeps the dialog open with nothing selected: FormClosing cancels while _Halt is set.
             _Halt = True
         Else
             ' Each entry is the file name plus an optional " (date)" suffix, so the first

@@ -11,6 +11,11 @@ Friend Class frmFeed
 
     Private fdData As iFeedRec = Nothing
     Private fdUOM As UOMInt = Nothing
+    ''' <summary>
+    ''' The record's class when the dialog opened. Loading the type list overwrites
+    ''' fdData.FeedClass before LoadData shows the class.
+    ''' </summary>
+    Private fdClass As String = ""
 
     Private dbRow As DataRowView
     Private FeedTable As String = "SetFeeds"
@@ -32,6 +37,7 @@ Friend Class frmFeed
         InitializeComponent()
         fdUOM = iUOMInt
         fdData = iFeed
+        fdClass = iFeed.FeedClass
 
         Me.FeedSource = iFeedSource
 
@@ -224,6 +230,11 @@ PROC_ERR:
 
         'Save Feed Definition
         fdData.FeedName = Me.txtFeedName.Text
+        ' A new feed takes the code typed and the source; an existing feed keeps both.
+        If Me.txtFeedRef.Enabled Then
+            fdData.FeedRef = Me.txtFeedRef.Text
+            fdData.FeedSource = Me.txtFeedSource.Text
+        End If
         colValue = ""
         If Not Me.ddFeedType.SelectedValue Is Nothing Then
             If TypeOf Me.ddFeedType.SelectedValue Is DataRowView Then
@@ -441,14 +452,17 @@ PROC_ERR:
         'Load the basic feed information
         Me.txtFeedSource.Text = Me.fdData.FeedSource
         Me.txtFeedRef.Text = Me.fdData.FeedRef
-        ' The code is shown but cannot be changed here. The uniqueness check on save still runs.
-        Me.txtFeedRef.Enabled = False
+        ' Only a new feed, which has no code yet, can have its code typed here. The uniqueness
+        ' check on save still runs.
+        Me.txtFeedRef.Enabled = (Me.fdData.FeedRef.Length = 0)
         Me.txtFeedName.Text = Me.fdData.FeedName
-        Me.ddFeedType.SelectedValue = Me.fdData.FeedType
-        ' Setting the feed type reloads the class list through Form_SelectionChanged, so the type
-        ' must be set before the class. Setting the class then calls LoadProcessFactor, which
+        ' Setting the feed type reloads the class list through Form_SelectionChanged, which also
+        ' sets fdData.FeedClass to the first class, so the class read in New is put back and the
+        ' type is set before the class. Setting the class then calls LoadProcessFactor, which
         ' overwrites the process factor text box.
-        Me.ddFeedClass.SelectedValue = Me.fdData.FeedClass
+        Me.ddFeedType.SelectedValue = Me.fdData.FeedType
+        Me.fdData.FeedClass = Me.fdClass
+        Me.ddFeedClass.SelectedValue = Me.fdClass
         Me.ddClientRef.SelectedValue = Me.fdData.ClientRef
         Me.ddMillRef.SelectedValue = Me.fdData.MillRef
         Me.chkStocked.Checked = Me.fdData.Stocked

@@ -269,17 +269,17 @@ ErrorHandler:
                     dr.Cells("FeedName").Value = dr.Cells("TransNew").Value
                 End If
 
-                ' Each translation key is "Feed." plus FeedName. If no row exists, one is inserted
-                ' with TransEnglish and, when the current language is not English, the
-                ' Trans<language> column as well, both set to TransNew. For example, with language
-                ' German and FeedName "Corn" this gives INSERT INTO AppTranslations
-                ' (TransRef,TransEnglish,TransGerman) VALUES ('Feed.Corn',<TransNew>,<TransNew>).
-                If Repository.ActiveRep.Database.DataView("SELECT * FROM AppTranslations WHERE TransRef='Feed." & dr.Cells("FeedName").Value.ToString.Replace("'", "''") & "'").Count = 0 Then
+                ' Each translation key is "Feed." plus FeedRef, the key every reader looks up. If no
+                ' row exists, one is inserted with TransEnglish and, when the current language is
+                ' not English, the Trans<language> column as well, both set to TransNew. For
+                ' example, with language German and FeedRef "Corn" this gives INSERT INTO
+                ' AppTranslations (TransRef,TransEnglish,TransGerman) VALUES ('Feed.Corn',<TransNew>,<TransNew>).
+                If Repository.ActiveRep.Database.DataView("SELECT * FROM AppTranslations WHERE TransRef='Feed." & dr.Cells("FeedRef").Value.ToString.Replace("'", "''") & "'").Count = 0 Then
                     SQLText = "INSERT INTO AppTranslations (TransRef,TransEnglish"
                     If Repository.LanguageName.ToString.ToLower <> "english" Then
                         SQLText &= ",Trans" & Repository.LanguageName
                     End If
-                    SQLText &= ") VALUES ('Feed." & dr.Cells("FeedName").Value.ToString.Replace("'", "''") & "','" & dr.Cells("TransNew").Value.ToString.Replace("'", "''") & "'"
+                    SQLText &= ") VALUES ('Feed." & dr.Cells("FeedRef").Value.ToString.Replace("'", "''") & "','" & dr.Cells("TransNew").Value.ToString.Replace("'", "''") & "'"
                     If Repository.LanguageName.ToString.ToLower <> "english" Then
                         SQLText &= ",'" & dr.Cells("TransNew").Value.ToString.Replace("'", "''") & "'"
                     End If
@@ -293,7 +293,7 @@ ErrorHandler:
                     ' An existing translation is only rewritten when the user changed it, which is
                     ' why refresh fills TransOld and TransNew with the same value.
                     If dr.Cells("TransNew").Value.ToString <> dr.Cells("TransOld").Value.ToString Then
-                        SQLText = "UPDATE AppTranslations SET Trans" & Repository.LanguageName & "='" & dr.Cells("TransNew").Value.ToString.Replace("'", "''") & "' WHERE TransRef='Feed." & dr.Cells("FeedName").Value.ToString.Replace("'", "''") & "'"
+                        SQLText = "UPDATE AppTranslations SET Trans" & Repository.LanguageName & "='" & dr.Cells("TransNew").Value.ToString.Replace("'", "''") & "' WHERE TransRef='Feed." & dr.Cells("FeedRef").Value.ToString.Replace("'", "''") & "'"
                         If SQLList.Contains(SQLText) = False Then
                             SQLList.Add(SQLText)
                         End If
@@ -454,7 +454,12 @@ ErrorHandler:
 
         dlgFeed = New frmFeed(SelFeedSource, TestFeed, TestUOM)
         dlgFeed.ShowDialog(Me)
-        TestFeed._FeedRec.Update(-1, -1)
+        ' Save always leaves a FeedRef, so a new row without one was never saved and is dropped.
+        If TestFeed.FeedRef.Length = 0 Then
+            TestRow.Delete()
+        Else
+            TestFeed._FeedRec.Update(-1, -1)
+        End If
 
         Me.Cursor = Cursors.Default
         Exit Sub
@@ -602,6 +607,9 @@ ErrorHandler:
         Next
         dvList.Dispose()
         dvList = Nothing
+        ' The list is reloaded, as after an import, so a later Save does not write back the rows
+        ' it held before the copy.
+        mnuRefresh.PerformClick()
 
         Exit Sub
 

@@ -262,7 +262,8 @@ ErrorHandler:
         dt.Columns.Add("TableSource", GetType(eFieldSource))
         dt.Columns.Add("TableTrans", GetType(String))
 
-        ' Rows.Add converts the string back to eFieldSource for the typed TableSource column.
+        ' Rows.Add converts the string back for the typed TableSource column, which stores the
+        ' enum's underlying Integer.
         sData(0) = eFieldSource.Feed
         sData(1) = Translation.Translate("Title.Feeds", "Feeds", False)
         dt.Rows.Add(sData)
@@ -274,8 +275,9 @@ ErrorHandler:
         ddTableSource.DataSource = dt
         ddTableSource.ValueMember = "TableSource"
         ddTableSource.DisplayMember = "TableTrans"
-        ' Setting the value raises SelectedIndexChanged, which runs LoadData.
-        ddTableSource.SelectedValue = SelTableSource
+        ' Setting the value raises SelectedIndexChanged, which runs LoadData. The stored Integer
+        ' only matches an Integer.
+        ddTableSource.SelectedValue = CInt(SelTableSource)
 
         ddTableSource.Enabled = ShowTableSource
 

@@ -145,7 +145,6 @@
         '
         'butClose
         '
-        Me.butClose.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.butClose.Location = New System.Drawing.Point(402, 32)
         Me.butClose.Name = "butClose"
         Me.butClose.Size = New System.Drawing.Size(63, 21)
@@ -156,7 +155,6 @@
         '
         'butSave
         '
-        Me.butSave.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.butSave.Enabled = False
         Me.butSave.Location = New System.Drawing.Point(402, 7)
         Me.butSave.Name = "butSave"

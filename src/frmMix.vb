@@ -239,6 +239,30 @@ Err_Handler:
 
     End Sub
 
+    Private Sub Grid_UseValue(ByRef GridView As DataGridView, ByVal RowIndex As Integer, ByVal ColIndex As Integer, ByVal FldLayout As iTabLayout, ByVal ValDisplay As eValueDisplay) Handles _TabInt.UseValue
+
+        On Error GoTo Err_Handler
+
+        ' Only numeric fields of the feed grid have an entered and a calculated value.
+        If GridView.Name <> _TabInt.FeedGrid(-1).Name Then Exit Sub
+        Dim FeedField As Object = CType(GridView.Rows(RowIndex).DataBoundItem, iFeedRec)._FeedRec(FldLayout.FeedField.FieldName)
+        If Not TypeOf FeedField Is iFieldNum Then Exit Sub
+
+        If ValDisplay = eValueDisplay.UserValue Then
+            CType(FeedField, iFieldNum).UseUserValue()
+        Else
+            CType(FeedField, iFieldNum).UseCalcValue()
+        End If
+
+        HasChanged = True
+        Calculate(GridView.Rows(RowIndex).DataBoundItem, FeedField)
+
+        Exit Sub
+
+Err_Handler:
+        Logging.LogError("frmMix.Grid.UseValue Line " & Err.Erl, Err.Number, Err.Description, True)
+    End Sub
+
     Private Sub Form_TextEnter(sender As Object, e As System.EventArgs) Handles txtPreparedFor.Enter, txtPreparedBy.Enter, txtFeedSource.Enter, txtFeedRef.Enter, txtFeedName.Enter, txtCostAmt.Enter
 
         txtChanged = False
@@ -378,6 +402,7 @@ Err_Handler:
 
         ' After deletion the row count differs from FeedRec, so LoadFeedData rebinds the grid.
         LoadFeedData()
+        Calculate()
 
         HasChanged = True
 
@@ -508,6 +533,8 @@ Err_Handler:
         _MixInt.DeleteFeed(CType(_TabInt.FeedGrid(-1).CurrentRow.DataBoundItem, iFeedRec)._FeedRec)
 
         _TabInt.FeedGrid(-1).DataSource = _MixInt.FeedRec
+        ' Repaints the summary grids with the totals recalculated without the deleted feed.
+        Calculate()
 
         HasChanged = True
 

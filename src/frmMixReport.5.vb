@@ -203,18 +203,18 @@ Partial Friend Class frmMixReport
                     TotUOMName = tLayout.TotField.UOMName   ' set uom
                     ' And evaluates every operand, so the UOMs lookup runs even for an empty or
                     ' "-" unit.
-                    If TotUOMName.Length > 0 And TotUOMName <> "-" And UOMs(_MixInt._UOMInt.Convert(TotUOMName)) IsNot Nothing Then
+                    If TotUOMName.Length > 0 And TotUOMName <> "-" And UOMs.Item(_MixInt._UOMInt.Convert(TotUOMName)) IsNot Nothing Then
                         ' Only number units label the total. A "%" unit follows the name after a
                         ' space, and any other number unit goes in parentheses, so "Protein" with
                         ' unit translation "g/kg" shows as "Protein (g/kg)". Other unit types
                         ' leave the name bare.
-                        Select Case UOMs(_MixInt._UOMInt.Convert(TotUOMName)).UOMType
+                        Select Case UOMs.Item(_MixInt._UOMInt.Convert(TotUOMName)).UOMType
                             Case eUOMType.Number
-                                If UOMs(_MixInt._UOMInt.Convert(TotUOMName)).UOMName = "%" Then
-                                    TotUOMName = UOMs(_MixInt._UOMInt.Convert(TotUOMName)).UOMTrans
+                                If UOMs.Item(_MixInt._UOMInt.Convert(TotUOMName)).UOMName = "%" Then
+                                    TotUOMName = UOMs.Item(_MixInt._UOMInt.Convert(TotUOMName)).UOMTrans
                                     TotTrans &= " " & TotUOMName
                                 Else
-                                    TotUOMName = UOMs(_MixInt._UOMInt.Convert(TotUOMName)).UOMTrans
+                                    TotUOMName = UOMs.Item(_MixInt._UOMInt.Convert(TotUOMName)).UOMTrans
                                     TotTrans &= " (" & TotUOMName & ")"
                                 End If
                             Case Else
@@ -277,7 +277,9 @@ ErrorHandler:
         ' state the user just set.
         blnChecked = clbOptions.CheckedItems.Contains(clbOptions.SelectedItem)
 
-        If _ReportOpts(FieldName) Then
+        If FieldName Is Nothing Then
+            ' No item is picked when MixAnalysis_Cust calls this only to rebind the list.
+        ElseIf _ReportOpts(FieldName) Then
             _ReportOpts.Item(FieldName).Enabled = blnChecked
         Else
             _ReportOpts.Add(ReportDefinitions.iReportSource.Mix, FieldName, TorroVik.Layout.TabFields(FieldName, eFieldSource.All).FieldTrans, blnChecked)
@@ -330,13 +332,15 @@ ErrorHandler:
         '+ get field name
         FieldName = ""
         If TypeOf (lbOptions.SelectedValue) Is System.Data.DataRowView Then
-            FieldName = lbOptions.SelectedValue("FieldName")
+            FieldName = lbOptions.SelectedValue("OptName")
         Else
             FieldName = lbOptions.SelectedValue
         End If
         blnChecked = lbOptions.CheckedItems.Contains(lbOptions.SelectedItem)
 
-        If _ReportOpts(FieldName) Then
+        If FieldName Is Nothing Then
+            ' No item is picked when the size or precision box calls this.
+        ElseIf _ReportOpts(FieldName) Then
             _ReportOpts.Item(FieldName).Enabled = blnChecked
         Else
             _ReportOpts.Add(ReportDefinitions.iReportSource.Mix, FieldName, TorroVik.Layout.TabFields(FieldName, eFieldSource.All).FieldTrans, blnChecked)
@@ -382,14 +386,14 @@ ErrorHandler:
 
                 TotTrans = tLayout.TotField.FieldTrans   ' set name
                 TotUOMName = tLayout.TotField.UOMName   ' set uom
-                If TotUOMName.Length > 0 And TotUOMName <> "-" And UOMs(_MixInt._UOMInt.Convert(TotUOMName)) IsNot Nothing Then
-                    Select Case UOMs(_MixInt._UOMInt.Convert(TotUOMName)).UOMType
+                If TotUOMName.Length > 0 And TotUOMName <> "-" And UOMs.Item(_MixInt._UOMInt.Convert(TotUOMName)) IsNot Nothing Then
+                    Select Case UOMs.Item(_MixInt._UOMInt.Convert(TotUOMName)).UOMType
                         Case eUOMType.Number
-                            If UOMs(_MixInt._UOMInt.Convert(TotUOMName)).UOMName = "%" Then
-                                TotUOMName = UOMs(_MixInt._UOMInt.Convert(TotUOMName)).UOMTrans
+                            If UOMs.Item(_MixInt._UOMInt.Convert(TotUOMName)).UOMName = "%" Then
+                                TotUOMName = UOMs.Item(_MixInt._UOMInt.Convert(TotUOMName)).UOMTrans
                                 TotTrans &= " " & TotUOMName
                             Else
-                                TotUOMName = UOMs(_MixInt._UOMInt.Convert(TotUOMName)).UOMTrans
+                                TotUOMName = UOMs.Item(_MixInt._UOMInt.Convert(TotUOMName)).UOMTrans
                                 TotTrans &= " (" & TotUOMName & ")"
                             End If
                         Case Else

@@ -31,7 +31,9 @@ Partial Friend Class frmMixReport
 
         ' A known option is only toggled. An unknown field is added with its translated label and
         ' the new check state.
-        If _ReportOpts(val) Then
+        If val Is Nothing Then
+            ' No item is picked when MixCustom_Cust calls this only to rebind the list.
+        ElseIf _ReportOpts(val) Then
             _ReportOpts.Item(val).Enabled = c_N
         Else
             Dim fld As iFieldDef = TorroVik.Layout.TabFields(val, eFieldSource.All)
@@ -73,7 +75,7 @@ Catch_Clause:
         Dim val As String = ""
 
         If TypeOf lb.SelectedValue Is DataRowView Then
-            val = CStr(CType(lb.SelectedValue, DataRowView).Item("FieldName"))
+            val = CStr(CType(lb.SelectedValue, DataRowView).Item("OptName"))
         Else
             val = CStr(lb.SelectedValue)
         End If

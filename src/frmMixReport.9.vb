@@ -32,7 +32,7 @@ Partial Friend Class frmMixReport
                 .ValueMember = "TabName"
                 .DisplayMember = "TabTrans"
                 Me.panOptions.Controls.Add(ddSubTab)
-                AddHandler .SelectedIndexChanged, AddressOf MixAnalysis_Ctr
+                AddHandler .SelectedIndexChanged, AddressOf MixSummary_Ctr
             End With
             Dim clbAnalytes As CheckedListBox = New CheckedListBox()
             clbAnalytes.Name = "clbOptions"
@@ -45,8 +45,8 @@ Partial Friend Class frmMixReport
                 .Height = Me.panOptions.ClientSize.Height - 110
                 .CheckOnClick = True
                 Me.panOptions.Controls.Add(clbAnalytes)
-                AddHandler .KeyUp, AddressOf MixAnalysis_Sel
-                AddHandler .MouseUp, AddressOf MixAnalysis_Sel
+                AddHandler .KeyUp, AddressOf MixSummary_Sel
+                AddHandler .MouseUp, AddressOf MixSummary_Sel
             End With
             Dim lblSelected As Label = New Label
             lblSelected.Top = 35
@@ -70,8 +70,8 @@ Partial Friend Class frmMixReport
                 .ValueMember = "OptName"
                 .DisplayMember = "OptTrans"
                 Me.panOptions.Controls.Add(lbSelected)
-                AddHandler .KeyUp, AddressOf MixAnalysis_Chk
-                AddHandler .MouseUp, AddressOf MixAnalysis_Chk
+                AddHandler .KeyUp, AddressOf MixSummary_Chk
+                AddHandler .MouseUp, AddressOf MixSummary_Chk
             End With
             Dim chkDisclaimer As CheckBox = New CheckBox
             With chkDisclaimer
@@ -136,14 +136,14 @@ Partial Friend Class frmMixReport
                     ' is empty or "-". A "%" unit is appended after a space, as in "X %". Other
                     ' Number units go in parentheses, as in "X (kg)". Other unit types
                     ' leave the label bare.
-                    If strUOMName.Length > 0 And strUOMName <> "-" And Not Conversion.UOMs(_MixInt._UOMInt.Convert(strUOMName)) Is Nothing Then
-                        Select Case Conversion.UOMs(_MixInt._UOMInt.Convert(strUOMName)).UOMType
+                    If strUOMName.Length > 0 And strUOMName <> "-" And Not Conversion.UOMs.Item(_MixInt._UOMInt.Convert(strUOMName)) Is Nothing Then
+                        Select Case Conversion.UOMs.Item(_MixInt._UOMInt.Convert(strUOMName)).UOMType
                             Case eUOMType.Number
-                                If Conversion.UOMs(_MixInt._UOMInt.Convert(strUOMName)).UOMName = "%" Then
-                                    strUOMName = Conversion.UOMs(_MixInt._UOMInt.Convert(strUOMName)).UOMTrans
+                                If Conversion.UOMs.Item(_MixInt._UOMInt.Convert(strUOMName)).UOMName = "%" Then
+                                    strUOMName = Conversion.UOMs.Item(_MixInt._UOMInt.Convert(strUOMName)).UOMTrans
                                     strFieldTrans = strFieldTrans & " " & strUOMName
                                 Else
-                                    strUOMName = Conversion.UOMs(_MixInt._UOMInt.Convert(strUOMName)).UOMTrans
+                                    strUOMName = Conversion.UOMs.Item(_MixInt._UOMInt.Convert(strUOMName)).UOMTrans
                                     strFieldTrans = strFieldTrans & " (" & strUOMName & ")"
                                 End If
                             Case Else
@@ -200,7 +200,9 @@ HandleErr:
         ' True when the currently selected item is among the checked items at call time.
         Dim blnFlag As Boolean = clbOptions.CheckedItems.Contains(clbOptions.SelectedItem)
 
-        If _ReportOpts(strFieldName) Then
+        If strFieldName Is Nothing Then
+            ' No item is picked when MixSummary_Cust calls this only to rebind the list.
+        ElseIf _ReportOpts(strFieldName) Then
             _ReportOpts.Item(strFieldName).Enabled = blnFlag
         Else
             _ReportOpts.Add(ReportDefinitions.iReportSource.Mix, strFieldName, TorroVik.Layout.TabFields(strFieldName, eFieldSource.All).FieldTrans, blnFlag)
@@ -244,7 +246,7 @@ HandleErr:
 
         Dim strFieldName As String = ""
         If TypeOf (lbSelected.SelectedValue) Is DataRowView Then
-            strFieldName = lbSelected.SelectedValue.Item("FieldName")
+            strFieldName = lbSelected.SelectedValue.Item("OptName")
         Else
             strFieldName = lbSelected.SelectedValue
         End If
@@ -282,14 +284,14 @@ HandleErr:
             If Not lyrField.TotField Is Nothing Then
                 strFieldTrans = lyrField.TotField.FieldTrans
                 strUOMName = lyrField.TotField.UOMName
-                If strUOMName.Length > 0 And strUOMName <> "-" And Not Conversion.UOMs(_MixInt._UOMInt.Convert(strUOMName)) Is Nothing Then
-                    Select Case Conversion.UOMs(_MixInt._UOMInt.Convert(strUOMName)).UOMType
+                If strUOMName.Length > 0 And strUOMName <> "-" And Not Conversion.UOMs.Item(_MixInt._UOMInt.Convert(strUOMName)) Is Nothing Then
+                    Select Case Conversion.UOMs.Item(_MixInt._UOMInt.Convert(strUOMName)).UOMType
                         Case eUOMType.Number
-                            If Conversion.UOMs(_MixInt._UOMInt.Convert(strUOMName)).UOMName = "%" Then
-                                strUOMName = Conversion.UOMs(_MixInt._UOMInt.Convert(strUOMName)).UOMTrans
+                            If Conversion.UOMs.Item(_MixInt._UOMInt.Convert(strUOMName)).UOMName = "%" Then
+                                strUOMName = Conversion.UOMs.Item(_MixInt._UOMInt.Convert(strUOMName)).UOMTrans
                                 strFieldTrans = strFieldTrans & " " & strUOMName
                             Else
-                                strUOMName = Conversion.UOMs(_MixInt._UOMInt.Convert(strUOMName)).UOMTrans
+                                strUOMName = Conversion.UOMs.Item(_MixInt._UOMInt.Convert(strUOMName)).UOMTrans
                                 strFieldTrans = strFieldTrans & " (" & strUOMName & ")"
                             End If
                         Case Else

@@ -254,8 +254,9 @@ Err:
         Me._ReportTable = Nothing
 
         Me.Cursor = Cursors.Default
-        ' Setting DialogResult closes the modal form. _Halt is False, so FormClosing allows it.
+        ' The form is shown modeless, so Close ends it; FormClosing keeps it open when _Halt is set.
         Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.Close()
 
         Exit Sub
 Err:
@@ -290,6 +291,7 @@ Err:
         ' The definitions are reloaded before rebinding, so the refreshed list no longer shows the
         ' deleted report.
         MixReports.Reload(False)
+        _ReportDefs = MixReports.ReportDefs
 
         ' Refresh the list
         Me.lbReport.DataSource = _ReportDefs.DataTable

@@ -226,10 +226,10 @@ ErrorHandler:
                 If MsgBox(Translation.Translate("Error.Delete"), MsgBoxStyle.YesNo, Translation.Translate("Title.Delete")) = MsgBoxResult.No Then
                     Exit Sub
                 End If
-                ' Delete only drops the row from the grid and queues its MixID. The database rows
-                ' go at the next Save.
+                ' Delete only drops the row from the bound view, so the bound Save does not write
+                ' it back, and queues its MixID. The database rows go at the next Save.
                 _DelList.Add(gvAppData.CurrentRow.Cells("MixID").Value)
-                gvAppData.Rows.Remove(gvAppData.CurrentRow)
+                CType(gvAppData.CurrentRow.DataBoundItem, DataRowView).Delete()
                 HasChanged = True
             End If
         End If
@@ -264,6 +264,8 @@ ErrorHandler:
             SQLList.Add("DELETE FROM MixMixes WHERE MixID=" & s.Replace("'", "''"))
         Next
         Repository.ActiveRep.Database.BatchUpdate("MixMixes", SQLList)
+        ' A freed MixID can go to the next new mix, so the queue is not run again.
+        _DelList.Clear()
 
         ' Grid edits are written after the queued deletes.
         dbData.Save()

@@ -102,6 +102,7 @@ ErrorHandler:
         If Repository.Connection = eConnectMode.Network Then
             ResetConnection(eConnectMode.Network)
         End If
+        DialogResult = Windows.Forms.DialogResult.OK
 
         Exit Sub
 ErrorHandler:

@@ -321,8 +321,8 @@ ErrLabel:
         End If
 
         ' Tab tags hold the TabID set in LoadTab, so this warning only shows on the tab whose
-        ' TabID is "Rumen".
-        If Me.tabForm.SelectedTab.Tag = "Rumen" Then
+        ' TabID is "RumenHealth".
+        If Me.tabForm.SelectedTab.Tag = "RumenHealth" Then
 
             ' The fiber checks run only when both the rumen pH and the acetate:propionate ratio
             ' are low. For example, pH 5.8 and ratio 2.3 pass this gate; pH 6.0 skips all checks.

@@ -251,8 +251,7 @@ ErrorSelectedIndexChanged:
         dlgSaveFile.InitialDirectory = Repository.LocalRep.DataFolder
         dlgSaveFile.Filter = "Excel CSV Files (*.csv)|*.csv"
         dlgSaveFile.FileName = _ExportSel.ExportFile
-        dlgSaveFile.ShowDialog(My.Forms.mdiMain)
-        _ExportFile = dlgSaveFile.FileName.ToString
+        If dlgSaveFile.ShowDialog(My.Forms.mdiMain) = DialogResult.OK Then _ExportFile = dlgSaveFile.FileName.ToString
 
         ' butOk has DialogResult OK, so the form closes after this handler returns. Setting _Halt
         ' makes FormClosing cancel that close and keeps the dialog open when no file name is
@@ -907,7 +906,9 @@ ErrorCustomLoad:
         ' True when the selected item is checked after the click or key release.
         Dim bEnabled As Boolean = cbLOptions.CheckedItems.Contains(cbLOptions.SelectedItem)
 
-        If _ExportOpts.Contains(sFieldName) Then
+        If sFieldName Is Nothing Then
+            ' No item is picked when RationCustom_Cust calls this only to rebind the list.
+        ElseIf _ExportOpts.Contains(sFieldName) Then
             _ExportOpts.Item(sFieldName).Enabled = bEnabled
         Else
             ' A field seen for the first time is added at the end of the collection, labelled from

@@ -57,14 +57,14 @@ Partial Class frmRationReport
                     ' is. With UOMTrans "kg", "DM Intake" becomes "DM Intake (kg)". A percent unit
                     ' is joined with a space and no brackets. Unit types other than Number add
                     ' nothing.
-                    If (sFieldUOM.Length > 0) And (Not (sFieldUOM = "-")) And Not UOMs(_RatInt._UOMInt.Convert(sFieldUOM)) Is Nothing Then
-                        Select Case UOMs(_RatInt._UOMInt.Convert(sFieldUOM)).UOMType
+                    If (sFieldUOM.Length > 0) And (Not (sFieldUOM = "-")) And Not UOMs.Item(_RatInt._UOMInt.Convert(sFieldUOM)) Is Nothing Then
+                        Select Case UOMs.Item(_RatInt._UOMInt.Convert(sFieldUOM)).UOMType
                             Case eUOMType.Number
-                                If UOMs(_RatInt._UOMInt.Convert(sFieldUOM)).UOMName = "%" Then
-                                    sFieldUOM = UOMs(sFieldUOM).UOMTrans
+                                If UOMs.Item(_RatInt._UOMInt.Convert(sFieldUOM)).UOMName = "%" Then
+                                    sFieldUOM = UOMs.Item(sFieldUOM).UOMTrans
                                     sFieldTrans = sFieldTrans & " " & sFieldUOM
                                 Else
-                                    sFieldUOM = UOMs(_RatInt._UOMInt.Convert(sFieldUOM)).UOMTrans
+                                    sFieldUOM = UOMs.Item(_RatInt._UOMInt.Convert(sFieldUOM)).UOMTrans
                                     sFieldTrans = sFieldTrans & " (" & sFieldUOM & ")"
                                 End If
                             Case Else
@@ -120,7 +120,9 @@ ErrorHandler:
 
         ' The default member is used as a test for whether the option exists. A new option takes
         ' its label from TabFields.
-        If _ReportOpts(sTabName) Then
+        If sTabName Is Nothing Then
+            ' No item is picked when RationCustom_Cust calls this only to rebind the list.
+        ElseIf _ReportOpts(sTabName) Then
             _ReportOpts.Item(sTabName).Enabled = bChecked
         Else
             _ReportOpts.Add(ReportDefinitions.iReportSource.Ration, sTabName, TorroVik.Layout.TabFields(sTabName, eFieldSource.All).FieldTrans, bChecked)
@@ -161,7 +163,7 @@ ErrorHandler:
         Dim oOptions As CheckedListBox = DirectCast(panOptions.Controls.Find("lbOptions", True)(0), CheckedListBox)
         Dim sTabName As String = ""
         If TypeOf (oOptions.SelectedValue) Is DataRowView Then
-            sTabName = CStr(oOptions.SelectedValue.Item("FieldName"))
+            sTabName = CStr(oOptions.SelectedValue.Item("OptName"))
         Else
             sTabName = CStr(oOptions.SelectedValue)
         End If
@@ -216,14 +218,14 @@ ErrorHandler:
                         sFieldUOM = CType(oFeedFields(oLayout.FeedField.FieldName), iCustomHeader).FeedUOM
                     End If
                 End If
-                If (sFieldUOM.Length > 0) And (Not (sFieldUOM = "-")) And Not UOMs(_RatInt._UOMInt.Convert(sFieldUOM)) Is Nothing Then
-                    Select Case UOMs(_RatInt._UOMInt.Convert(sFieldUOM)).UOMType
+                If (sFieldUOM.Length > 0) And (Not (sFieldUOM = "-")) And Not UOMs.Item(_RatInt._UOMInt.Convert(sFieldUOM)) Is Nothing Then
+                    Select Case UOMs.Item(_RatInt._UOMInt.Convert(sFieldUOM)).UOMType
                         Case eUOMType.Number
-                            If UOMs(_RatInt._UOMInt.Convert(sFieldUOM)).UOMName = "%" Then
-                                sFieldUOM = UOMs(_RatInt._UOMInt.Convert(sFieldUOM)).UOMTrans
+                            If UOMs.Item(_RatInt._UOMInt.Convert(sFieldUOM)).UOMName = "%" Then
+                                sFieldUOM = UOMs.Item(_RatInt._UOMInt.Convert(sFieldUOM)).UOMTrans
                                 sFieldTrans = sFieldTrans & " " & sFieldUOM
                             Else
-                                sFieldUOM = UOMs(_RatInt._UOMInt.Convert(sFieldUOM)).UOMTrans
+                                sFieldUOM = UOMs.Item(_RatInt._UOMInt.Convert(sFieldUOM)).UOMTrans
                                 sFieldTrans = sFieldTrans & " (" & sFieldUOM & ")"
                             End If
                         Case Else

@@ -262,7 +262,9 @@ HandleErr:
             ' The option takes the check state of the clicked item. An option that does not exist
             ' yet is added with that state and its translated title.
             lclEnabled = clb.CheckedItems.Contains(clb.SelectedItem)
-            If _ReportOpts(lclOpts) Then
+            If lclOpts Is Nothing Then
+                ' No item is picked when RationSummary_Cust calls this only to rebind the list.
+            ElseIf _ReportOpts(lclOpts) Then
                 _ReportOpts.Item(lclOpts).Enabled = lclEnabled
             Else
                 _ReportOpts.Add(ReportDefinitions.iReportSource.Analysis, lclOpts, TorroVik.Layout.TabFields(lclOpts, eFieldSource.All).FieldTrans, lclEnabled)
@@ -288,7 +290,9 @@ HandleErr:
                 lclOpts = clb.SelectedValue
             End If
             lclEnabled = clb.CheckedItems.Contains(clb.SelectedItem)
-            If _ReportOpts(lclOpts) Then
+            If lclOpts Is Nothing Then
+                ' No item is picked when RationSummary_Cust calls this only to rebind the list.
+            ElseIf _ReportOpts(lclOpts) Then
                 _ReportOpts.Item(lclOpts).Enabled = lclEnabled
             Else
                 _ReportOpts.Add(ReportDefinitions.iReportSource.Ration, lclOpts, TorroVik.Layout.TabFields(lclOpts, eFieldSource.All).FieldTrans, lclEnabled)
@@ -327,7 +331,7 @@ HandleErr:
             lb = DirectCast(panOptions.Controls.Find("lbAnalysis", True)(0), CheckedListBox)
             lclOpts = ""
             If TypeOf lb.SelectedValue Is DataRowView Then
-                lclOpts = lb.SelectedValue.Item("AnalysisName")
+                lclOpts = lb.SelectedValue.Item("OptName")
             Else
                 lclOpts = lb.SelectedValue
             End If
@@ -343,7 +347,7 @@ HandleErr:
             lb = DirectCast(panOptions.Controls.Find("lbOptions", True)(0), CheckedListBox)
             lclOpts = ""
             If TypeOf lb.SelectedValue Is DataRowView Then
-                lclOpts = lb.SelectedValue.Item("FieldName")
+                lclOpts = lb.SelectedValue.Item("OptName")
             Else
                 lclOpts = lb.SelectedValue
             End If

@@ -354,8 +354,9 @@ ErrorHandler:
         'Restore Cursor
         Me.Cursor = Cursors.Default
 
-        ' Setting DialogResult closes the dialog, which passes through FormClosing.
+        ' The form is shown modeless, so Close ends it; FormClosing keeps it open when _Halt is set.
         Me.DialogResult = DialogResult.OK
+        Me.Close()
         Exit Sub
 
 ErrorHandler:
@@ -390,6 +391,7 @@ ErrorHandler:
 
         'Reload Report Definitions
         RationReports.Reload(False)
+        _ReportDefs = RationReports.ReportDefs
 
         'Reload Report Combo List
         lbReport.DataSource = _ReportDefs.DataTable

@@ -293,7 +293,7 @@ L0:
                 ' Deleting only removes the row from the grid and queues its RationID. The
                 ' database is changed on Save, and closing without saving discards the delete.
                 Me._DelList.Add(CStr(Me.gvAppData.CurrentRow.Cells("RationID").Value))
-                Me.gvAppData.Rows.Remove(Me.gvAppData.CurrentRow)
+                CType(Me.gvAppData.CurrentRow.DataBoundItem, DataRowView).Delete()
                 Me.HasChanged = True
             End If
         End If

@@ -50,7 +50,7 @@ ErrorHandler:
             Me.panDirectory.Height = Me.ClientSize.Height - 24
             Me.lblMessage.Text = Me.DispMsg
         End If
-        Me.butPause.Visible = False
+        Me.butPause.Visible = Me.Cancel
         Me.butCancel.Visible = Me.Cancel
         ' Pending messages are processed so the message paints before the caller's work starts.
         Application.DoEvents()
@@ -87,9 +87,9 @@ ErrorHandler:
         End If
         Me.butPause.Text = "Resume"
         Application.DoEvents()
-        ' This waits by pumping messages. The nested click that sets the text back to "Pause" is
-        ' what ends the loop.
-        Do While (Me.butPause.Text <> "Pause")
+        ' This waits by pumping messages. The nested click that sets the text back to "Pause", or a
+        ' Cancel that halts the balancer, is what ends the loop.
+        Do While (Me.butPause.Text <> "Pause") And Not Balancer.BalancerHalt
             Application.DoEvents()
             Application.DoEvents()
             Application.DoEvents()

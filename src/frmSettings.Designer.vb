@@ -282,7 +282,6 @@ Partial Class frmSettings
         '
         'butClose
         '
-        Me.butClose.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.butClose.Location = New System.Drawing.Point(242, 10)
         Me.butClose.Name = "butClose"
         Me.butClose.Size = New System.Drawing.Size(63, 21)
@@ -293,7 +292,6 @@ Partial Class frmSettings
         '
         'butSave
         '
-        Me.butSave.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.butSave.Enabled = False
         Me.butSave.Location = New System.Drawing.Point(173, 10)
         Me.butSave.Name = "butSave"

@@ -83,7 +83,6 @@ Partial Class frmTranslation
         '
         'butClose
         '
-        Me.butClose.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.butClose.Location = New System.Drawing.Point(258, 10)
         Me.butClose.Name = "butClose"
         Me.butClose.Size = New System.Drawing.Size(63, 21)
@@ -94,7 +93,6 @@ Partial Class frmTranslation
         '
         'butSave
         '
-        Me.butSave.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.butSave.Enabled = False
         Me.butSave.Location = New System.Drawing.Point(189, 10)
         Me.butSave.Name = "butSave"

@@ -122,7 +122,6 @@ Partial Class frmUser
         '
         'butClose
         '
-        Me.butClose.DialogResult = System.Windows.Forms.DialogResult.Cancel
         Me.butClose.Location = New System.Drawing.Point(198, 10)
         Me.butClose.Name = "butClose"
         Me.butClose.Size = New System.Drawing.Size(63, 21)
@@ -133,7 +132,6 @@ Partial Class frmUser
         '
         'butSave
         '
-        Me.butSave.DialogResult = System.Windows.Forms.DialogResult.OK
         Me.butSave.Enabled = False
         Me.butSave.Location = New System.Drawing.Point(60, 10)
         Me.butSave.Name = "butSave"

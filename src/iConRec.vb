@@ -21,7 +21,7 @@ Partial Friend Class iConRec
     ''' </summary>
     Public ReadOnly Property Label As String
         Get
-            Return Translation.Translate("Title.Concentration", "Contentration", False)
+            Return Translation.Translate("Title.Concentration", "Concentration", False)
         End Get
     End Property
 

@@ -661,14 +661,14 @@ ErrorHandler:
         End If
 
         ' Only the type "help", in any letter case, goes to the help system. Every other type is
-        ' passed to Process.Start, which opens the target with the shell's default handler. For
+        ' passed to Assistance.OpenTarget, which opens the target with the shell's default handler. For
         ' example the tag "HELP|Rations" calls LoadHelp("Rations").
         Select Case settings(0).ToString.ToLower
             Case "help"
                 Call Assistance.LoadHelp(settings(1).ToString)
 
             Case Else
-                Process.Start(settings(1).ToString)
+                Call Assistance.OpenTarget(settings(1).ToString)
 
         End Select
 

@@ -1,0 +1,206 @@
+Imports System.Windows.Forms
+
+' Feeds and lab samples, driven through the program's forms as the Feeds menu opens them; each
+' modal dialog the job opens is answered as a user would.
+Public Class FeedTests
+    <Fact>
+    Public Sub FeedList_AddEditDeleteSave_ReachTheTable()
+        Dim F As frmFeeds = OpenList("User")
+        Dim Count As Integer = Repository.ActiveRep.Database.DataView("SELECT * FROM SetFeeds").Count
+        ' A new feed closed unsaved leaves no row; one given a code and a name is saved.
+        Dialogs(Sub() F.mnuRecordAdd.PerformClick(), Sub(D) CType(D, frmFeed).butClose.PerformClick())
+        Dialogs(Sub() F.mnuRecordAdd.PerformClick(),
+                Sub(D)
+                    With CType(D, frmFeed)
+                        .txtFeedRef.Text = "T1"
+                        .txtFeedName.Text = "Test Silage"
+                        .ddFeedType.SelectedValue = "Forage"
+                        .ddFeedClass.SelectedValue = "CS"
+                        .butSave.PerformClick()
+                    End With
+                End Sub)
+        F.mnuSave.PerformClick()
+        Assert.Equal(Count + 1, Repository.ActiveRep.Database.DataView("SELECT * FROM SetFeeds").Count)
+        Assert.Equal("Test Silage|Forage|CS|User", Stored("SELECT * FROM SetFeeds WHERE FeedSource='User'", "FeedName", "FeedType", "FeedClass", "FeedSource"))
+
+        ' Edit shows the stored class and writes the changed name back.
+        Dim Cls As String = ""
+        Dialogs(Sub() F.mnuRecordEdit.PerformClick(),
+                Sub(D)
+                    With CType(D, frmFeed)
+                        Cls = .ddFeedClass.SelectedValue
+                        .txtFeedName.Text = "Test Silage 2"
+                        .butSave.PerformClick()
+                    End With
+                End Sub)
+        F.mnuSave.PerformClick()
+        Assert.Equal("CS", Cls)
+        Assert.Equal("Test Silage 2|CS", Stored("SELECT * FROM SetFeeds WHERE FeedRef='T1'", "FeedName", "FeedClass"))
+
+        Dialogs(Sub() F.mnuRecordDelete.PerformClick(), Press("Yes"))
+        F.mnuSave.PerformClick()
+        Assert.Equal("", Stored("SELECT * FROM SetFeeds WHERE FeedRef='T1'", "FeedRef"))
+        Dialogs(Sub() F.Close())
+        Assert.Equal("", ErrorsLogged())
+    End Sub
+
+    <Fact>
+    Public Sub StandardSave_WritesTranslationUnderFeedRef()
+        Dim F As frmFeeds = OpenList("Standard")
+        Dim Ref As String = F.gvAppData.Rows(0).Cells("FeedRef").Value
+        F.gvAppData.Rows(0).Cells("TransNew").Value = "Renamed Feed"
+        F.mnuSave.PerformClick()
+        Assert.Equal("Renamed Feed", Translation.Translate("Feed." & Ref, "", True))
+        Dialogs(Sub() F.Close())
+        Assert.Equal("", ErrorsLogged())
+    End Sub
+
+    <Fact>
+    Public Sub CopyFeed_AddsUserFeedsWithNewRefs()
+        Dim F As frmFeeds = OpenList("Standard")
+        Dim Feeds As String = Stored("SELECT * FROM SetFeeds", "FeedRef", "FeedName")
+        Dialogs(Sub() F.mnuOptionsCopy.PerformClick(), PickAll())
+        ' A save of the list after the copy must keep the copies.
+        F.mnuSave.PerformClick()
+        Dim Copies As String = Stored("SELECT * FROM SetFeeds WHERE FeedSource='User'", "FeedRef", "FeedName")
+        Assert.Equal(Feeds.Split(";"c).Select(Function(S) S.Replace("|", " 1|")), Copies.Split(";"c))
+        Dialogs(Sub() F.Close())
+        Assert.Equal("", ErrorsLogged())
+    End Sub
+
+    <Fact>
+    Public Sub ExportFeed_ThenImportFeed_BringsTheFeedsBack()
+        Dim F As frmFeeds = OpenList("User")
+        Dim NcfFile As String = Path.Combine(Repository.LocalRep.DataFolder, "export", "feeds.ncf")
+        Const Query As String = "SELECT * FROM SetFeeds"
+        Dim Feeds As String = Stored(Query, "FeedRef", "FeedName", "FeedClass", "DMPct", "CPPct")
+        Dialogs(Sub() F.mnuOptionsExport.PerformClick(), PickAll(), PickFile(NcfFile))
+        Assert.Equal(Feeds.Split(";"c).Length, File.ReadAllLines(NcfFile).Count(Function(L) L = "Begin Feed"))
+
+        Dialogs(Sub() F.mnuOptionsImport.PerformClick(), PickFile(NcfFile))
+        Assert.Equal(Feeds & ";" & Feeds, Stored(Query, "FeedRef", "FeedName", "FeedClass", "DMPct", "CPPct"))
+        Dialogs(Sub() F.Close())
+        Assert.Equal("", ErrorsLogged())
+    End Sub
+
+    <Fact>
+    Public Sub ImportLabSample_ReadsEachFormat_IntoTheLabList()
+        Dim F As frmFeeds = OpenList("Lab")
+        Dim Folder As String = Path.Combine(Repository.LocalRep.DataFolder, "import")
+        Dim Cvas(41) As String
+        Cvas(0) = "CV1" : Cvas(2) = "LabB" : Cvas(3) = "Jones" : Cvas(5) = "CVAS Corn" : Cvas(7) = "8.5"
+        Dim Files As New Dictionary(Of String, String) From {
+            {"amino.ncls", "AminoCow Lab Analysis File" & vbCrLf & "Version 4.0 [kg]" & vbCrLf & "Reference" & vbTab & "AC1" & vbCrLf &
+                "Feed" & vbTab & "Amino Hay" & vbCrLf & "Lab" & vbTab & "LabA" & vbCrLf & "CP" & vbTab & "18.5" & vbCrLf & "End Feed" & vbCrLf & "End File"},
+            {"cvas.ncls", String.Join(vbTab, Cvas)},
+            {"lab.xml", "<?xml version=""1.0"" encoding=""UTF-8""?>" & vbCrLf & "<Results><Lab_Name Value=""LabC""/><Sample_Data><Sample_No Value=""X1""/>" &
+                "<Desc_1 Value=""XML Haylage""/><CP Value=""16""/><OtherFA Value=""1.25""/></Sample_Data></Results>"}}
+        For Each Sample As KeyValuePair(Of String, String) In Files
+            File.WriteAllText(Path.Combine(Folder, Sample.Key), Sample.Value)
+            Dialogs(Sub() F.mnuOptionsLabSamples.PerformClick(), PickFile(Path.Combine(Folder, Sample.Key)), Press("OK"))
+        Next
+        Assert.Equal("AC1|Amino Hay|LabA|18.5;CV1|CVAS Corn|LabB|8.5;X1|XML Haylage|LabC|16", Stored("SELECT * FROM SetSamples", "FeedRef", "FeedName", "LabName", "CPPct"))
+        Assert.Equal(1.25D, CDec(Stored("SELECT * FROM SetSamples WHERE FeedRef='X1'", "FatOPct")))
+        Assert.Equal(3, F.gvAppData.RowCount)
+        Dialogs(Sub() F.Close())
+        Assert.Equal("", ErrorsLogged())
+    End Sub
+
+    <Fact>
+    Public Sub UseLabSample_CopiesTheTickedSampleIntoTheFeed()
+        OpenList("Lab").Close()
+        Dim Xml As String = Path.Combine(Repository.LocalRep.DataFolder, "import", "lab.xml")
+        File.WriteAllText(Xml, "<?xml version=""1.0"" encoding=""UTF-8""?>" & vbCrLf & "<Results><Sample_Data><Sample_No Value=""X1""/>" &
+                "<Desc_1 Value=""XML Haylage""/><CP Value=""16.5""/></Sample_Data></Results>")
+        Dialogs(Sub() LabSampleImport.ImportOtherLabSample(Xml), Press("OK"))
+        Dim UOM As New UOMInt(Nothing, Nothing, Nothing)
+        Dim Rec As New FeedRec(Repository.ActiveRep.Database.DataView("SELECT * FROM SetFeeds WHERE FeedSource='Standard'")(0), UOM)
+        Dim L As New frmLabSample(Rec, UOM)
+        Dialogs(Sub() L.Show())
+        L.cbLabName.SelectedIndex = 0
+        L.gvSamples.Rows(0).Cells("gvSamples_Checked").Value = True
+        L.butOk.PerformClick()
+        Assert.Equal(16.5D, CDec(Rec("CPPct").DataValue))
+        Assert.Equal("", ErrorsLogged())
+    End Sub
+
+    ''' <summary>A fresh data folder with the feed list of Source open, as the Feeds menu shows it.</summary>
+    Private Function OpenList(ByVal Source As String) As frmFeeds
+        StartFresh()
+        Repository.Improvement = True
+        OpenList = New frmFeeds(Source)
+        Dim F As frmFeeds = OpenList
+        Dialogs(Sub() F.Show())
+    End Function
+
+    ''' <summary>Runs Act; each modal form it opens gets the next answer. Unasked forms are closed and fail the test.</summary>
+    Private Sub Dialogs(ByVal Act As Action, ParamArray Answers() As Action(Of Form))
+        Dim Queue As New Queue(Of Action(Of Form))(Answers)
+        Dim Seen As New List(Of Form)
+        Dim Unasked As String = ""
+        Dim T As New Timer With {.Interval = 100}
+        AddHandler T.Tick, Sub()
+                               For Each D As Form In Application.OpenForms.Cast(Of Form).ToList
+                                   If D.Modal AndAlso D.Visible AndAlso Not Seen.Contains(D) Then
+                                       Seen.Add(D)
+                                       If Queue.Count > 0 Then
+                                           Queue.Dequeue()(D)
+                                       Else
+                                           Unasked &= D.GetType.Name & " "
+                                           D.Close()
+                                       End If
+                                   End If
+                               Next
+                           End Sub
+        T.Start()
+        Act()
+        T.Stop()
+        Assert.Equal("", Unasked)
+        Assert.Empty(Queue)
+    End Sub
+
+    ''' <summary>Answers frmFeedsSelect: every source and feed type, Select All, Ok.</summary>
+    Private Function PickAll() As Action(Of Form)
+        Return Sub(D)
+                   With CType(D, frmFeedsSelect)
+                       For Each Box As ListBox In {.clbFeedSource, .clbFeedType}
+                           For I As Integer = 0 To Box.Items.Count - 1
+                               Box.SetSelected(I, True)
+                           Next
+                       Next
+                       .butSelect.PerformClick()
+                       .butOk.PerformClick()
+                   End With
+               End Sub
+    End Function
+
+    ''' <summary>Answers a file dialog with FileName.</summary>
+    Private Function PickFile(ByVal FileName As String) As Action(Of Form)
+        Return Sub(D)
+                   Dim All As New List(Of Control) From {D}
+                   Dim I As Integer = 0
+                   Do While I < All.Count
+                       All.AddRange(All(I).Controls.Cast(Of Control))
+                       I += 1
+                   Loop
+                   All.OfType(Of ComboBox).First(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
+                   D.AcceptButton.PerformClick()
+               End Sub
+    End Function
+
+    ''' <summary>Answers a message box with the button that reads Text.</summary>
+    Private Function Press(ByVal Text As String) As Action(Of Form)
+        Return Sub(D) D.Controls.OfType(Of Button).First(Function(B) B.Text.Replace("&", "") = Text).PerformClick()
+    End Function
+
+    ''' <summary>The named columns of the rows Query finds, "|" between values and ";" between rows.</summary>
+    Private Function Stored(ByVal Query As String, ParamArray Columns() As String) As String
+        Return String.Join(";", Repository.ActiveRep.Database.DataView(Query).Cast(Of DataRowView).Select(Function(R) String.Join("|", Columns.Select(Function(C) R(C).ToString))))
+    End Function
+
+    ''' <summary>What LogError wrote to the data folder's error log.</summary>
+    Private Function ErrorsLogged() As String
+        Dim Log As String = Path.Combine(Repository.LocalRep.DataFolder, "improve", "errorlog.txt")
+        Return If(File.Exists(Log), File.ReadAllText(Log), "")
+    End Function
+End Class
