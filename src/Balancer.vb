@@ -53,7 +53,6 @@ Friend Module Balancer
         Exit Sub
 
 Err_:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.New Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
@@ -162,7 +161,6 @@ L_Balancer:
 
         Exit Sub
 Err_:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.AutoBalance Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
@@ -188,7 +186,6 @@ Err_:
         Exit Sub
 
 Err_:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.FinishBalance Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 

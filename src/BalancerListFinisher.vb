@@ -203,7 +203,6 @@ Friend Class BalancerListFinisher
 ' Every finisher ends this way. A runtime error is logged and the sub returns normally, so the
 ' constructor goes on to the next finisher.
 ErrorHandler:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerList.FinishAASrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     ''' <summary>
@@ -253,7 +252,6 @@ ErrorHandler:
 
         Exit Sub
 ErrorHandler:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishLysSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     ''' <summary>
@@ -298,7 +296,6 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishMetSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     ''' <summary>
@@ -324,7 +321,6 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishFatSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     ''' <summary>
@@ -365,7 +361,6 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishCaPSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     ''' <summary>
@@ -391,7 +386,6 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishCaSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     ''' <summary>
@@ -417,7 +411,6 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishPSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     Private Sub FinishMgSrc()
@@ -439,7 +432,6 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishMgSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     Private Sub FinishKSrc()
@@ -461,7 +453,6 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishKSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     Private Sub FinishSSrc()
@@ -483,7 +474,6 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishSSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     Private Sub FinishClSrc()
@@ -505,7 +495,6 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishClSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     Private Sub FinishNaSrc()
@@ -527,7 +516,6 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishNaSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     ''' <summary>
@@ -553,7 +541,6 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishTMSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     Private Sub FinishSeSrc()
@@ -575,7 +562,6 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishSeSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     ''' <summary>
@@ -600,7 +586,6 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishVitADSrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     Private Sub FinishVitESrc()
@@ -622,7 +607,6 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.FinishVitESrc Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     ''' <summary>
@@ -654,7 +638,6 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.AddFeed Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
     ''' <summary>
@@ -699,7 +682,6 @@ ErrorHandler:
         End If
         Exit Sub
 ErrorHandler:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.BalancerListFinisher.AddAmount Line " & Erl(), CStr(Err.Number), Err.Description)
     End Sub
 End Class

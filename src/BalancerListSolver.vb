@@ -122,7 +122,6 @@ Friend Class BalancerListSolver
         Exit Sub
 
 ErrorHandler:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("BalancerInterface.BalancerListSolver.Balance Line " & Err.Erl, Err.Number, Err.Description, True)
 
     End Sub
@@ -174,7 +173,6 @@ ErrorHandler:
         Exit Function
 
 ErrorHandler:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("BalancerInterface.BalancerListSolver.AddFeed Line " & Err.Erl, Err.Number, Err.Description, True)
 
     End Function

@@ -179,6 +179,9 @@ ErrorHandler:
 
         Dim dbSchema As New DB_CustomZip_Export
 
+        ' Rations and mixes take their feed lists from the archive's entries, so queued tables are
+        ' written first.
+        SaveTables()
         ' Returns "" if the export fails.
         Return dbSchema(ExportName)
 

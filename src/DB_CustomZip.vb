@@ -79,6 +79,20 @@ ErrorHandler:
         _BkgSaveTables.Clear()
         _ZipTables.Clear()
     End Sub
+
+    ''' <summary>
+    ''' Writes the queued tables now, so the archive file itself holds this session's changes.
+    ''' </summary>
+    Friend Sub SaveTables()
+        On Error GoTo ErrorHandler
+        For Each aTbl As strZipTable In _BkgSaveTables
+            PutTableData(aTbl.iDataTable, aTbl.iTableFile)
+        Next
+        _BkgSaveTables.Clear()
+        Exit Sub
+ErrorHandler:
+        LogError("DB_CustomZip.SaveTables Line " & Err.Erl, Err.Number, Err.Description, True)
+    End Sub
 #End Region
 
 #Region "Background Loader"

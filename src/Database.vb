@@ -28,6 +28,13 @@ ErrorHandler:
         If _DatabaseInt IsNot Nothing Then _DatabaseInt.Dispose()
     End Sub
 
+    ''' <summary>
+    ''' The zip store keeps its changes until it is closed; this writes them to the file now.
+    ''' </summary>
+    Friend Sub SaveTables()
+        If TypeOf _DatabaseInt Is DB_CustomZip Then CType(_DatabaseInt, DB_CustomZip).SaveTables()
+    End Sub
+
     Friend Function DataBind(ByVal strQuery As String) As intDataBind
         On Error GoTo ErrorHandler
         Return _DatabaseInt.DataBind(strQuery)
@@ -331,7 +338,8 @@ ErrorHandler:
 
         'Write each data row
         For Each DataAdapter In TableRows
-            strLineDB = ""
+            ' Nothing marks the first field, so an empty first value still gets its tab after it.
+            strLineDB = Nothing
             For Each dbFieldDef In FieldList
                 strFieldVal = ""
                 If TableRows.Table.Columns.Contains(dbFieldDef.FieldName) Then
@@ -367,7 +375,7 @@ ErrorHandler:
                         strFieldVal = ""
                     End If
                 End If
-                strLineDB = strLineDB & IIf(strLineDB.Length > 0, vbTab, "") & _
+                strLineDB = strLineDB & IIf(strLineDB Is Nothing, "", vbTab) & _
                             strFieldVal.Replace(vbTab, "<TAB>").Replace(vbNewLine, "<NL>")
             Next 'Column
             ' A row is dropped only if every field is empty or whitespace. Numeric and Boolean

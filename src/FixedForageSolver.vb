@@ -68,7 +68,6 @@ Public Class FixedForageSolver
         If BalancerHalt = True Then frmRun.Dispose() : Exit Sub
 
         'find solution
-        System.IO.File.AppendAllText("/tmp/h10/prog.txt", "FF FindSolution " & Now.ToString("HH:mm:ss") & vbLf) 'H10DBG
         FindSolution()
         Application.DoEvents()
         If BalancerHalt = True Then frmRun.Dispose() : Exit Sub
@@ -78,32 +77,27 @@ Public Class FixedForageSolver
             ' This runs only when FindSolution recorded no solution. The lowest-deviation stored
             ' result that breaks no maximum becomes the starting point; otherwise the current
             ' amounts carry on.
-            System.IO.File.AppendAllText("/tmp/h10/prog.txt", "FF LoadBestSolution " & Now.ToString("HH:mm:ss") & vbLf) 'H10DBG
             LoadBestSolution()
         End If
         Application.DoEvents()
         If BalancerHalt = True Then frmRun.Dispose() : Exit Sub
 
         'finalize solution
-        System.IO.File.AppendAllText("/tmp/h10/prog.txt", "FF FinalizeSolution " & Now.ToString("HH:mm:ss") & vbLf) 'H10DBG
         FinalizeSolution()
         Application.DoEvents()
         If BalancerHalt = True Then frmRun.Dispose() : Exit Sub
 
         'constrain solution
-        System.IO.File.AppendAllText("/tmp/h10/prog.txt", "FF ConstrainSolution " & Now.ToString("HH:mm:ss") & vbLf) 'H10DBG
         ConstrainSolution()
         Application.DoEvents()
         If BalancerHalt = True Then frmRun.Dispose() : Exit Sub
 
         'improve solution
-        System.IO.File.AppendAllText("/tmp/h10/prog.txt", "FF ImproveSolution " & Now.ToString("HH:mm:ss") & vbLf) 'H10DBG
         ImproveSolution()
         Application.DoEvents()
         If BalancerHalt = True Then frmRun.Dispose() : Exit Sub
 
         'finalize solution
-        System.IO.File.AppendAllText("/tmp/h10/prog.txt", "FF FinalizeSolution " & Now.ToString("HH:mm:ss") & vbLf) 'H10DBG
         FinalizeSolution()
         Application.DoEvents()
         If BalancerHalt = True Then frmRun.Dispose() : Exit Sub
@@ -111,7 +105,6 @@ Public Class FixedForageSolver
         Exit Sub
 
 EH:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.FixedForageSolver.Balance Line " & CStr(Err.Erl), CStr(Err.Number), Err.Description, True)
     End Sub
     '
@@ -354,7 +347,6 @@ Complete:
         Exit Sub
 
 EH:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.FixedForageSolver.FindSolution Line " & CStr(Err.Erl), CStr(Err.Number), Err.Description, True)
     End Sub
     '
@@ -413,7 +405,6 @@ EH:
         Exit Sub
 
 EH:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.FixedForageSolver.LoadBestSolution Line " & CStr(Err.Erl), CStr(Err.Number), Err.Description, True)
 
 
@@ -441,13 +432,13 @@ EH:
 
 ReRun:
         ' Each pass rechecks every constraint after the removals and VerifySolution. The method
-        ' ends when a pass finds no ConstValue above ConstMax (rounded to Precision, as
-        ' VerifySolution compares), when no feed can be removed, or when the user halts.
+        ' ends when a pass finds no ConstValue above ConstMax, when no feed can be removed, or
+        ' when the user halts.
         Change = False
 
         'check for exceeded constraints
         For Each Constraint As iBalancerConst In BalancerData.AllConstraints
-            If Math.Round(Constraint.ConstValue, Constraint.Precision) > Math.Round(Constraint.ConstMax, Constraint.Precision) Then
+            If Constraint.ConstValue > Constraint.ConstMax Then
                 Change = True : Exit For
             End If
         Next
@@ -458,14 +449,6 @@ ReRun:
             ' constraints sit outside ConstMin to ConstMax, so a removal that stays inside the
             ' bounds adds no deviation.
             Change = RemoveFeeds(eConstraintTarget.MaxAmt, False, eDeviationMethod.UseConstraintBounds, False, eCostMethod.DMCost)
-            Dim dbgR As Boolean = Change 'H10DBG
-            Static dbgN As Integer : dbgN += 1 'H10DBG
-            If dbgN < 4 Then 'H10DBG
-                Dim dbgS As String = "removed=" & dbgR 'H10DBG
-                For Each C As iBalancerConst In BalancerData.AllConstraints : dbgS &= " | " & C.ConstRef & " " & C.ConstMin & "<" & C.ConstValue & "<" & C.ConstMax : Next 'H10DBG
-                For Each F As iBalancerFeed In BalancerData.AllFeeds : Dim R As iBalancerRange = BalancerData.FeedAvailable(F, eBalanceOperation.Remove, False, 100, 100) : dbgS &= vbLf & F.FeedRef & " dm=" & F.DMAmt & " min=" & F.FeedMin & " max=" & F.FeedMax & " R=" & R.MinAmt & "/" & R.TarAmt & "/" & R.MaxAmt : For Each C As iBalancerConst In BalancerData.AllConstraints : dbgS &= " y" & C.ConstRef & "=" & BalancerData.FeedYield(F, C) : Next : Next 'H10DBG
-                System.IO.File.AppendAllText("/tmp/h10/prog.txt", dbgS & vbLf) 'H10DBG
-            End If 'H10DBG
         End If
         Application.DoEvents()
         If BalancerHalt = True Then Exit Sub
@@ -480,7 +463,6 @@ ReRun:
         Exit Sub
 
 EH:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.FixedForageSolver.ConstrainSolution Line " & CStr(Err.Erl), CStr(Err.Number), Err.Description, True)
     End Sub
     '
@@ -545,7 +527,6 @@ EH:
         Exit Sub
 
 EH:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.FixedForageSolver.ImproveSolution Line " & CStr(Err.Erl), CStr(Err.Number), Err.Description, True)
 
     End Sub
@@ -601,7 +582,6 @@ EH:
         Exit Sub
 
 EH:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.FixedForageSolver.FinalizeSolution Line " & CStr(Err.Erl), CStr(Err.Number), Err.Description, True)
     End Sub
     '
@@ -753,7 +733,6 @@ ParseForages:
         Exit Sub
 
 EH:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.FixedForageSolver.SetForages Line " & CStr(Err.Erl), CStr(Err.Number), Err.Description, True)
 
     End Sub
@@ -900,7 +879,6 @@ ParseFeeds:
         Exit Sub
 
 EH:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.FixedForageSolver.SetNonForages Line " & CStr(Err.Erl) _
         , CStr(Err.Number), Err.Description, True)
 
@@ -1579,7 +1557,6 @@ EH:
         Exit Sub
 
 EH:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         LogError("BalancerInterface.FixedForageSolver.SwapFeeds Line " & CStr(Err.Erl) _
         , CStr(Err.Number), Err.Description, True)
     End Sub

@@ -36,7 +36,6 @@ Friend Class LeastSquaredDeviationSolver
         End If
         ' Each step has its own error handler that logs and returns, so an error inside a step
         ' does not stop Balance. The next step still runs on whatever amounts were left.
-        System.IO.File.AppendAllText("/tmp/h10/prog.txt", "LSD FindSolution " & Now.ToString("HH:mm:ss") & vbLf) 'H10DBG
         Call Me.FindSolution()
         Application.DoEvents()
         If BalancerHalt Then
@@ -45,7 +44,6 @@ Friend Class LeastSquaredDeviationSolver
         End If
         ' The stored best result is loaded only when the search left SolutionCount at zero.
         If BalancerData.SolutionCount = 0 Then
-            System.IO.File.AppendAllText("/tmp/h10/prog.txt", "LSD LoadBestSolution " & Now.ToString("HH:mm:ss") & vbLf) 'H10DBG
             Call Me.LoadBestSolution()
         End If
         Application.DoEvents()
@@ -55,28 +53,24 @@ Friend Class LeastSquaredDeviationSolver
         End If
         ' FinalizeSolution runs before ConstrainSolution and again after ImproveSolution, so both
         ' the constrained and improved amounts get trimmed.
-        System.IO.File.AppendAllText("/tmp/h10/prog.txt", "LSD FinalizeSolution " & Now.ToString("HH:mm:ss") & vbLf) 'H10DBG
         Call Me.FinalizeSolution()
         Application.DoEvents()
         If BalancerHalt Then
             frmRun.Dispose()
             Exit Sub
         End If
-        System.IO.File.AppendAllText("/tmp/h10/prog.txt", "LSD ConstrainSolution " & Now.ToString("HH:mm:ss") & vbLf) 'H10DBG
         Call Me.ConstrainSolution()
         Application.DoEvents()
         If BalancerHalt Then
             frmRun.Dispose()
             Exit Sub
         End If
-        System.IO.File.AppendAllText("/tmp/h10/prog.txt", "LSD ImproveSolution " & Now.ToString("HH:mm:ss") & vbLf) 'H10DBG
         Call Me.ImproveSolution()
         Application.DoEvents()
         If BalancerHalt Then
             frmRun.Dispose()
             Exit Sub
         End If
-        System.IO.File.AppendAllText("/tmp/h10/prog.txt", "LSD FinalizeSolution " & Now.ToString("HH:mm:ss") & vbLf) 'H10DBG
         Call Me.FinalizeSolution()
         Application.DoEvents()
         If BalancerHalt Then
@@ -85,7 +79,6 @@ Friend Class LeastSquaredDeviationSolver
         End If
         Exit Sub
 L0:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("BalancerInterface.LeastSquaredDeviationSolver.Balance Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
     Private Sub FindSolution()
@@ -300,7 +293,6 @@ L0:
 
         Exit Sub
 L0:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("BalancerInterface.LeastSquaredDeviationSolver.FindSolution Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
     Private Sub LoadBestSolution()
@@ -339,7 +331,6 @@ L0:
 
         Exit Sub
 L0:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("BalancerInterface.LeastSquaredDeviationSolver.LoadBestSolution Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
     Private Sub ConstrainSolution()
@@ -358,13 +349,6 @@ L0:
             Next
             If InViolation = True Then
                 Call Me.RemoveFeeds(eConstraintTarget.MaxAmt, False, eDeviationMethod.UseConstraintBounds, False, eCostMethod.DMCost)
-            Static dbgN As Integer : dbgN += 1 'H10DBG
-            If dbgN < 3 Then 'H10DBG
-                Dim dbgS As String = "LSD" 'H10DBG
-                For Each C2 As iBalancerConst In BalancerData.AllConstraints : dbgS &= " | " & C2.ConstRef & " " & C2.ConstMin & "<" & C2.ConstValue & "<" & C2.ConstMax : Next 'H10DBG
-                For Each F As iBalancerFeed In BalancerData.AllFeeds : Dim R As iBalancerRange = BalancerData.FeedAvailable(F, eBalanceOperation.Remove, False, 100, 100) : dbgS &= vbLf & F.FeedRef & " dm=" & F.DMAmt & " R=" & R.MinAmt & "/" & R.TarAmt & "/" & R.MaxAmt : Next 'H10DBG
-                System.IO.File.AppendAllText("/tmp/h10/prog.txt", dbgS & vbLf) 'H10DBG
-            End If 'H10DBG
             End If
             Application.DoEvents()
             If BalancerHalt Then Exit Sub
@@ -372,7 +356,6 @@ L0:
         Loop Until InViolation = False
         Exit Sub
 L0:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("BalancerInterface.LeastSquaredDeviationSolver.ConstrainSolution Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
     ''' <summary>
@@ -413,7 +396,6 @@ L0:
         Loop Until BalancerData.SolutionCount >= BalancerSolutionCount Or Iterations > BalancerIterations
         Exit Sub
 L0:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("BalancerInterface.LeastSquaredDeviationSolver.ImproveSolution Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
     Private Sub FinalizeSolution()
@@ -444,7 +426,6 @@ L0:
         End If
         Exit Sub
 L0:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("BalancerInterface.LeastSquaredDeviationSolver.FinalizeSolution Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
     Private Sub AddFeeds(ByVal ConstraintTarget As eConstraintTarget,
@@ -536,7 +517,6 @@ L0:
         Loop Until Finished = True
         Exit Sub
 L0:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("BalancerInterface.LeastSquaredDeviationSolver.AddFeeds Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
     Private Sub RemoveFeeds(ByVal ConstraintTarget As eConstraintTarget,
@@ -625,7 +605,6 @@ L0:
 
         Exit Sub
 L0:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("BalancerInterface.LeastSquaredDeviationSolver.RemoveFeeds Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
     Private Sub SwapFeeds(ByVal Operation As eBalanceOperation,
@@ -848,7 +827,6 @@ L0:
         End If
         Exit Sub
 L0:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("BalancerInterface.LeastSquaredDeviationSolver.SwapFeeds Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
     Private Sub SwapNDF(ByVal Operation As eSolveMethod,
@@ -1055,7 +1033,6 @@ L0:
 
         Exit Sub
 L0:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("BalancerInterface.LeastSquaredDeviationSolver.SwapNDF Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
     ''' <summary>

@@ -18,7 +18,6 @@ Friend Class frmBalnFeeds
 
     Exit Sub
 Err_Handler:
-    System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
     Call LogError("frmBalnFeeds.Load Line " & Err.Erl, Err.Number, Err.Description, True)
   End Sub
 
@@ -46,7 +45,6 @@ ExitGracefullyNoClose:
     e.Cancel = True
     Exit Sub
 Err_Handler:
-    System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
     Call LogError("frmBalnFeeds.FormClosing Line " & Err.Erl, Err.Number, Err.Description, True)
   End Sub
 
@@ -76,7 +74,6 @@ Err_Handler:
 
     Exit Sub
 Err_Handler:
-    System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
     Call LogError("frmBalnFeeds.CellClick Line " & Err.Erl, Err.Number, Err.Description, True)
   End Sub
 
@@ -117,7 +114,6 @@ Err_Handler:
 
     Exit Sub
 Err_Handler:
-    System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
     Call LogError("frmBalnFeeds.mnuSave.Click Line " & Err.Erl, Err.Number, Err.Description, True)
   End Sub
 
@@ -142,7 +138,6 @@ Err_Handler:
 
     Exit Sub
 Err_Handler:
-    System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
     Call LogError("frmBalnFeeds.mnuRefresh.Click Line " & Err.Erl, Err.Number, Err.Description, True)
   End Sub
 
@@ -153,7 +148,6 @@ Err_Handler:
 
     Exit Sub
 Err_Handler:
-    System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
     Call LogError("frmBalnFeeds.mnuHelp.Click Line " & Err.Erl, Err.Number, Err.Description, True)
   End Sub
 
@@ -164,7 +158,6 @@ Err_Handler:
 
     Exit Sub
 Err_Handler:
-    System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
     Call LogError("frmBalnFeeds.mnuExit.Click Line " & Err.Erl, Err.Number, Err.Description, True)
   End Sub
 

@@ -14,7 +14,6 @@ Friend Class frmBalnResults
 
         Exit Sub
 FormError:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Logging.LogError("frmResults.New Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
@@ -42,7 +41,6 @@ FormError:
 
         Exit Sub
 LoadFormERror:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Logging.LogError("frmResults.Load Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
@@ -54,7 +52,6 @@ LoadFormERror:
 
         Exit Sub
 ClosingError:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Logging.LogError("frmResults.Closing Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
@@ -92,7 +89,6 @@ ClosingError:
 
         Exit Sub
 SolError:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Logging.LogError("frmResults.LoadSolution.Click Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
@@ -115,7 +111,6 @@ SolError:
         Exit Sub
 OkError:
         Cursor = Cursors.Default
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Logging.LogError("frmResults.butOk.Click Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 End Class

@@ -26,7 +26,6 @@ Friend Class frmBalnSettings
         Exit Sub
 
 L0:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("frmSettings.Load " & "Line " & Err.Erl, Err.Number, Err.Description, True)
         Exit Sub
     End Sub
@@ -146,7 +145,6 @@ L0:
         Exit Sub
 
 L0:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("frmSettings.LoadGrids " & "Line " & Err.Erl, Err.Number, Err.Description, True)
         Exit Sub
     End Sub
@@ -173,7 +171,6 @@ L0:
 
         Exit Sub
 L0:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("frmSettings.GridView_CellContentClick " & "Line " & Err.Erl, Err.Number, Err.Description, True)
         Exit Sub
     End Sub
@@ -191,7 +188,6 @@ L0:
 
         Exit Sub
 L0:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("frmSettings.GridView_CellValidating " & "Line " & Err.Erl, Err.Number, Err.Description, True)
         Exit Sub
     End Sub
@@ -243,7 +239,6 @@ L0:
 
         Exit Sub
 L0:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("frmSettings.GridView_CellValidated " & "Line " & Err.Erl, Err.Number, Err.Description, True)
         Exit Sub
     End Sub
@@ -363,7 +358,6 @@ L1:
         frmRun = Nothing
         Me.Cursor = Cursors.Default
         BalancerHalt = True
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("frmSettings.butSolve.Click " & "Line " & Err.Erl, Err.Number, Err.Description, True)
         Exit Sub
     End Sub
@@ -379,7 +373,6 @@ L1:
 
         Exit Sub
 L0:
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
         Call LogError("frmSettings.butCancel.Click " & "Line " & Err.Erl, Err.Number, Err.Description, True)
         Exit Sub
     End Sub

@@ -40,8 +40,6 @@ Friend Class frmBalnSolutions
 
 ErrHandler:
 
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
-
         Logging.LogError("frmSolutions.Load Line " & Err.Erl, Err.Number, Err.Description, True)
 
     End Sub
@@ -58,8 +56,6 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
-
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
 
         Logging.LogError("frmSolutions.Closing Line " & Err.Erl, Err.Number, Err.Description, True)
 
@@ -120,8 +116,6 @@ ErrHandler:
 
 ErrHandler:
 
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
-
         Logging.LogError("frmSolutions.LoadSolution.Click Line " & Err.Erl, Err.Number, Err.Description, True)
 
     End Sub
@@ -145,8 +139,6 @@ ErrHandler:
 
 ErrHandler:
 
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
-
         Logging.LogError("frmSolutions.New Line " & Err.Erl, Err.Number, Err.Description, True)
 
     End Sub
@@ -167,8 +159,6 @@ ErrHandler:
 
 ErrHandler:
 
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
-
         Logging.LogError("frmSolutions.butPrev.Click Line " & Err.Erl, Err.Number, Err.Description, True)
 
     End Sub
@@ -183,8 +173,6 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
-
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
 
         Logging.LogError("frmSolutions.butNext.Click Line " & Err.Erl, Err.Number, Err.Description, True)
 
@@ -229,8 +217,6 @@ ErrHandler:
 
         Me.Cursor = Cursors.Default
 
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
-
         Logging.LogError("frmSolutions.butAccept.Click Line " & Err.Erl, Err.Number, Err.Description, True)
 
     End Sub
@@ -245,8 +231,6 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
-
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
 
         Logging.LogError("frmSolutions.butRetry.Click Line " & Err.Erl, Err.Number, Err.Description, True)
 
@@ -263,8 +247,6 @@ ErrHandler:
         Exit Sub
 
 ErrHandler:
-
-        System.IO.File.AppendAllText("/tmp/h10/dbg.txt", Err.GetException().ToString & vbLf) 'H10DBG
 
         Logging.LogError("frmSolutions.butCancel.Click Line " & Err.Erl, Err.Number, Err.Description, True)
 

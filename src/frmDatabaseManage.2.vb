@@ -212,6 +212,9 @@ ErrorHandler:
             If File.Exists(txtBackupFile.Text) Then
                 MsgBox(Translate("Error.FileExists", "This file already exists."), MsgBoxStyle.Exclamation, Translate("Title.Invalid", "Invalid"))
             Else
+                ' The active store keeps this session's changes until it closes, and both kinds of
+                ' backup read the file, so the changes are written first.
+                Repository.ActiveRep.Database.SaveTables()
                 If rbBackupAll.Checked Then
                     ' A full backup copies the active database file as it stands.
                     File.Copy(Repository.ActiveRep.DatabaseFile, txtBackupFile.Text)

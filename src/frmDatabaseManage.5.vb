@@ -243,7 +243,11 @@ ErrorHandler:
             ' The full restore overwrites the active database file with a byte-for-byte copy of
             ' the backup. The backup file must therefore already be a database in the active
             ' format.
+            ' Queued changes are written first, so closing cannot write them over the restored file,
+            ' and the program then opens it again, as after a conversion.
+            Repository.ActiveRep.Database.SaveTables()
             File.Copy(txtRestoreFile.Text, Repository.ActiveRep.DatabaseFile, True)
+            Initialize()
             bReturn = True
         Else
             bReturn = RestoreTables()

@@ -99,6 +99,9 @@ ErrorHandler:
         ' From here on the form edits the copy. The original ration is no longer held by this
         ' form.
         _RatInt = New RatInt(RatID, "-1", _RationType)
+        ' The grids are bound to the copy before anything repaints them, since the disposed
+        ' ration's records can no longer be read.
+        LoadFeedData(True)
         ' The copy is dated today, recalculated and saved at once, so its stored values match what
         ' the form shows.
         _RatInt._RatRec("RationDate").DataValue = Today

@@ -252,6 +252,8 @@ Err_Handler:
         If _TabInt.ReqGrid(-1).Name.ToString.Substring(3) = "Mycotoxins" Then
             CType(_TabInt.ReqGrid(-1).Rows(0).DataBoundItem, iReqRec).Label = Translation.Translate("Title.Limit", "Limit", False)
         End If
+        ' The cost header follows the feed list, which adding or deleting feeds changes.
+        LoadTabHeader()
 
         Exit Sub
 Err_Handler:

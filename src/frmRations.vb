@@ -358,7 +358,7 @@ L0:
         On Error GoTo L0
 
         ' SelCatID 0 means no single catalog, so the query falls back to the catalog-list filter.
-        If Me.ddCatalog.CanSelect = True Then
+        If Me.ddCatalog.Enabled = True Then
             If Me.ddCatalog.SelectedIndex < 0 Then
                 Me.SelCatID = 0
             Else

@@ -1,0 +1,121 @@
+Imports System.Windows.Forms
+' The ration balancer: frmBalnSettings hands its grids to BalancerData, the solvers change the
+' feed amounts, frmBalnSolutions writes the accepted amounts into the ration.
+Public Class BalancerTests
+    <Fact>
+    Public Sub AutoBalance_AcceptedSolution_MeetsTheConstraintsGiven()
+        Dim R As RatInt = NewRation("S-CSIL", "S-LHAY", "S-CORNFG", "S-SBM48", "S-WMIDDS", "S-DDGS")
+        Solve(Settings(R))
+        Dim S As New FixedForageSolver(True)
+        Assert.True(Balancer.BalancerData.SolutionCount > 0)
+        Dim Best As iBalancerResult = Balancer.BalancerData.SortResults(eSortMethod.byAsFedCost, eSortOrder.LowestToHighest, Balancer.BalancerData.BalancedResults)(0)
+        Dim fSol As New frmBalnSolutions(New List(Of iBalancerResult) From {Best})
+        fSol.Show()
+        fSol.butAccept.PerformClick()
+
+        For Each F As iFeedResult In Best.FeedResults
+            Assert.Equal(Math.Round(F.DMAmt, 4), Math.Round(CDec(F.FeedRecord("DMAmt").DataValue), 4))
+        Next
+        For Each C As iBalancerConst In Balancer.BalancerData.AllConstraints
+            Dim Total As Decimal = Math.Round(CDec(R._TotRec(C.ConstRef).DataValue), C.Precision)
+            Assert.InRange(Total, Math.Round(C.ConstMin, C.Precision), Math.Round(C.ConstMax, C.Precision))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub VitaminMineralBalancer_AddsTheBalancerFeedOfAShortNutrient()
+        Dim R As RatInt = NewRation("S-CSIL", "S-SBM48")
+        R._FeedInt.Feeds(0)("DMAmt").DataValue = 15 : R.Calculate(R._FeedInt.Feeds(0), R._FeedInt.Feeds(0)("DMAmt"))
+        R._FeedInt.Feeds(1)("DMAmt").DataValue = 3 : R.Calculate(R._FeedInt.Feeds(1), R._FeedInt.Feeds(1)("DMAmt"))
+        Dim CaReq As Decimal = R._TotRec.ReqDataValues.CaReq
+        Assert.True(R._TotRec.TotDataValues.CaTot < CaReq * 0.8D)
+
+        ' Setup > Balancer Feeds: limestone is picked as the calcium source and saved.
+        Dim fFeeds As New frmBalnFeeds
+        fFeeds.Show()
+        For Each Row As DataGridViewRow In fFeeds.gvAppData.Rows
+            If CStr(Row.Cells("NutrientRef").Value) = "CaSrc" Then Row.Cells("FeedRef").Value = "S-LIME"
+        Next
+        fFeeds.mnuSave.PerformClick()
+        fFeeds.Close()
+
+        Balancer.BalanceRation(R, True)
+
+        Assert.NotNull(R._FeedInt.Feed("S-LIME"))
+        Assert.True(R._FeedInt.Feed("S-LIME")("DMAmt").DataValue > 0)
+        Assert.InRange(CDec(R._TotRec.TotDataValues.CaTot), CaReq * 0.99D, CaReq * 1.01D)
+    End Sub
+
+    <Fact>
+    Public Sub Solvers_ConstraintThatCannotBeMet_EndWithNoBalancedSolution()
+        Dim R As RatInt = NewRation("S-CSIL", "S-LHAY", "S-CORNFG", "S-SBM48")
+        Dim fS As frmBalnSettings = Settings(R)
+        fS.txtIterations.Text = "1"
+        ' Crude protein of at least 8 kg while its maximum stays near 4.3.
+        fS.gvConstraints.Rows(4).Cells("ConstMin").Value = 8
+        Solve(fS)
+
+        Dim S1 As New FixedForageSolver(True)
+        Dim S2 As New LeastSquaredDeviationSolver(True)
+
+        Assert.False(Balancer.BalancerHalt)
+        Assert.Equal(0, Balancer.BalancerData.SolutionCount)
+        Assert.NotEmpty(Balancer.BalancerData.AllResults)
+        Assert.All(Balancer.BalancerData.AllResults, Sub(Res) Assert.False(Res.ConstResults.Find(Function(C) C.ConstRef = "CPTot").Balanced))
+    End Sub
+
+    <Fact>
+    Public Sub RunningForm_CancelWhilePaused_StopsTheSolver()
+        Solve(Settings(NewRation("S-CSIL", "S-LHAY", "S-CORNFG", "S-SBM48", "S-WMIDDS", "S-DDGS")))
+        Balancer.frmRun = New frmRunning("Balancing", True)
+        Balancer.frmRun.Show()
+        ' Pause, then Cancel while paused, both clicked while the solver runs.
+        Using Pause As New Timer With {.Interval = 300}, Cancel As New Timer With {.Interval = 1000}
+            AddHandler Pause.Tick, Sub()
+                                       Pause.Stop()
+                                       Balancer.frmRun.butPause.PerformClick()
+                                   End Sub
+            AddHandler Cancel.Tick, Sub()
+                                        Cancel.Stop()
+                                        Balancer.frmRun.butCancel.PerformClick()
+                                    End Sub
+            Pause.Start() : Cancel.Start()
+            Dim S As New FixedForageSolver(True)
+        End Using
+
+        Assert.True(Balancer.BalancerHalt)
+        Assert.True(Balancer.frmRun.IsDisposed)
+    End Sub
+
+    ''' <summary>A new lactating Holstein ration with the given library feeds, as the editor adds them.</summary>
+    Private Function NewRation(ByVal ParamArray FeedRefs() As String) As RatInt
+        StartFresh()
+        Balancer.BalancerHalt = False : Balancer.BalancerIterations = 5
+        Dim R As New RatInt()
+        For Each kv In {"BreedType=Lactating", "BreedName=Holstein", "LactationNo=2", "BodyWeight=635", "MilkProduction=39", "MilkFatPct=3.9", "MilkProteinPct=3.1", "DaysInMilk=60", "DaysToCalf=60", "BodyCondScore=2.75", "AgeInMonths=36", "AgeAtFresh=24"}
+            R._RatRec(kv.Split("="c)(0)).DataValue = kv.Split("="c)(1)
+        Next
+        R.UpdateBreed()
+        For Each Ref As String In FeedRefs
+            Dim F As New FeedRec(R._FeedInt.Bind().DataView().AddNew(), R._UOMInt, R._RationID)
+            If R._FeedInt.CopyRecord(Repository.ActiveRep.Database.DataView("SELECT * FROM SetFeeds WHERE FeedRef='" & Ref & "'")(0), F, False, True) Then R._FeedInt.Feeds.Add(F)
+            F("FeedOrder").DataValue = R._FeedInt.MaxFeedOrder("") + 1
+        Next
+        R._FeedInt.Update()
+        R.Calculate(Nothing, Nothing)
+        Return R
+    End Function
+
+    ''' <summary>The settings dialog on the ration, loaded with its default feeds and constraints.</summary>
+    Private Function Settings(ByVal R As RatInt) As frmBalnSettings
+        Balancer.BalancerRation = R
+        Settings = New frmBalnSettings
+        Settings.Show()
+    End Function
+
+    Private Sub Solve(ByVal fS As frmBalnSettings)
+        fS.butSolve.PerformClick()
+        Assert.False(Balancer.BalancerHalt)
+        Assert.NotNull(Balancer.BalancerData)
+    End Sub
+End Class
