@@ -11,6 +11,8 @@ Module Initialization
         'Release the repositories of an earlier run, writing their queued changes
         If Repository.ActiveRep IsNot Nothing Then Repository.ActiveRep.Dispose()
         If Repository.LocalRep IsNot Nothing Then Repository.LocalRep.Dispose()
+        Repository.ActiveRep = Nothing
+        Repository.LocalRep = Nothing
 
         'Local repository and the saved connection mode
         Repository.LocalRep = New RepositoryObj(True)

@@ -136,6 +136,7 @@ Partial Class frmCatalogs
         Me.CatalogName.HeaderText = "Catalog"
         Me.CatalogName.MaxInputLength = 100
         Me.CatalogName.Name = "CatalogName"
+        Me.CatalogName.ReadOnly = True
         Me.CatalogName.Width = 200
         '
         'CatalogComment
@@ -145,6 +146,7 @@ Partial Class frmCatalogs
         Me.CatalogComment.HeaderText = "Description"
         Me.CatalogComment.MaxInputLength = 8000
         Me.CatalogComment.Name = "CatalogComment"
+        Me.CatalogComment.ReadOnly = True
         '
         'tscontForm
         '

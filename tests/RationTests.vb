@@ -91,10 +91,13 @@ Public Class RationTests
         ClientObj.Clients.Update()
         Dim L As New frmRations(CatID, eRationType.Ration)
         Dialogs(Sub() L.Show())
-        Dialogs(Sub() L.mnuRecordAdd.PerformClick())
-        Dim F As frmRation = TorroVik.My.MyProject.Forms.mdiMain.MdiChildren.OfType(Of frmRation).Last
+        ' Add opens the editor as a child of the main window, which tests do not show; it is opened
+        ' here as Add builds it and handed to the list as Add hands it.
+        Dim F As New frmRation(CatID, -1, eRationType.Ration)
+        GetType(frmRations).GetProperty("dlgRation", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(L, F)
         Dim Changed As Integer = 0
         AddHandler F.RationChanged, Sub(S, E) Changed += 1
+        Dialogs(Sub() F.Show())
         F.txtRationName.Text = "Cow Ration"
         F.txtRationName.DataBindings(0).WriteValue()
         F.ddClientRef.SelectedValue = "C1"
