@@ -84,7 +84,8 @@ Friend Class RepositoryObj
                 dvAppSetup.Dispose()
                 dvAppSetup = Nothing
 
-                'Get database connection string
+                'Get database type and connection string
+                GetDatabaseType()
                 GetDatabaseConn()
 
                 'Re-create link to database object
