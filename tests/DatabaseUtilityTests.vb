@@ -236,32 +236,4 @@ Public Class DatabaseUtilityTests
         Assert.Empty(Queue)
     End Sub
 
-    ''' <summary>Answers a file dialog with FileName.</summary>
-    Private Function PickFile(ByVal FileName As String) As Action(Of Form)
-        Return Sub(D)
-                   Dim All As New List(Of Control) From {D}
-                   For I As Integer = 0 To Int32.MaxValue
-                       If I >= All.Count Then Exit For
-                       All.AddRange(All(I).Controls.Cast(Of Control))
-                   Next
-                   All.OfType(Of ComboBox).First(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
-                   D.AcceptButton.PerformClick()
-               End Sub
-    End Function
-
-    ''' <summary>Answers a message box with the button that reads Text.</summary>
-    Private Function Press(ByVal Text As String) As Action(Of Form)
-        Return Sub(D) D.Controls.OfType(Of Button).First(Function(B) B.Text.Replace("&", "") = Text).PerformClick()
-    End Function
-
-    ''' <summary>The named columns of the rows Query finds, "|" between values and ";" between rows.</summary>
-    Private Function Stored(ByVal Query As String, ParamArray Columns() As String) As String
-        Return String.Join(";", Repository.ActiveRep.Database.DataView(Query).Cast(Of DataRowView).Select(Function(R) String.Join("|", Columns.Select(Function(C) R(C).ToString))))
-    End Function
-
-    ''' <summary>What LogError wrote to the data folder's error log.</summary>
-    Private Function ErrorsLogged() As String
-        Dim Log As String = Path.Combine(Repository.LocalRep.DataFolder, "improve", "errorlog.txt")
-        Return If(File.Exists(Log), File.ReadAllText(Log), "")
-    End Function
 End Class

@@ -133,32 +133,6 @@ Public Class FeedTests
         Dialogs(Sub() F.Show())
     End Function
 
-    ''' <summary>Runs Act; each modal form it opens gets the next answer. Unasked forms are closed and fail the test.</summary>
-    Private Sub Dialogs(ByVal Act As Action, ParamArray Answers() As Action(Of Form))
-        Dim Queue As New Queue(Of Action(Of Form))(Answers)
-        Dim Seen As New List(Of Form)
-        Dim Unasked As String = ""
-        Dim T As New Timer With {.Interval = 100}
-        AddHandler T.Tick, Sub()
-                               For Each D As Form In Application.OpenForms.Cast(Of Form).ToList
-                                   If D.Modal AndAlso D.Visible AndAlso Not Seen.Contains(D) Then
-                                       Seen.Add(D)
-                                       If Queue.Count > 0 Then
-                                           Queue.Dequeue()(D)
-                                       Else
-                                           Unasked &= D.GetType.Name & " "
-                                           D.Close()
-                                       End If
-                                   End If
-                               Next
-                           End Sub
-        T.Start()
-        Act()
-        T.Stop()
-        Assert.Equal("", Unasked)
-        Assert.Empty(Queue)
-    End Sub
-
     ''' <summary>Answers frmFeedsSelect: every source and feed type, Select All, Ok.</summary>
     Private Function PickAll() As Action(Of Form)
         Return Sub(D)
@@ -174,33 +148,4 @@ Public Class FeedTests
                End Sub
     End Function
 
-    ''' <summary>Answers a file dialog with FileName.</summary>
-    Private Function PickFile(ByVal FileName As String) As Action(Of Form)
-        Return Sub(D)
-                   Dim All As New List(Of Control) From {D}
-                   Dim I As Integer = 0
-                   Do While I < All.Count
-                       All.AddRange(All(I).Controls.Cast(Of Control))
-                       I += 1
-                   Loop
-                   All.OfType(Of ComboBox).First(Function(C) C.DropDownStyle = ComboBoxStyle.DropDown).Text = FileName
-                   D.AcceptButton.PerformClick()
-               End Sub
-    End Function
-
-    ''' <summary>Answers a message box with the button that reads Text.</summary>
-    Private Function Press(ByVal Text As String) As Action(Of Form)
-        Return Sub(D) D.Controls.OfType(Of Button).First(Function(B) B.Text.Replace("&", "") = Text).PerformClick()
-    End Function
-
-    ''' <summary>The named columns of the rows Query finds, "|" between values and ";" between rows.</summary>
-    Private Function Stored(ByVal Query As String, ParamArray Columns() As String) As String
-        Return String.Join(";", Repository.ActiveRep.Database.DataView(Query).Cast(Of DataRowView).Select(Function(R) String.Join("|", Columns.Select(Function(C) R(C).ToString))))
-    End Function
-
-    ''' <summary>What LogError wrote to the data folder's error log.</summary>
-    Private Function ErrorsLogged() As String
-        Dim Log As String = Path.Combine(Repository.LocalRep.DataFolder, "improve", "errorlog.txt")
-        Return If(File.Exists(Log), File.ReadAllText(Log), "")
-    End Function
 End Class
