@@ -626,13 +626,15 @@ ErrorHandler:
                     Exit Sub
                 End If
             Next Rec
-            Dim NewRec As New FeedRec(BalancerRation._FeedInt.Bind.DataView.AddNew, BalancerRation._UOMInt, BalancerRation._RatRec("RationID").DataValue)
+            Dim NewRow As DataRowView = BalancerRation._FeedInt.Bind.DataView.AddNew
+            Dim NewRec As New FeedRec(NewRow, BalancerRation._UOMInt, BalancerRation._RatRec("RationID").DataValue)
             ' The record joins Feeds only if the copy from the SetFeeds row succeeds.
             If BalancerRation._FeedInt.CopyRecord(FeedDV(0), NewRec) Then BalancerRation._FeedInt.Feeds.Add(NewRec)
             ' Places the new feed after every feed already in the ration.
             NewRec("FeedOrder").DataValue = BalancerRation._FeedInt.MaxFeedOrder("") + 1
             NewRec("MixID").DataValue = -1
             NewRec("MixRef").DataValue = ""
+            NewRow.EndEdit()
 
             BalancerRation._FeedInt.Update()
         End If

@@ -195,7 +195,8 @@ Friend Class iBalancerData
         ' Single quotes are doubled so the FeedRef is read as one SQL string literal.
         Dim TempView As DataView = Repository.ActiveRep.Database.DataView("SELECT * FROM SetFeeds WHERE FeedRef='" & FeedRef.Replace("'", "''") & "'")
         If TempView.Count > 0 Then
-            Dim FR As New FeedRec(Balancer.BalancerRation._FeedInt.Bind().DataView().AddNew(), Balancer.BalancerRation._UOMInt, CInt(Balancer.BalancerRation._RatRec("RationID").DataValue), -1, "-1")
+            Dim FRRow As DataRowView = Balancer.BalancerRation._FeedInt.Bind().DataView().AddNew()
+            Dim FR As New FeedRec(FRRow, Balancer.BalancerRation._UOMInt, CInt(Balancer.BalancerRation._RatRec("RationID").DataValue), -1, "-1")
             ' The record joins the ration's feed list only if the copy succeeds. The order, mix
             ' fields and Update still run either way.
             If Balancer.BalancerRation._FeedInt.CopyRecord(TempView(0), FR, False, True) Then Balancer.BalancerRation._FeedInt.Feeds.Add(FR)
@@ -203,6 +204,7 @@ Friend Class iBalancerData
             FR("FeedOrder").DataValue = Balancer.BalancerRation._FeedInt.MaxFeedOrder("") + 1
             FR("MixID").DataValue = -1
             FR("MixRef").DataValue = ""
+            FRRow.EndEdit()
             Balancer.BalancerRation._FeedInt.Update()
 
             Dim BalancerFeed As New iBalancerFeed(FR)

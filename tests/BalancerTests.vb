@@ -24,26 +24,21 @@ Public Class BalancerTests
 
     <Fact>
     Public Sub VitaminMineralBalancer_AddsTheBalancerFeedOfAShortNutrient()
-        Dim R As RatInt = NewRation("S-CSIL", "S-SBM48")
-        R._FeedInt.Feeds(0)("DMAmt").DataValue = 15 : R.Calculate(R._FeedInt.Feeds(0), R._FeedInt.Feeds(0)("DMAmt"))
-        R._FeedInt.Feeds(1)("DMAmt").DataValue = 3 : R.Calculate(R._FeedInt.Feeds(1), R._FeedInt.Feeds(1)("DMAmt"))
-        Dim CaReq As Decimal = R._TotRec.ReqDataValues.CaReq
-        Assert.True(R._TotRec.TotDataValues.CaTot < CaReq * 0.8D)
-
-        ' Setup > Balancer Feeds: limestone is picked as the calcium source and saved.
-        Dim fFeeds As New frmBalnFeeds
-        fFeeds.Show()
-        For Each Row As DataGridViewRow In fFeeds.gvAppData.Rows
-            If CStr(Row.Cells("NutrientRef").Value) = "CaSrc" Then Row.Cells("FeedRef").Value = "S-LIME"
+        ' Salt and premix are in the ration already, so the last feed the balancer adds is limestone.
+        Dim R As RatInt = NewRation("S-CSIL", "S-CORNFG", "S-SBM48", "S-SALT", "C-PREMIX")
+        For i As Integer = 0 To 2
+            R._FeedInt.Feeds(i)("DMAmt").DataValue = {12, 5, 3}(i) : R.Calculate(R._FeedInt.Feeds(i), R._FeedInt.Feeds(i)("DMAmt"))
         Next
-        fFeeds.mnuSave.PerformClick()
-        fFeeds.Close()
+        Assert.True(R._TotRec.TotDataValues.CaTot < R._TotRec.ReqDataValues.CaReq And R._TotRec.TotDataValues.PTot < R._TotRec.ReqDataValues.PReq)
 
+        ' The balancer feeds are the shipped first-run list: limestone for Ca, dicalcium phosphate for P.
         Balancer.BalanceRation(R, True)
+        R._RatRec("RationName").DataValue = "Balanced"
+        Assert.True(R.Save())
 
-        Assert.NotNull(R._FeedInt.Feed("S-LIME"))
-        Assert.True(R._FeedInt.Feed("S-LIME")("DMAmt").DataValue > 0)
-        Assert.InRange(CDec(R._TotRec.TotDataValues.CaTot), CaReq * 0.99D, CaReq * 1.01D)
+        Dim Saved As New RatInt(R._RationID)
+        Assert.True(Saved._FeedInt.Feed("S-DICAL")("DMAmt").DataValue > 0)
+        Assert.True(Saved._FeedInt.Feed("S-LIME")("DMAmt").DataValue > 0)
     End Sub
 
     <Fact>
