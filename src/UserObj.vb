@@ -14,7 +14,8 @@ Friend Class UserObj
 
     ''' <summary>
     ''' Checks the name and password against AppUsers. A match takes that user's role; no match
-    ''' leaves the user without a role. The permissions are then applied again.
+    ''' leaves the user without a role. The permissions and the catalog, client and mill lists
+    ''' are then applied again.
     ''' </summary>
     Friend Function ResetUser(ByVal UserName As String, ByVal Password As String) As Boolean
         On Error GoTo ErrorHandler
@@ -35,6 +36,10 @@ Friend Class UserObj
         Next
         iResults.Dispose()
         Me.ResetLogin(Me, Nothing)
+        'The catalog, client and mill lists follow the user who logs in
+        CatalogObj.Catalogs.Update("", eLoginLevel.User)
+        ClientObj.Clients.Update("", eLoginLevel.User)
+        MillObj.Mills.Update("", eLoginLevel.User)
         Return iFound
 ErrorHandler:
         LogError("UserObj.ResetUser Line " & Err.Erl, Err.Number, Err.Description, True)

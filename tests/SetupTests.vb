@@ -100,6 +100,10 @@ Public Class SetupTests
     <Fact>
     Public Sub Login_RightPasswordAccepted_WrongOneRefused()
         AddUser("ann", "secret", CInt(Repository.ActiveRep.Database.DataValue("SELECT RoleID FROM AppRoles WHERE RoleName='Admin'", -1)))
+        AddUser("dora", "pw", -1)
+        Repository.ActiveRep.Database.Execute("INSERT INTO RatCatalogs (CatalogName) VALUES ('Spring Herd')")
+        Dim Catalog As String = Repository.ActiveRep.Database.DataValue("SELECT CatalogID FROM RatCatalogs", "").ToString
+        Repository.ActiveRep.Database.Execute("INSERT INTO RatCatalogsUsers (CatalogID,UserName,IsEnabled,IsDefault) VALUES ('" & Catalog & "','dora',1,0)")
         Dialogs(Sub() Call New frmLogin().ShowDialog(),
                 Sub(D)
                     With CType(D, frmLogin)
@@ -112,6 +116,10 @@ Public Class SetupTests
         Assert.Equal(eLoginLevel.Admin, Authorization.User.LoginLevel)
         Assert.False(Authorization.User.ResetUser("ann", "guess"))
         Assert.Equal(eLoginLevel.User, Authorization.User.LoginLevel)
+        ' The catalog list is the one of the user who logs in.
+        Assert.Equal("", CatalogObj.Catalogs.List)
+        Assert.True(Authorization.User.ResetUser("dora", "pw"))
+        Assert.Equal(Catalog, CatalogObj.Catalogs.List)
         ' The evaluation licence still holds whoever logs in.
         Assert.False(Authorization.IsEnabled("AppUsers"))
     End Sub
