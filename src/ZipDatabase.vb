@@ -157,7 +157,7 @@ GenericError:
                 End If
                 ' Tabs and CR/LF pairs are replaced so that each row stays on one line with one
                 ' field per tab. The line count check below depends on this.
-                sLine = sLine & IIf(sLine.Length > 0, vbTab, "") & FieldValue.Replace(vbTab, "<TAB>").Replace(vbNewLine, "<NL>")
+                sLine = sLine & IIf(fd Is FieldList(1), "", vbTab) & FieldValue.Replace(vbTab, "<TAB>").Replace(vbNewLine, "<NL>")
             Next
             ' A row whose fields are all blank is not written. The count check will then report a
             ' mismatch for that table.

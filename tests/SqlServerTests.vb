@@ -42,10 +42,13 @@ Public Class SqlServerTests
     Public Sub ExportToNcdb_ThenReinitialize_StartsOnZipStoreWithTheRation()
         StartSql()
         SaveRation()
+        ' LogUser, the first RatRations field, empty as a restore leaves it.
+        Repository.ActiveRep.Database.Execute("UPDATE RatRations SET LogUser=''")
         Dialogs(Sub() Assert.True(ZipDatabase.ZipToDatabase() AndAlso ZipDatabase.ZipToConfig()), "OK", "Yes")
         Initialization.Initialize()
         Assert.Equal(eDatabaseType.CustomZip, Repository.ActiveRep.DatabaseType)
-        Dim iRat As New RatInt(Repository.ActiveRep.Database.DataValue("SELECT RationID FROM RatRations WHERE RationName='SQL Ration'", -1))
+        Dim iRat As RatInt = Nothing
+        Dialogs(Sub() iRat = New RatInt(Repository.ActiveRep.Database.DataValue("SELECT RationID FROM RatRations WHERE RationName='SQL Ration'", -1)))
         Assert.Equal(12.5D, iRat._FeedInt.FeedDataValues.Single.DMAmt)
         iRat.Dispose()
     End Sub
