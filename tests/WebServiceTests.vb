@@ -95,6 +95,7 @@ Public Class WebServiceTests
             If iOpened.Length = 2 Then Exit For
             Threading.Thread.Sleep(100)
         Next
-        Assert.Equal({Path.Combine(iHelp, "SetBreeds.htm"), Path.Combine(iHelp, "contents.htm")}, iOpened)
+        ' The two openers run side by side, so either may write first.
+        Assert.Equal({Path.Combine(iHelp, "SetBreeds.htm"), Path.Combine(iHelp, "contents.htm")}.OrderBy(Function(f) f), iOpened.OrderBy(Function(f) f))
     End Sub
 End Class
