@@ -369,6 +369,8 @@ Err_IsEnabled:
         On Error GoTo Err_ResetConnection
         ' Every step below runs with the new connection mode already set.
         Repository.Connection = ConnectTo
+        ' The earlier repository is released first, so the zip store writes its queued changes.
+        If ActiveRep IsNot Nothing Then ActiveRep.Dispose()
         ActiveRep = New RepositoryObj(False)
         ' User.LoginUser and User.LoginPassword are read as arguments before ResetLogin runs on
         ' the next line. Swapping the two calls would pass ResetUser whatever ResetLogin leaves

@@ -18,6 +18,8 @@ Module Initialization
         Repository.LocalRep = New RepositoryObj(True)
         Dim iConnection As String = Repository.LocalRep.Database.DataValue("SELECT Connection FROM AppSetup", "0").ToString
         If IsNumeric(iConnection) Then Repository.Connection = CInt(iConnection) Else Repository.Connection = eConnectMode.Local
+        'A network start sets whether the network repository is available; a local start tries it
+        If Repository.Connection = eConnectMode.Local Then Repository.IsNetRepAvail = NetRepAnswers()
 
         'Active repository, then permissions, user and licence
         Repository.ActiveRep = New RepositoryObj(False)
@@ -45,6 +47,22 @@ Module Initialization
 ErrorHandler:
         LogError("Initialization.Initialize Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
+
+    ''' <summary>
+    ''' True when the SQL Server database saved in Setup → Network takes a login, so Setup →
+    ''' Connection can offer it. Nothing is logged; an unreachable host gives False within seconds.
+    ''' </summary>
+    Private Function NetRepAnswers() As Boolean
+        On Error GoTo NotAvailable
+        Dim iSetup As DataRowView = Repository.LocalRep.Database.DataView("SELECT * FROM AppSetup")(0)
+        If iSetup("NetDbHost").ToString.Trim.Length = 0 Or iSetup("NetDbName").ToString.Trim.Length = 0 Then Return False
+        Dim iConn As New SqlClient.SqlConnection("Data Source=" & iSetup("NetDbHost").ToString & ";Database=" & iSetup("NetDbName").ToString & ";UID=" & iSetup("NetDbUID").ToString & ";PWD=" & iSetup("NetDbPWD").ToString & ";Integrated Security=False;User Instance=False;Connect Timeout=5")
+        iConn.Open()
+        iConn.Dispose()
+        Return True
+NotAvailable:
+        Return False
+    End Function
 
     ''' <summary>
     ''' Disposes the active, then the local repository, so the zip store writes its queued changes,

@@ -88,7 +88,8 @@ Friend Class RepositoryObj
                 GetDatabaseType()
                 GetDatabaseConn()
 
-                'Re-create link to database object
+                'Re-create link to database object, releasing the first one so its table loads stop
+                Database.Dispose()
                 Database = New Database(DatabaseType, DatabaseConn, DatabaseFile, Repository.PreLoadTables, BkgSaverType.OnDispose)
 
                 'Determine network connection success

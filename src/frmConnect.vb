@@ -37,7 +37,9 @@ LocalError:
 
         Authorization.ResetConnection(ddAppConnect.SelectedIndex)
 
-        Me.Dispose()
+        ' Closed, not disposed: disposing a modal form inside its own click leaves the main window
+        ' disabled under Mono.
+        Me.Close()
 
         Exit Sub
 

@@ -19,12 +19,21 @@ Public Class SqlServerTests
     Public Sub NetworkConnection_FromAppSetupNetDbSettings_OpensSqlServerRepository()
         Dim iName As String = NewDatabase()
         StartFresh()
-        Repository.LocalRep.Database.Execute("UPDATE AppSetup SET Connection=1, Disclaimer=1, NetDbHost='" & Host & "', NetDbName='" & iName & "', NetDbUid='sa', NetDbPwd='sa'")
+        Repository.LocalRep.Database.Execute("UPDATE AppSetup SET Connection=0, Disclaimer=1, NetDbHost='" & Host & "', NetDbName='" & iName & "', NetDbUid='sa', NetDbPwd='sa'")
         StopProgram()
         Dialogs(Sub() Initialization.Initialize())
+        Assert.Equal(eDatabaseType.CustomZip, Repository.ActiveRep.DatabaseType)
+        ' A local start offers the network repository in Setup → Connection; choosing it, saved as
+        ' the default, opens it.
+        Authorization.Permissions.Update("Network", -1, eLoginLevel.User)
+        Dim iConnect As New frmConnect
+        iConnect.Show()
+        Assert.Equal(2, iConnect.ddAppConnect.Items.Count)
+        iConnect.ddAppConnect.SelectedIndex = eConnectMode.Network
+        Dialogs(Sub() iConnect.butOk.PerformClick(), "Yes")
         Assert.Equal(eDatabaseType.CustomZip, Repository.LocalRep.DatabaseType)
         Assert.Equal(eDatabaseType.SQLServer, Repository.ActiveRep.DatabaseType)
-        Assert.True(Repository.IsNetRepAvail)
+        Assert.Equal("1", Repository.LocalRep.Database.DataValue("SELECT Connection FROM AppSetup").ToString)
     End Sub
 
     <Fact>
