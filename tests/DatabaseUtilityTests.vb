@@ -200,40 +200,4 @@ Public Class DatabaseUtilityTests
                End Sub
     End Function
 
-    ''' <summary>Runs Act; each modal form it opens gets the next answer. Unasked forms are closed and fail the test.</summary>
-    Private Sub Dialogs(ByVal Act As Action, ParamArray Answers() As Action(Of Form))
-        Dim Queue As New Queue(Of Action(Of Form))(Answers)
-        Dim Seen As New List(Of Form)
-        Dim Unasked As String = ""
-        Dim Newest As Form = Nothing, Since As Date
-        ' Only the newest form is answered: a form whose Load opens a file dialog waits for it.
-        Dim OnTick As EventHandler = Sub()
-                                         Dim D As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(F) F.Modal AndAlso F.Visible)
-                                         If D Is Nothing OrElse Seen.Contains(D) Then Return
-                                         ' Answered once it has been up a moment, so a dialog's own loop is running.
-                                         If D IsNot Newest Then Newest = D : Since = Now : Return
-                                         If (Now - Since).TotalMilliseconds < 300 Then Return
-                                         Seen.Add(D)
-                                         If Queue.Count > 0 Then
-                                             Queue.Dequeue()(D)
-                                         Else
-                                             Unasked &= D.GetType.Name & " " & String.Join(" ", D.Controls.Cast(Of Control).Select(Function(C) C.Text)) & " "
-                                             D.Close()
-                                         End If
-                                     End Sub
-        ' A timer does not tick again while its handler runs, so a second one answers the dialogs an answer opens.
-        Dim Timers() As Timer = {New Timer With {.Interval = 100}, New Timer With {.Interval = 100}}
-        For Each T As Timer In Timers
-            AddHandler T.Tick, OnTick
-            T.Start()
-        Next
-        Try
-            Act()
-        Finally
-            Array.ForEach(Timers, Sub(T) T.Dispose())
-        End Try
-        Assert.Equal("", Unasked)
-        Assert.Empty(Queue)
-    End Sub
-
 End Class
