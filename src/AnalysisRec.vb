@@ -36,7 +36,7 @@ Friend Class AnalysisRec
         _ReqRec = Nothing
         _TotRec = Nothing
         _DifRec = Nothing
-        _AnalysisRec.Dispose()
+        If _AnalysisRec IsNot Nothing Then _AnalysisRec.Dispose()
         _AnalysisRec = Nothing
 
         Fields.Clear()
@@ -257,10 +257,11 @@ ErrorHandler:
 
         '******************************************************************
 
-        Dim CowADG As Decimal = IIf(dbCowWt - CowWeight < 0, 0, (dbCowWt - CowWeight) / (365 - [DIM]))
+        Dim CowADG As Decimal = If(dbCowWt - CowWeight < 0 Or [DIM] >= 365, 0, (dbCowWt - CowWeight) / (365 - [DIM]))
         ' Daily gain needed to regain condition up to a score of 3.5 by day 315. For example, Gain
-        ' 1, score 3.0 and 65 DIM give 0.5 / 250 = 0.002. It is 0 at a score of 3.5 or above.
-        Dim CADG As Decimal = If(3.5 - DCC < 0, 0, Gain * (3.5 - DCC) / (315 - [DIM]))
+        ' 1, score 3.0 and 65 DIM give 0.5 / 250 = 0.002. It is 0 at a score of 3.5 or above,
+        ' and from day 315 on.
+        Dim CADG As Decimal = If(3.5 - DCC < 0 Or [DIM] >= 315, 0, Gain * (3.5 - DCC) / (315 - [DIM]))
         Dim TADG As Decimal = CowADG + CADG
         Dim pFECow As Decimal = CType(_TotRec.DMAmtTot * 11.87, Decimal)
         ' Days still to go in pregnancy, counting 30 days per month. For example, age at
