@@ -105,8 +105,8 @@ Module Authorization
                     CType(FormRef.Controls.Find("toolForm", True)(0), ToolStrip).Items("mnuSave").Enabled = Permissions("AppRoles.Edit").IsEnabled
                     CType(FormRef.Controls.Find("gvAppData", True)(0), DataGridView).ReadOnly = IIf(Permissions("AppRoles.Edit").IsEnabled, False, True)
                 Case FormRef.Name = "frmBalnFeeds"
-                    CType(FormRef.Controls.Find("toolForm", True)(0), ToolStrip).Items("mnuSave").Enabled = Permissions("SetClients.Edit").IsEnabled
-                    CType(FormRef.Controls.Find("gvAppData", True)(0), DataGridView).ReadOnly = IIf(Permissions("SetClients.Edit").IsEnabled, False, True)
+                    CType(FormRef.Controls.Find("toolForm", True)(0), ToolStrip).Items("mnuSave").Enabled = Permissions("SetBalnFeeds").IsEnabled
+                    CType(FormRef.Controls.Find("gvAppData", True)(0), DataGridView).ReadOnly = IIf(Permissions("SetBalnFeeds").IsEnabled, False, True)
                 Case FormRef.Name = "frmTableData"
                     CType(FormRef.Controls.Find("toolForm", True)(0), ToolStrip).Items("mnuSave").Enabled = Permissions("AdmTableData.Edit").IsEnabled
                     CType(FormRef.Controls.Find("gvAppData", True)(0), DataGridView).ReadOnly = IIf(Permissions("AdmTableData.Edit").IsEnabled, False, True)
