@@ -67,6 +67,7 @@ L_Balancer:
         Dim fSettings As New frmBalnSettings
         If fSettings.ShowDialog(mdiMain) = Windows.Forms.DialogResult.Cancel Then
             BalancerHalt = True
+            fSettings.Dispose()
             Exit Sub
         End If
         If fSettings IsNot Nothing Then
@@ -162,6 +163,7 @@ L_Balancer:
         Exit Sub
 Err_:
         LogError("BalancerInterface.AutoBalance Line " & Err.Erl, Err.Number, Err.Description, True)
+        BalancerHalt = True
     End Sub
 
     Private Sub FinishBalance()
