@@ -121,9 +121,10 @@ Friend Class BalancerListFinisher
                 Exit Sub
             End If
             Dim LimitsMet As Boolean = False
-            ' When LimitAmt is not positive, this loop ends only when every amino acid gap is
-            ' closed.
+            ' When LimitAmt is not positive, this loop ends when every amino acid gap is
+            ' closed or the feed has none of the amino acid that is most short.
             While LimitingDiff > 0
+                If PFeed("LimitAmt").DataValue <= 0 And PFeed(LimitingField.Substring(0, LimitingField.Length - 3) & "Pct").DataValue <= 0 Then Exit While
                 ' Stops before the next step would reach LimitAmt. Example: DMAmt 1.995 with
                 ' LimitAmt 2.00 gives 2.005 >= 2.00, so the loop ends below the limit. A
                 ' LimitAmt of zero or less means no cap.
@@ -338,7 +339,7 @@ ErrorHandler:
         If CaReq > CaTot And PReq > PTot Then
             ' Example: a Ca gap of 10 and a P gap of 4 select "PTot" with an amount of 4.
             ' FinishCaSrc then covers the Ca still missing.
-            If CaReq - CaTot < PReq - PTot Then
+            If CaReq - CaTot <= PReq - PTot Then
                 ConstField = "CaTot"
                 LimitingAmt = (CaReq - CaTot)
             End If
@@ -663,16 +664,17 @@ ErrorHandler:
         ReturnValue = New CalcInt(BalancerRation, FeedRec, FeedRec("DMAmt"), ePropertyName.DataValue, ePropertyName.DMConcentration)
 
         addAmt = BalancerRation._TotRec(ConstField).DataValue - LimitingCostAmt
-        BalancerRation._TotRec(ConstField).DataValue = ConstVal
+        FeedRec("DMAmt").DataValue = ConstVal
+        ReturnValue = New CalcInt(BalancerRation, FeedRec, FeedRec("DMAmt"), ePropertyName.DataValue, ePropertyName.DMConcentration)
         ' A rise of zero or less means one more unit added none of the nutrient. The feed is
         ' then reported as no source instead of being divided by.
         If addAmt > 0 Then
             ' This assumes every unit of DM adds the same addAmt. Example: a gap of 30 and a
             ' rise of 12 from the probe give AddMore = 2.5, so DMAmt ends at ConstVal + 2.5.
             Dim AddMore As Decimal = Amount / addAmt
-            ' LimitAmt caps AddMore, the amount added on top of ConstVal. A LimitAmt of zero
-            ' or less leaves it uncapped.
-            If AddMore > FeedRec("LimitAmt").DataValue And FeedRec("LimitAmt").DataValue > 0 Then AddMore = FeedRec("LimitAmt").DataValue
+            ' LimitAmt caps the final DMAmt, ConstVal plus AddMore, without removing DM already
+            ' in the ration. A LimitAmt of zero or less leaves it uncapped.
+            If ConstVal + AddMore > FeedRec("LimitAmt").DataValue And FeedRec("LimitAmt").DataValue > 0 Then AddMore = Math.Max(0D, CDec(FeedRec("LimitAmt").DataValue) - ConstVal)
             FeedRec("DMAmt").DataValue = ConstVal + AddMore
             ReturnValue = New CalcInt(BalancerRation, FeedRec, FeedRec("DMAmt"), ePropertyName.DataValue, ePropertyName.DMConcentration)
         Else
