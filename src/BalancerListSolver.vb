@@ -71,13 +71,12 @@ Friend Class BalancerListSolver
                 AndAlso (AddFeed(Ref, Constraints)) Then
                     DidAdd = True
                 End If
-                ' The test is strictly greater than, so a constraint sitting exactly at its
-                ' minimum stays listed. If Ca stays listed here, the CaSrc step below still runs
-                ' in this same pass.
-                If (CType(Colloid.Item("Ca"), iBalancerConst).ConstValue > CType(Colloid.Item("Ca"), iBalancerConst).ConstMin) Then
+                ' A constraint that has reached its minimum is removed. If Ca stays listed here,
+                ' the CaSrc step below still runs in this same pass.
+                If (CType(Colloid.Item("Ca"), iBalancerConst).ConstValue >= CType(Colloid.Item("Ca"), iBalancerConst).ConstMin) Then
                     Call Colloid.Remove("Ca")
                 End If
-                If (CType(Colloid.Item("P"), iBalancerConst).ConstValue > CType(Colloid.Item("P"), iBalancerConst).ConstMin) Then
+                If (CType(Colloid.Item("P"), iBalancerConst).ConstValue >= CType(Colloid.Item("P"), iBalancerConst).ConstMin) Then
                     Call Colloid.Remove("P")
                 End If
             End If
