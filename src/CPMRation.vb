@@ -164,7 +164,7 @@ L0:
                         End If
                     End If
                     ' Only one of the two protein lines is kept as MilkProteinPct. The other gets
-                    ' an empty key.
+                    ' an empty key and is not stored.
                     If key.ToUpper = "CrudeProtein".ToUpper Then
                         If Not AdjustMP Then
                             key = "MilkProteinPct"
@@ -184,7 +184,7 @@ L0:
 
                     ' The first occurrence of a key wins. Keys that match no rename keep the
                     ' file's own name.
-                    If Not Data.Contains(key) Then Data.Add(New iKeyValue(key, value), key)
+                    If key.Length > 0 AndAlso Not Data.Contains(key) Then Data.Add(New iKeyValue(key, value), key)
                 End If
                 curRecord += 1
                 If curRecord >= FileTxt.Length OrElse FileTxt(curRecord).Trim.Length = 0 Then AllDone = True
@@ -308,10 +308,10 @@ L0:
                 Dim FeedName As String = ""
                 ' The name starts after as many characters as the quantity's text, e.g. "12.5 Corn
                 ' silage" gives "Corn silage".
-                If FeedQty >= 0 Then FeedName = workLine.Substring(FeedQty.ToString.Length).Trim
+                If FeedQty >= 0 Then FeedName = workLine.Substring(workLine.Split(" ")(0).Length).Trim
 
                 If Not Data.Contains("AsFedAmt") Then Data.Add(New iKeyValue("AsFedAmt", FeedQty), "AsFedAmt")
-                If Not Data.Contains("FeedName") Then Data.Add(New iKeyValue("FeedName", FeedName), "FeedName")
+                If FeedName.Length > 0 AndAlso Not Data.Contains("FeedName") Then Data.Add(New iKeyValue("FeedName", FeedName), "FeedName")
 
                 curRecord += 1
                 If curRecord >= FileTxt.Length Then Exit Sub
@@ -399,6 +399,7 @@ L0:
                 Exit Sub
 L0:
                 LogError("RationImport.CPMRation.Version30.FeedData Line " & Err.Erl, Err.Number, Err.Description, True)
+                Data.Clear()
             End Sub
             ''' <summary>
             ''' Converts amounts to kg and per-amount vitamin rates to per kg. For example, with
