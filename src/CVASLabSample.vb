@@ -342,7 +342,7 @@ PROC_ERR:
 
                             DataKey = "RDPPct"
                             DataValue = Data(FieldNR).Trim.Replace(Chr(34), "")
-                            If IsNumeric(DataValue) And DM > 0 Then
+                            If IsNumeric(DataValue) And DataValue <> "-1" And DM > 0 Then
                                 ' Recalculated as a percent of CP. For example, RDP 12 with CP 20
                                 ' gives 60. The Double result is stored back in the string.
                                 DataValue = (DataValue / DM) * 100
@@ -358,7 +358,7 @@ PROC_ERR:
                             DataKey = "SIPPct"
                             DataValue = Data(FieldNR).Trim.Replace(Chr(34), "")
                             ' For example, SIP 8 with CP 20 gives 40.
-                            If IsNumeric(DataValue) And DM > 0 Then
+                            If IsNumeric(DataValue) And DataValue <> "-1" And DM > 0 Then
                                 DataValue = (DataValue / DM) * 100
                             End If
 
@@ -412,7 +412,7 @@ PROC_ERR:
                             DataKey = "%Ferm"
                             DataValue = Data(FieldNR).Trim.Replace(Chr(34), "")
                             ' For example, a fermentable value of 30 with starch 40 gives 75.
-                            If IsNumeric(DataValue) And Starch > 0 Then
+                            If IsNumeric(DataValue) And DataValue <> "-1" And Starch > 0 Then
                                 DataValue = (DataValue / Starch) * 100
                             End If
 
