@@ -20,14 +20,14 @@ Partial Friend Class CalcInt
 
 
             'Set the energy values to ensure the userentered values are set first
-            If CType(Feed._FeedRec.Item("NegEnr"), iFieldNum)._UserValue = -1 Then
-                CType(Feed._FeedRec.Item("NegEnr"), iFieldNum)._UserValue = .NegEnr
+            If CType(Feed._FeedRec.Item("NegEnr"), iFieldNum)._UserValue <> -1 Then
+                .NegEnr = CType(Feed._FeedRec.Item("NegEnr"), iFieldNum)._UserValue
             End If
-            If CType(Feed._FeedRec.Item("NelEnr"), iFieldNum)._UserValue = -1 Then
-                CType(Feed._FeedRec.Item("NelEnr"), iFieldNum)._UserValue = .NelEnr
+            If CType(Feed._FeedRec.Item("NelEnr"), iFieldNum)._UserValue <> -1 Then
+                .NelEnr = CType(Feed._FeedRec.Item("NelEnr"), iFieldNum)._UserValue
             End If
-            If CType(Feed._FeedRec.Item("NemEnr"), iFieldNum)._UserValue = -1 Then
-                CType(Feed._FeedRec.Item("NemEnr"), iFieldNum)._UserValue = .NemEnr
+            If CType(Feed._FeedRec.Item("NemEnr"), iFieldNum)._UserValue <> -1 Then
+                .NemEnr = CType(Feed._FeedRec.Item("NemEnr"), iFieldNum)._UserValue
             End If
 
             If HasTDN = False Then
