@@ -80,6 +80,13 @@ Partial Friend Class CalcInt
                                 Next
                                 Val = (Val / TtlFattyack) * 100
                             End If
+                        Case "FattyAcidPct"
+                            If TtlFat > 0 Then
+                                For Each nf As iFeedRec In MixLst
+                                    Val += (nf.DMAmt * nf.FatPct * 0.01) * CallByName(nf, CType(f, iFieldNum).FieldName, CallType.Get) * 0.01
+                                Next
+                                Val = (Val / TtlFat) * 100
+                            End If
                         Case Else
                             For Each nf As iFeedRec In MixLst
                                 Dim Pct As Decimal = 0
