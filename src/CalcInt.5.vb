@@ -95,13 +95,12 @@ Partial Friend Class CalcInt
                 DM_MlkVolume = MilkProduction * (0.4 + (0.15 * MilkFatPct))
                 ' With AdjustMP set, 3.1% milk protein becomes 3.1 / 0.94 = 3.30%.
                 NCPcnt = If(AdjustMP, MilkProteinPct / 0.94, MilkProteinPct)
-                ' Both arguments of IIf are always evaluated, so a DaysInMilk of 365 divides by
-                ' zero and jumps to ErrHandle even when BodyWeight is at or above Breed_BRM.
-                DryMat_DMEat = IIf(Breed_BRM - BodyWeight < 0, 0, (Breed_BRM - BodyWeight) / (365 - DaysInMilk))
+                ' If() evaluates only the chosen branch, so from day 365 on the division is
+                ' skipped and the term is 0.
+                DryMat_DMEat = If(Breed_BRM - BodyWeight < 0 Or DaysInMilk >= 365, 0, (Breed_BRM - BodyWeight) / (365 - DaysInMilk))
 
-                ' If() evaluates only the chosen branch, so past 315 days the division is skipped.
-                ' At exactly 315 days, with BodyCondScore at or below 3.5, the divisor is zero.
-                MetPct = If(3.5 - BodyCondScore < 0 Or DaysInMilk > 315, 0, (Breed_AvgDailyGain * (3.5 - BodyCondScore)) / (315 - DaysInMilk))
+                ' If() evaluates only the chosen branch, so from 315 days on the division is skipped.
+                MetPct = If(3.5 - BodyCondScore < 0 Or DaysInMilk >= 315, 0, (Breed_AvgDailyGain * (3.5 - BodyCondScore)) / (315 - DaysInMilk))
                 Trn_CPContent = DryMat_DMEat + MetPct
 
                 ' The default requirement set uses a body weight and milk equation. Any other name
@@ -263,7 +262,7 @@ Partial Friend Class CalcInt
                 ' that term is 17.2 * 1.04 * 90 / 1000 = 1.61.
                 xReq.GlucoseReq = (BodyWeight ^ 0.75 * 3.3 / 1000) + (xReq.DMReq * 26.2 / 1000) + (17.2 * ((60 - DaysToCalf) * 0.014 + 0.2) * Breed_BirthWt / 1000)
                 ' lbs
-                If DaysToCalf > 15 Then
+                If DaysToCalf >= 15 Then
                     xReq.CPReq = xReq.DMReq * 0.13
                 Else
                     xReq.CPReq = xReq.DMReq * 0.155
