@@ -274,7 +274,7 @@ Partial Friend Class CalcInt
             .RDPTot = dRDPTot
             .RDPUreaTot = dRDPUreaTot
             ' RDPTot and RDPUreaTot must both be set before this line.
-            .RDPDigTot = .RDPTot - .RDPUreaTot
+            .RDPDigTot = .RDPTot - .RDPUreaTot / 1000
             .RUPTot = dRUPTot
             .RUPDigTot = dRUPDigTot
             .SIPTot = dSIPTot
@@ -452,9 +452,9 @@ Partial Friend Class CalcInt
                                                 dMEDM = 1.01 * dDEM1 - 0.45
                                             End If
                                             If .FatPct < 3 Then
-                                                dRUPMCP = 0.703 * (dMEDM - 0.19)
+                                                dRUPMCP = 0.703 * dMEDM - 0.19
                                             Else
-                                                dRUPMCP = 0.703 * dMEDM - 0.19 + ((0.0097 * dMEDM + 0.19) / 97.0#) * (.FatPct - 3)
+                                                dRUPMCP = 0.703 * dMEDM - 0.19 + ((0.097 * dMEDM + 0.19) / 97.0#) * (.FatPct - 3)
                                             End If
                                         Else
                                             dRUPMCP = .NelEnr
