@@ -156,7 +156,7 @@ Err_Renamed:
             .FatSCon = If(Tot.FattyAcidTot > 0, Tot.FatSTot / (Tot.FattyAcidTot * 1000) * 100, 0)
             .FatUCon = If(Tot.FattyAcidTot > 0, Tot.FatUTot / (Tot.FattyAcidTot * 1000) * 100, 0)
 
-            .FattyAcidCon = If(Tot.FattyAcidTot > 0, Tot.FattyAcidTot / Tot.FatTot * 100, 0)
+            .FattyAcidCon = If(Tot.FattyAcidTot > 0 AndAlso Tot.FatTot > 0, Tot.FattyAcidTot / Tot.FatTot * 100, 0)
             .OmegaCon = If(Tot.FattyAcidTot > 0, Tot.OmegaTot / (Tot.FattyAcidTot * 1000) * 100, 0)
 
             .BiotinCon = If(BaseWt > 0, Tot.BiotinTot / BaseWt, 0)
