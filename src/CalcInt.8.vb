@@ -93,7 +93,7 @@ ErrHandler:
                 If Cust("AsFedTot").DispValue > 0 Then CalcCustCon = Cust("Custom" & cn & "Tot").DispValue / Cust("AsFedTot").DispValue * 100
             Case "pctcp"
                 If Cust("CPTot").DispValue > 0 Then CalcCustCon = Cust("Custom" & cn & "Tot").DispValue / Cust("CPTot").DispValue * 100
-            Case "pctdm"
+            Case "pctdm", "pct"
                 If Cust("DMAmtTot").DispValue > 0 Then CalcCustCon = Cust("Custom" & cn & "Tot").DispValue / Cust("DMAmtTot").DispValue * 100
             Case "pctfat"
                 If Cust("FatTot").DispValue > 0 Then CalcCustCon = Cust("Custom" & cn & "Tot").DispValue / Cust("FatTot").DispValue * 100
