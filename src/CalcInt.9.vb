@@ -42,7 +42,11 @@ Partial Friend Class CalcInt
                 If Me.Mix IsNot Nothing Then
                     Dim MixLst As Collection
                     MixLst = New Collection
-                    MixLst.Add(Feed.MixID, Feed.MixID)
+                    ' Feed's own rows carry the MixID of the mix it heads; Feed.MixID is the mix it
+                    ' sits in.
+                    For Each NFd As iFeedRec In GetMixLst(Feed)
+                        If Not MixLst.Contains(NFd.MixID) Then MixLst.Add(NFd.MixID, NFd.MixID)
+                    Next
                     Dim Done As Boolean
                     Done = True
                     Do
@@ -55,6 +59,7 @@ Partial Friend Class CalcInt
                                 MixID = Repository.ActiveRep.Database.DataValue("SELECT MixID FROM MixMixes WHERE FeedRef='" & NFd.FeedRef.Replace("'", "''") & "'", 0)
                                 If Not MixID = Feed.MixID And
                                         NFd.FeedMixed And
+                                        MixLst.Contains(NFd.MixID) And
                                         Not MixLst.Contains(MixID) Then
                                     MixLst.Add(MixID, MixID)
                                     Done = False
