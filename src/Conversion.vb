@@ -282,6 +282,10 @@ Friend Module Conversion
       Return CDec(Math.Round(CDbl(Amount) * 0.1084, Precision))
     ElseIf SourceUOM.ToLower = "mcal/lb" And TargetUOM.ToLower = "mj/kg" Then
       Return CDec(Math.Round(CDbl(Amount) * 9.224, Precision))
+    ElseIf SourceUOM.ToLower = "g/kg" And TargetUOM.ToLower = "mg/lb" Then
+      Return CDec(Math.Round(CDbl(Amount) * 453.59237, Precision))
+    ElseIf SourceUOM.ToLower = "mg/lb" And TargetUOM.ToLower = "g/kg" Then
+      Return CDec(Math.Round(CDbl(Amount) * 0.00220462262, Precision))
     ElseIf (SourceUOM.ToLower = "$/kg" Or SourceUOM.ToLower = "iu/kg" Or SourceUOM.ToLower = "kiu/kg" Or SourceUOM.ToLower = "mcal/kg" Or SourceUOM.ToLower = "g/kg" Or SourceUOM.ToLower = "mg/kg" Or SourceUOM.ToLower = "oz/kg") And (TargetUOM.ToLower = "$/lb" Or TargetUOM.ToLower = "iu/lb" Or TargetUOM.ToLower = "kiu/lb" Or TargetUOM.ToLower = "mcal/lb" Or TargetUOM.ToLower = "g/lb" Or TargetUOM.ToLower = "mg/lb" Or TargetUOM.ToLower = "oz/lb") Then
       Return CDec(Math.Round(CDbl(Amount) * 0.45359237, Precision))
     ElseIf (SourceUOM.ToLower = "$/lb" Or SourceUOM.ToLower = "iu/lb" Or SourceUOM.ToLower = "kiu/lb" Or SourceUOM.ToLower = "mcal/lb" Or SourceUOM.ToLower = "g/lb" Or SourceUOM.ToLower = "mg/lb" Or SourceUOM.ToLower = "oz/lb") And (TargetUOM.ToLower = "$/kg" Or TargetUOM.ToLower = "iu/kg" Or TargetUOM.ToLower = "kiu/kg" Or TargetUOM.ToLower = "mcal/kg" Or TargetUOM.ToLower = "g/kg" Or TargetUOM.ToLower = "mg/kg" Or TargetUOM.ToLower = "oz/kg") Then
@@ -300,6 +304,10 @@ Friend Module Conversion
       Return Math.Round(Amount * CDec(2000), Precision)
     ElseIf SourceUOM.ToLower = "tonne" And TargetUOM.ToLower = "kg" Then
       Return Math.Round(Amount * CDec(1000), Precision)
+    ElseIf SourceUOM.ToLower = "ton" And TargetUOM.ToLower = "tonne" Then
+      Return CDec(Math.Round(CDbl(Amount) * 0.90718474, Precision))
+    ElseIf SourceUOM.ToLower = "tonne" And TargetUOM.ToLower = "ton" Then
+      Return CDec(Math.Round(CDbl(Amount) * 1.10231131, Precision))
     ElseIf SourceUOM.ToLower = "g" And TargetUOM.ToLower = "kg" Then
       Return CDec(Math.Round(CDbl(Amount) * 0.001, Precision))
     ElseIf SourceUOM.ToLower = "kg" And TargetUOM.ToLower = "g" Then
@@ -313,14 +321,18 @@ Friend Module Conversion
     ElseIf SourceUOM.ToLower = "gallon" And TargetUOM.ToLower = "liter" Then
       Return CDec(Math.Round(CDbl(Amount) * 3.78541178, Precision))
     ElseIf (SourceUOM.ToLower = "g/liter" Or SourceUOM.ToLower = "mg/liter") And (TargetUOM.ToLower = "g/gallon" Or TargetUOM.ToLower = "mg/gallon") Then
-      ' Per-liter to per-gallon uses the liter-to-gallon factor, so 1 g/liter gives 0.26417205
+      ' Per-liter to per-gallon uses the gallon-to-liter factor, so 1 g/liter gives 3.78541178
       ' g/gallon.
-      Return CDec(Math.Round(CDbl(Amount) * 0.26417205, Precision))
-    ElseIf (SourceUOM.ToLower = "g/gallon" Or SourceUOM.ToLower = "mg/gallon") And (TargetUOM.ToLower = "g/liter" Or TargetUOM.ToLower = "mg/liter") Then
       Return CDec(Math.Round(CDbl(Amount) * 3.78541178, Precision))
+    ElseIf (SourceUOM.ToLower = "g/gallon" Or SourceUOM.ToLower = "mg/gallon") And (TargetUOM.ToLower = "g/liter" Or TargetUOM.ToLower = "mg/liter") Then
+      Return CDec(Math.Round(CDbl(Amount) * 0.26417205, Precision))
     ElseIf SourceUOM.ToLower = "kg/gallon" And TargetUOM.ToLower = "lb/gallon" Then
       Return CDec(Math.Round(CDbl(Amount) * 2.20462262, Precision))
     ElseIf SourceUOM.ToLower = "lb/gallon" And TargetUOM.ToLower = "kg/gallon" Then
+      Return CDec(Math.Round(CDbl(Amount) * 0.45359237, Precision))
+    ElseIf SourceUOM.ToLower = "kg/liter" And TargetUOM.ToLower = "lb/liter" Then
+      Return CDec(Math.Round(CDbl(Amount) * 2.20462262, Precision))
+    ElseIf SourceUOM.ToLower = "lb/liter" And TargetUOM.ToLower = "kg/liter" Then
       Return CDec(Math.Round(CDbl(Amount) * 0.45359237, Precision))
     Else
       Return Math.Round(Amount, Precision)
