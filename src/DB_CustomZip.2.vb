@@ -209,7 +209,7 @@ Err_Handler:
             dbtry += 1
             System.Threading.Thread.Sleep(1000)
             If dbtry < 5 Then
-                GoTo Try_again
+                Resume Try_again
             End If
         End If
         Logging.LogError("DB_CustomZip.GetTableData Line " & Err.Erl, Err.Number, Err.Description, True)
@@ -353,9 +353,13 @@ Try_again:
 Err_Handler:
         If Err.Number = 57 Then
             dbtry += 1
+            If Not sw Is Nothing Then
+                sw.Close()
+                sw = Nothing
+            End If
             System.Threading.Thread.Sleep(1000)
             If dbtry < 5 Then
-                GoTo Try_again
+                Resume Try_again
             End If
         End If
         Logging.LogError("DB_CustomZip.PutTableData Line " & Err.Erl, Err.Number, Err.Description, True)
@@ -534,7 +538,7 @@ Err_Handler:
                 dtCopy = Nothing
                 If rows Is Nothing Then
                 ElseIf rows.Length = 0 Then
-                ElseIf rows(0)(cmdDefs.SELFields.Item(0)) Is Nothing Then
+                ElseIf IsDBNull(rows(0)(cmdDefs.SELFields.Item(0))) Then
                 Else
                     Return rows(0)(cmdDefs.SELFields.Item(0))
                 End If
