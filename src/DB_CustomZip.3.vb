@@ -200,11 +200,12 @@ ErrorHandler:
                 zfTemp.Password = _ZipPwd
                 zfTemp.Encryption = _ZipEnc
 
-                For Each zeTemp As ZipEntry In zfTemp.Entries
-                    If zeTemp.FileName.ToLower.StartsWith("RatFeeds") Then
+                For Each zeTemp As ZipEntry In New List(Of ZipEntry)(zfTemp.Entries)
+                    If zeTemp.FileName.ToLower.StartsWith("ratfeeds") Then
                         zfTemp.RemoveEntry(zeTemp)
                     End If
                 Next
+                zfTemp.Save()
             End Using
         End If
         If ImportName = "Mixes" Then
@@ -212,11 +213,12 @@ ErrorHandler:
                 zfTemp.Password = _ZipPwd
                 zfTemp.Encryption = _ZipEnc
 
-                For Each zeTemp As ZipEntry In zfTemp.Entries
-                    If zeTemp.FileName.ToLower.StartsWith("MixFeeds") Then
+                For Each zeTemp As ZipEntry In New List(Of ZipEntry)(zfTemp.Entries)
+                    If zeTemp.FileName.ToLower.StartsWith("mixfeeds") Then
                         zfTemp.RemoveEntry(zeTemp)
                     End If
                 Next
+                zfTemp.Save()
             End Using
         End If
 
@@ -301,7 +303,7 @@ ErrorHandler:
                             End If
                         Next
                     End Using
-                    strTextAllZip = IO.File.ReadAllLines(strTempFile)
+                    If IO.File.Exists(strTempFile) Then strTextAllZip = IO.File.ReadAllLines(strTempFile)
                     ' The extracted copy is removed so that path can be reused for the restore
                     ' content.
                     IO.File.Delete(strTempFile)
