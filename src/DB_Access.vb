@@ -504,10 +504,10 @@ ErrorHandler:
     FileStream.WriteLine(FieldHeader)
 
     For Each dvRow As DataRowView In ExportView
-      FieldHeader = ""
+      FieldHeader = Nothing
       For Each col As DataColumn In ExportView.Table.Columns
         If Not IgnoreList.Contains(col.ColumnName.ToString.ToLower) Then
-          If FieldHeader.Length > 0 Then FieldHeader &= vbTab
+          If FieldHeader IsNot Nothing Then FieldHeader &= vbTab
           Dim s As String = ""
           ' Database nulls are written as the literal text NULL. For example, columns ID, Name
           ' and LogTS with LogTS ignored, and a row of 7 and a null Name, give "7" TAB "NULL".

@@ -94,10 +94,10 @@ Err_Handler:
         For Each sData In ExportTxt
             If sData.Trim.Length > 0 Then
                 ' Values map to columns by header name, not position, and header names missing
-                ' from the schema are skipped. Trim drops trailing tabs, so trailing empty fields
+                ' from the schema are skipped. TrimEnd drops trailing tabs, so trailing empty fields
                 ' vanish and reach the short-row branch below. With a header of A, B and C and a
                 ' line of 1, 2 and a trailing tab, C gets its default.
-                ColData = sData.Trim.Split(vbTab)
+                ColData = sData.TrimEnd.Split(vbTab)
                 DR = DT.NewRow
                 For iCol = 0 To ColNames.Length - 1
                     If iCol > ColData.Length - 1 Then
@@ -139,7 +139,7 @@ Err_Handler:
 
         For Each sData In ExportTxt
             If sData.Trim.Length > 0 Then
-                ColDataFeed = sData.Trim.Split(vbTab)
+                ColDataFeed = sData.TrimEnd.Split(vbTab)
                 DR = DT.NewRow
                 For iColFeed = 0 To ColNamesFeed.Length - 1
                     If iColFeed > ColDataFeed.Length - 1 Then
@@ -216,7 +216,7 @@ Err_Handler:
 
         For Each sData In ExportTxt
             If sData.Trim.Length > 0 Then
-                ColData = sData.Trim.Split(vbTab)
+                ColData = sData.TrimEnd.Split(vbTab)
                 DR = DT.NewRow
                 For iCol = 0 To ColNames.Length - 1
                     If iCol > ColData.Length - 1 Then
@@ -248,7 +248,7 @@ Err_Handler:
                     Dim iColFeed2 As Integer
                     For Each sDataFeed In ExportTxtFeed
                         If sDataFeed.Trim.Length > 0 Then
-                            ColDataFeed = sDataFeed.Trim.Split(vbTab)
+                            ColDataFeed = sDataFeed.TrimEnd.Split(vbTab)
                             ' The String field is compared with an Integer, so it is converted to
                             ' a number. A non-numeric field, or a line too short to reach the
                             ' RationID column, raises and ends the whole import through the
@@ -297,7 +297,7 @@ Err_Handler:
 
         For Each sData In ExportTxtTotal
             If sData.Trim.Length > 0 Then
-                ColDataTotal = sData.Trim.Split(vbTab)
+                ColDataTotal = sData.TrimEnd.Split(vbTab)
                 DR = DT.NewRow
                 For iColTotal = 0 To ColNamesTotal.Length - 1
                     If iColTotal > ColDataTotal.Length - 1 Then
@@ -373,7 +373,7 @@ Err_Handler:
 
         For Each sData In ExportTxt
             If sData.Trim.Length > 0 Then
-                ColData = sData.Trim.Split(vbTab)
+                ColData = sData.TrimEnd.Split(vbTab)
                 DR = DT.NewRow
                 For iCol = 0 To ColNames.Length - 1
                     If iCol > ColData.Length - 1 Then
@@ -400,7 +400,7 @@ Err_Handler:
                     Dim iColFeed2 As Integer
                     For Each sDataFeed In ExportTxtFeed
                         If sDataFeed.Trim.Length > 0 Then
-                            ColDataFeed = sDataFeed.Trim.Split(vbTab)
+                            ColDataFeed = sDataFeed.TrimEnd.Split(vbTab)
                             If ColDataFeed(intFeed) = intRatID Then
                                 DRFeed = DTFeed.NewRow
                                 For iColFeed2 = 0 To ColNamesFeed.Length - 1
@@ -445,7 +445,7 @@ Err_Handler:
 
         For Each sData In ExportTxtTotal
             If sData.Trim.Length > 0 Then
-                ColDataTotal = sData.Trim.Split(vbTab)
+                ColDataTotal = sData.TrimEnd.Split(vbTab)
                 DR = DT.NewRow
                 For iColTotal = 0 To ColNamesTotal.Length - 1
                     If iColTotal > ColDataTotal.Length - 1 Then
@@ -513,7 +513,7 @@ Err_Handler:
 
         For Each sData In ExportTxt
             If sData.Trim.Length > 0 Then
-                ColData = sData.Trim.Split(vbTab)
+                ColData = sData.TrimEnd.Split(vbTab)
                 ' The row comes from FeedDB.Insert, so there is no Rows.Add here. Nothing from
                 ' Feeds is added to TableList.
                 DR = FeedDB.Insert
@@ -531,8 +531,8 @@ Err_Handler:
                 Next
             End If
         Next
-        ' Save is reached only if every row converted. Any error jumps to the handler past Save
-        ' and Dispose.
+        ' Save is reached only if every row converted. Any error jumps to the handler past Save,
+        ' and the handler disposes the binding.
         FeedDB.Save()
         FeedDB.Dispose()
         FeedDB = Nothing
@@ -540,6 +540,7 @@ Err_Handler:
         Exit Sub
 Err_Handler:
         LogError("DB_CustomZip_Import.Feeds Line " & Err.Erl, Err.Number, Err.Description, True)
+        If FeedDB IsNot Nothing Then FeedDB.Dispose()
     End Sub
     Public Sub Samples()
         On Error GoTo Err_Handler
@@ -572,7 +573,7 @@ Err_Handler:
 
         For Each sData In ExportTxt
             If sData.Trim.Length > 0 Then
-                ColData = sData.Trim.Split(vbTab)
+                ColData = sData.TrimEnd.Split(vbTab)
                 DR = DT.NewRow
                 For iCol = 0 To ColNames.Length - 1
                     If iCol > ColData.Length - 1 Then
@@ -628,7 +629,7 @@ Err_Handler:
 
         For Each sData In ExportTxt
             If sData.Trim.Length > 0 Then
-                ColData = sData.Trim.Split(vbTab)
+                ColData = sData.TrimEnd.Split(vbTab)
                 DR = DT.NewRow
                 For iCol = 0 To ColNames.Length - 1
                     If iCol > ColData.Length - 1 Then
@@ -662,7 +663,7 @@ Err_Handler:
 
         For Each sData In ExportTxt
             If sData.Trim.Length > 0 Then
-                ColDataFeed = sData.Trim.Split(vbTab)
+                ColDataFeed = sData.TrimEnd.Split(vbTab)
                 DR = DT.NewRow
                 For iColFeed = 0 To ColNamesFeed.Length - 1
                     If iColFeed > ColDataFeed.Length - 1 Then
@@ -718,7 +719,7 @@ Err_Handler:
 
         For Each sData In ExportTxt
             If sData.Trim.Length > 0 Then
-                ColData = sData.Trim.Split(vbTab)
+                ColData = sData.TrimEnd.Split(vbTab)
                 DR = DT.NewRow
                 For iCol = 0 To ColNames.Length - 1
                     If iCol > ColData.Length - 1 Then
@@ -752,7 +753,7 @@ Err_Handler:
 
         For Each sData In ExportTxt
             If sData.Trim.Length > 0 Then
-                ColDataFeed = sData.Trim.Split(vbTab)
+                ColDataFeed = sData.TrimEnd.Split(vbTab)
                 DR = DT.NewRow
                 For iColFeed = 0 To ColNamesFeed.Length - 1
                     If iColFeed > ColDataFeed.Length - 1 Then

@@ -86,10 +86,10 @@ Class DB_SQLExpress_Import
             'Process values
             If rowData.Trim.Length > 0 Then
 
-                ' Trim also strips tab characters. Trailing empty values are lost, which can leave
+                ' TrimEnd also strips tab characters. Trailing empty values are lost, which can leave
                 ' a row with fewer values than the field list. The columns past its end then take
                 ' the type defaults below.
-                TextImport = rowData.Trim
+                TextImport = rowData.TrimEnd
                 fieldValues = TextImport.Split(vbTab)
 
                 ' A fresh binding and a Save for every row let the name lookup after the Save find
@@ -188,7 +188,7 @@ Class DB_SQLExpress_Import
             'Process values
             If rowData.Trim.Length > 0 Then
 
-                TextImport = rowData.Trim
+                TextImport = rowData.TrimEnd
                 fieldValues = TextImport.Split(vbTab)
 
                 ' Each child row is bound and saved on its own, in the same way as the parent
@@ -323,7 +323,7 @@ Err_Renamed:
             'Process values
             If rowData.Trim.Length > 0 Then
 
-                TextImport = rowData.Trim
+                TextImport = rowData.TrimEnd
                 fieldValues = TextImport.Split(vbTab)
 
                 iCONTROL = Repository.ActiveRep.Database.DataBind("SELECT * FROM RatRations")
@@ -418,7 +418,7 @@ Err_Renamed:
             'Process values
             If rowData.Trim.Length > 0 Then
 
-                TextImport = rowData.Trim
+                TextImport = rowData.TrimEnd
                 fieldValues = TextImport.Split(vbTab)
 
                 iCONTROL = Repository.ActiveRep.Database.DataBind("SELECT * FROM RatFeeds")
@@ -501,7 +501,7 @@ Err_Renamed:
             'Process values
             If rowData.Trim.Length > 0 Then
 
-                TextImport = rowData.Trim
+                TextImport = rowData.TrimEnd
                 fieldValues = TextImport.Split(vbTab)
 
                 iCONTROL = Repository.ActiveRep.Database.DataBind("SELECT * FROM RatTotals")
@@ -626,7 +626,7 @@ Err_Renamed:
             'Process values
             If rowData.Trim.Length > 0 Then
 
-                TextImport = rowData.Trim
+                TextImport = rowData.TrimEnd
                 fieldValues = TextImport.Split(vbTab)
 
                 iCONTROL = Repository.ActiveRep.Database.DataBind("SELECT * FROM MixMixes")
@@ -705,7 +705,7 @@ Err_Renamed:
             'Process values
             If rowData.Trim.Length > 0 Then
 
-                TextImport = rowData.Trim
+                TextImport = rowData.TrimEnd
                 fieldValues = TextImport.Split(vbTab)
 
                 iCONTROL = Repository.ActiveRep.Database.DataBind("SELECT * FROM MixFeeds")
@@ -787,7 +787,7 @@ Err_Renamed:
             'Process values
             If rowData.Trim.Length > 0 Then
 
-                TextImport = rowData.Trim
+                TextImport = rowData.TrimEnd
                 fieldValues = TextImport.Split(vbTab)
 
                 iCONTROL = Repository.ActiveRep.Database.DataBind("SELECT * FROM MixTotals")
@@ -907,7 +907,7 @@ Err_Renamed:
             'Process values
             If rowData.Trim.Length > 0 Then
 
-                TextImport = rowData.Trim
+                TextImport = rowData.TrimEnd
                 fieldValues = TextImport.Split(vbTab)
 
                 iCONTROL = Repository.ActiveRep.Database.DataBind("SELECT * FROM SetFeeds")
@@ -1011,7 +1011,7 @@ Err_Renamed:
             'Process values
             If rowData.Trim.Length > 0 Then
 
-                TextImport = rowData.Trim
+                TextImport = rowData.TrimEnd
                 fieldValues = TextImport.Split(vbTab)
 
                 iCONTROL = Repository.ActiveRep.Database.DataBind("SELECT * FROM SetSamples")
@@ -1120,7 +1120,7 @@ Err_Renamed:
             'Process values
             If rowData.Trim.Length > 0 Then
 
-                TextImport = rowData.Trim
+                TextImport = rowData.TrimEnd
                 fieldValues = TextImport.Split(vbTab)
 
                 iCONTROL = Repository.ActiveRep.Database.DataBind("SELECT * FROM SetClients")
@@ -1201,7 +1201,7 @@ Err_Renamed:
             'Process values
             If rowData.Trim.Length > 0 Then
 
-                TextImport = rowData.Trim
+                TextImport = rowData.TrimEnd
                 fieldValues = TextImport.Split(vbTab)
 
                 iCONTROL = Repository.ActiveRep.Database.DataBind("SELECT * FROM SetClientsUsers")
@@ -1331,7 +1331,7 @@ Err_Renamed:
             'Process values
             If rowData.Trim.Length > 0 Then
 
-                TextImport = rowData.Trim
+                TextImport = rowData.TrimEnd
                 fieldValues = TextImport.Split(vbTab)
 
                 iCONTROL = Repository.ActiveRep.Database.DataBind("SELECT * FROM SetMills")
@@ -1412,7 +1412,7 @@ Err_Renamed:
             'Process values
             If rowData.Trim.Length > 0 Then
 
-                TextImport = rowData.Trim
+                TextImport = rowData.TrimEnd
                 fieldValues = TextImport.Split(vbTab)
 
                 iCONTROL = Repository.ActiveRep.Database.DataBind("SELECT * FROM SetMillsUsers")

@@ -313,10 +313,10 @@ ErrHandler:
         End If
 
         For Each r As DataRowView In ExportView
-            s = ""
+            s = Nothing
             For Each col As DataColumn In ExportView.Table.Columns
                 If Ignored.Contains(col.ColumnName.ToString.ToLower) = False Then
-                    If s.Length > 0 Then s += vbTab
+                    If s IsNot Nothing Then s += vbTab
                     sData = ""
                     ' DBNull is written as the literal text NULL so it stays distinct from an
                     ' empty string.
