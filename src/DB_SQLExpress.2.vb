@@ -240,11 +240,11 @@ Partial Friend Class DB_SQLExpress
             ' Values such as 2.5, 0 or anything above 4 match none of these lines and keep
             ' FattyAcidDigPct at 0. Each line only fills rows still at 0, so digestibility values
             ' that are already set are kept.
+            Execute("UPDATE SetFeeds SET PrFact=3,FattyAcidDigPct=69 WHERE FeedRef='147' AND FattyAcidDigPct=0")
             Execute("UPDATE SetFeeds SET FattyAcidDigPct=99 WHERE PrFact>0 AND PrFact<2 AND FattyAcidDigPct=0")
             Execute("UPDATE SetFeeds SET FattyAcidDigPct=86 WHERE PrFact=2 AND FattyAcidDigPct=0")
             Execute("UPDATE SetFeeds SET FattyAcidDigPct=86 WHERE PrFact=3 AND FattyAcidDigPct=0")
             Execute("UPDATE SetFeeds SET FattyAcidDigPct=85 WHERE PrFact=4 AND FattyAcidDigPct=0")
-            Execute("UPDATE SetFeeds SET PrFact=3,FattyAcidDigPct=69 WHERE FeedRef='147' AND FattyAcidDigPct=0")
         End If
 
         ' Each version block runs whenever CurrVersion converts below its threshold, so an old
