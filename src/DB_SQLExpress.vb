@@ -121,8 +121,8 @@ ErrorHandler:
         For I As Integer = 0 To pKeys.Count - 1
             ' Only key columns present in the result set become part of the primary key.
             If SQLTable.Columns.Contains(pKeys(I)) Then
-                ReDim Preserve dKeys(I)
-                dKeys(I) = SQLTable.Columns(pKeys(I))
+                ReDim Preserve dKeys(If(dKeys Is Nothing, 0, dKeys.Length))
+                dKeys(dKeys.Length - 1) = SQLTable.Columns(pKeys(I))
             End If
         Next I
         ' If no identity column was selected, the table is left without a primary key.
@@ -138,6 +138,8 @@ ErrorHandler:
         Exit Function
 ErrorHandler:
         LogError("DB_SQLExpress.TableData Line " & Err.Erl, Err.Number, Err.Description, True)
+        If SQLAdapter IsNot Nothing Then SQLAdapter.Dispose()
+        If SQLConnection IsNot Nothing Then SQLConnection.Close() : SQLConnection.Dispose()
         Return Nothing
     End Function
 
@@ -188,6 +190,9 @@ ErrorHandler:
         Exit Function
 ErrorHandler:
         LogError("DB_SQLExpress.DataValue Line " & Err.Erl, Err.Number, Err.Description, True)
+        If SQLReader IsNot Nothing Then SQLReader.Close()
+        If SQLCommand IsNot Nothing Then SQLCommand.Dispose()
+        If SQLConnection IsNot Nothing Then SQLConnection.Close() : SQLConnection.Dispose()
         Return objDefaultVal
     End Function
 
@@ -208,6 +213,8 @@ ErrorHandler:
         Exit Function
 ErrorHandler:
         LogError("DB_SQLExpress.Execute Line " & Err.Erl, Err.Number, Err.Description, True)
+        If SQLCommand IsNot Nothing Then SQLCommand.Dispose()
+        If SQLConnection IsNot Nothing Then SQLConnection.Close() : SQLConnection.Dispose()
         Return X
     End Function
 
@@ -274,9 +281,13 @@ ErrorHandler:
         Dim strBackupFile As String = dbDatabaseFile.Split("\"c)(UBound(dbDatabaseFile.Split("\"c))).ToString.Replace(".mdf", ".bak")
         ' The database is named by its full .mdf path. Brackets and quotes are doubled for the
         ' T-SQL literals. NOINIT appends this backup set to any existing file.
-        Execute("BACKUP DATABASE [" & dbDatabaseFile.Replace("]", "]]") & "] " & _
+        If Execute("BACKUP DATABASE [" & dbDatabaseFile.Replace("]", "]]") & "] " & _
                 "TO DISK = N'" & (Repository.LocalRep.DataFolder & "\backups\database\" & strBackupFile).Replace("'", "''") & "' " & _
-                "WITH NOFORMAT, NOINIT, NAME = N'Database Backup', SKIP, NOREWIND, NOUNLOAD,  STATS = 10")
+                "WITH NOFORMAT, NOINIT, NAME = N'Database Backup', SKIP, NOREWIND, NOUNLOAD,  STATS = 10") = 0 Then
+            mdiMain.Cursor = Cursors.Default
+            MsgBox(Translate("Error.Database.Backup"), , Translate("Title.Failed"))
+            Exit Sub
+        End If
         Execute("DBCC SHRINKDATABASE(N'" & dbDatabaseFile.Replace("'", "''") & "' )")
 
         mdiMain.Cursor = Cursors.Default
