@@ -256,6 +256,7 @@ Class DB_SQLExpress_Import
 Err_Renamed:
         ' The method name in the message is the only way to tell which import failed.
         Call TorroVik.Logging.LogError("DB_SQLExpress_Import.Catalogs Line " & Err.Erl, Err.Number, Err.Description, True)
+        If Not iCONTROL Is Nothing Then iCONTROL.Dispose()
 
     End Sub
     ''' <summary>
@@ -560,6 +561,7 @@ Err_Renamed:
         ' Same partial-import behaviour as Catalogs: a failure in RatFeeds or RatTotals leaves
         ' RatRations already replaced.
         Call TorroVik.Logging.LogError("DB_SQLExpress_Import.Rations Line " & Err.Erl, Err.Number, Err.Description, True)
+        If Not iCONTROL Is Nothing Then iCONTROL.Dispose()
 
     End Sub
     ''' <summary>
@@ -843,6 +845,7 @@ Err_Renamed:
 
 Err_Renamed:
         Call TorroVik.Logging.LogError("DB_SQLExpress_Import.Mixes Line " & Err.Erl, Err.Number, Err.Description, True)
+        If Not iCONTROL Is Nothing Then iCONTROL.Dispose()
 
     End Sub
     ''' <summary>
@@ -950,6 +953,7 @@ Err_Renamed:
 
 Err_Renamed:
         Call TorroVik.Logging.LogError("DB_SQLExpress_Import.Feeds Line " & Err.Erl, Err.Number, Err.Description, True)
+        If Not iCONTROL Is Nothing Then iCONTROL.Dispose()
 
     End Sub
     ''' <summary>
@@ -1053,6 +1057,7 @@ Err_Renamed:
 
 Err_Renamed:
         Call TorroVik.Logging.LogError("DB_SQLExpress_Import.Samples Line " & Err.Erl, Err.Number, Err.Description, True)
+        If Not iCONTROL Is Nothing Then iCONTROL.Dispose()
 
     End Sub
     ''' <summary>
@@ -1264,6 +1269,7 @@ Err_Renamed:
 
 Err_Renamed:
         Call TorroVik.Logging.LogError("DB_SQLExpress_Import.Clients Line " & Err.Erl, Err.Number, Err.Description, True)
+        If Not iCONTROL Is Nothing Then iCONTROL.Dispose()
 
     End Sub
     ''' <summary>
@@ -1474,6 +1480,7 @@ Err_Renamed:
 
 Err_Renamed:
         Call TorroVik.Logging.LogError("DB_SQLExpress_Import.Mills Line " & Err.Erl, Err.Number, Err.Description, True)
+        If Not iCONTROL Is Nothing Then iCONTROL.Dispose()
 
     End Sub
 #End Region
