@@ -84,10 +84,11 @@ ErrHandler:
                         ' returns "".
                         Dim ID As Integer = CType(z.FileName.Split("_"c)(1), Integer)
                         ' History rows also drop LogDate, unlike the main RatRations table.
-                        ExportTable(FileStream, repository.ActiveRep.Database.DataView("SELECT * FROM RatFeeds WHERE RationID=" & ID), "LogTS|LogDate|LogUser", bOmitHeader)
-                        ' This is set after the first matching entry, so every later RationID
-                        ' block appends its rows under that first header.
-                        bOmitHeader = True
+                        Dim dvFeeds As DataView = repository.ActiveRep.Database.DataView("SELECT * FROM RatFeeds WHERE RationID=" & ID)
+                        ExportTable(FileStream, dvFeeds, "LogTS|LogDate|LogUser", bOmitHeader)
+                        ' This is set after the first matching entry with rows, so every later
+                        ' RationID block appends its rows under that first header.
+                        If dvFeeds IsNot Nothing AndAlso dvFeeds.Count > 0 Then bOmitHeader = True
                     End If
                 End If
             Next
@@ -106,6 +107,7 @@ ErrHandler:
 
 ErrHandler:
         LogError("DB_CustomZip_Export.Rations Line " & Err.Erl, Err.Number, Err.Description, True)
+        If FileStream IsNot Nothing Then FileStream.Close()
         Return ""
     End Function
     ''' <summary>
@@ -135,10 +137,11 @@ ErrHandler:
                         ' Same rule as for rations: "MixFeeds_7_x" gives MixID 7, and a name that
                         ' does not convert aborts the Mixes export.
                         Dim ID As Integer = CType(z.FileName.Split("_"c)(1), Integer)
-                        ExportTable(FileStream, repository.ActiveRep.Database.DataView("SELECT * FROM MixFeeds WHERE MixID=" & ID), "LogTS|LogDate|LogUser", bOmitHeader)
+                        Dim dvMixFeeds As DataView = repository.ActiveRep.Database.DataView("SELECT * FROM MixFeeds WHERE MixID=" & ID)
+                        ExportTable(FileStream, dvMixFeeds, "LogTS|LogDate|LogUser", bOmitHeader)
                         ' Later MixID blocks append their rows under the header of the first
-                        ' block.
-                        bOmitHeader = True
+                        ' block with rows.
+                        If dvMixFeeds IsNot Nothing AndAlso dvMixFeeds.Count > 0 Then bOmitHeader = True
                     End If
                 End If
             Next
@@ -156,6 +159,7 @@ ErrHandler:
 
 ErrHandler:
         LogError("DB_CustomZip_Export.Mixes Line " & Err.Erl, Err.Number, Err.Description, True)
+        If FileStream IsNot Nothing Then FileStream.Close()
         Return ""
     End Function
     ''' <summary>
