@@ -134,7 +134,7 @@ ErrorHandler:
         Next 'Transfer records
 
         'Zip Tables into a file.
-        CompressFiles(BackupFile, BackupList, True, False)
+        If Not CompressFiles(BackupFile, BackupList, True, False) Then GoTo ErrorHandler
 
         mdiMain.Cursor = Cursors.Default
         MsgBox(Translate("Message.Database.Backup", "The backup process completed successfully.", False), MsgBoxStyle.OkOnly, _
@@ -171,6 +171,10 @@ ErrorHandler:
         'Unzip Tables into a temp folder.
         TableFolder = Repository.LocalRep.DataFolder & "\database\data"
         TableList = DeCompressFiles(BackupFile, TableFolder)
+        Dim ZipCheck As ZipFile = ZipFile.Read(BackupFile)
+        Dim EntryCount As Integer = ZipCheck.Count
+        ZipCheck.Dispose()
+        If TableList.Count <> EntryCount Then DeleteFiles(TableList) : GoTo ErrorHandler
 
         'Restore all tables to the database.
         For Each TrnsDef In Transfers
@@ -274,6 +278,7 @@ ErrorHandler:
         Exit Function
 ErrorHandler:
         LogError("Conversion.CompressFiles Line " & Err.Erl, Err.Number, Err.Description, True)
+        If ZipOutput IsNot Nothing Then ZipOutput.Dispose()
         Return False
     End Function
 
@@ -292,10 +297,12 @@ ErrorHandler:
             ZipEntry.Extract(_ZipPath, ExtractExistingFileAction.OverwriteSilently)
             ListFiles.Add(_ZipPath & "\" & ZipEntry.FileName)
         End While
+        ZipInput.Dispose()
         Return ListFiles
         Exit Function
 ErrorHandler:
         LogError("Conversion.DeCompressFiles Line " & Err.Erl, Err.Number, Err.Description, True)
+        If ZipInput IsNot Nothing Then ZipInput.Dispose()
         Return ListFiles
     End Function
 
@@ -402,6 +409,7 @@ ErrorHandler:
         Exit Function
 ErrorHandler:
         LogError("Database.ExtactToFile Line " & Err.Erl, Err.Number, Err.Description, False)
+        If TableOutput IsNot Nothing Then TableOutput.Dispose()
         Return False
     End Function
 

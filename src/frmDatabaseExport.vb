@@ -61,7 +61,7 @@ ErrorHandler:
             End If
         Next X
 
-        LocalRep.Database.CompressFiles(FileNameText, DBFiles, True, False)
+        If Not LocalRep.Database.CompressFiles(FileNameText, DBFiles, True, False) Then mdiMain.Cursor = Cursors.Default : Exit Sub
 
         mdiMain.Cursor = Cursors.Default
 
