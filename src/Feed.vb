@@ -97,6 +97,9 @@ ExceptionsHandlerML:
                                 Db = Nothing
                                 FR = ""
                                 CV.Clear()
+                            Else
+                                FR = ""
+                                CV.Clear()
                             End If
                         End If
                     End If
