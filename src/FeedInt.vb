@@ -305,6 +305,7 @@ ErrorHandler:
                 mFeeds.Clear()
                 Dim drMix As DataRowView = _dbBind.DataView.AddNew
                 mFeedRec = New FeedRec(drMix, _UOMInt, _RationID, _MixID, _MixRef)
+                Dim mHeadRec As FeedRec = mFeedRec
                 If CopyRecord(mixrec, mFeedRec, True, True) Then
 
                     mFeedRec("FeedOrder").DataValue = MaxFeedOrder(_MixRef) + 1
@@ -385,7 +386,7 @@ ErrorHandler:
                 For Each fRec As FeedRec In mFeeds
                     RaiseEvent Calculate(fRec, fRec("DMAmt"))
                 Next
-                RaiseEvent Calculate(mFeedRec, Nothing)
+                RaiseEvent Calculate(mHeadRec, Nothing)
 
             Next
 
@@ -657,6 +658,7 @@ ErrorHandler:
         _MixRef = _retMixRef(_retMixRef.Count - 1)
         _retMixRef.RemoveAt(_retMixRef.Count - 1)
         Update()
+        Return True
 
 Exit Function
 ErrorHandler:
@@ -779,6 +781,8 @@ ErrorHandler:
                 ' feeds.
                 drSetFeeds("FeedRef") = NextFeedRef(drSetFeeds("FeedRef"), eFieldSource.Feed, 0)
                 dvFeeds.Save()
+                dvFeeds.Dispose()
+                dvFeeds = Nothing
             End If
 
         End If
@@ -1211,7 +1215,7 @@ ErrorHandler:
 Exit Function
 ErrorHandler:
         LogError("FeedInt.MaxFeedOrder Line " & Err.Erl, Err.Number, Err.Description, True)
-        Return ""
+        Return 0
 
     End Function
 
