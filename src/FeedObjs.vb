@@ -231,9 +231,19 @@ Friend Class iFieldStr
             Try
                 _LiveValue = value
                 If Me.DoTranslation And Me.IsVisible Then
-                    ' Here the key is the raw value with no Feed., UOM. or Title. prefix, unlike
-                    ' in the constructor.
-                    _DispValue = Translation.Translate(value, value, True)
+                    ' The key takes the same Feed., UOM. or Title. prefix as in the constructor.
+                    Dim vTransKey As String
+                    Select Case Me.FieldName
+                        Case "FeedName" : vTransKey = "Feed." & value
+                        Case "CostUOM", "AmountUOM", "EnergyUOM", "BulkUOM",
+                            "Custom01_UOM", "Custom02_UOM", "Custom03_UOM", "Custom04_UOM",
+                            "Custom05_UOM", "Custom06_UOM", "Custom07_UOM", "Custom08_UOM",
+                            "Custom09_UOM", "Custom10_UOM"
+                            vTransKey = "UOM." & value
+                        Case Else
+                            vTransKey = "Title." & value
+                    End Select
+                    _DispValue = Translation.Translate(vTransKey, value, True)
                 Else
                     _DispValue = value
                 End If
