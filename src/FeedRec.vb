@@ -28,8 +28,8 @@ Friend Class FeedRec
 
 		Fields.Clear()
 
+		Dim FoundValue As String = ""
 		For Each iField As iFieldDef In Layout.TabFields.List(eFieldSource.Feed)
-			Dim FoundValue As String = ""
 			Dim DataValue As String = Nothing
 
 			If _dbRecord.DataView.Table.Columns.Contains(iField.FieldName) Then
@@ -110,9 +110,9 @@ L1:     LogError("FeedRec.Load Line " & Err.Erl, Err.Number, Err.Description, Tr
 			Next
 
 			If _dbRecord.DataView.Table.Columns.Contains("RationID") And _RationID <> -1 Then _dbRecord("RationID") = _RationID
-			' MixID is filled only while the row still holds -1, so an existing mix link is never
+			' MixID is filled only while the row still holds -1 or null, so an existing mix link is never
 			' overwritten.
-			If _dbRecord.DataView.Table.Columns.Contains("MixID") AndAlso (_dbRecord("MixID") = -1 And _MixID <> -1) Then _dbRecord("MixID") = _MixID
+			If _dbRecord.DataView.Table.Columns.Contains("MixID") AndAlso ((IsDBNull(_dbRecord("MixID")) OrElse _dbRecord("MixID") = -1) And _MixID <> -1) Then _dbRecord("MixID") = _MixID
 			If _dbRecord.DataView.Table.Columns.Contains("LogDate") Then _dbRecord("LogDate") = Now
 			If _dbRecord.DataView.Table.Columns.Contains("LogUser") Then _dbRecord("LogUser") = User.LoginUser
 		End If
