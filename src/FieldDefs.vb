@@ -231,7 +231,7 @@ Friend Class FieldDefs
         eFieldDefs(166) = New iFieldDef(eFieldSource.Feed, "MetPct", True, True, True, False, True, eFieldType.eDecimal, 3, "pctdm", "Met")                '166
         eFieldDefs(167) = New iFieldDef(eFieldSource.Feed, "MgPct", False, True, True, False, True, eFieldType.eDecimal, 2, "pctdm", "Mg")                 '167
         eFieldDefs(168) = New iFieldDef(eFieldSource.Feed, "MnRat", False, True, True, False, True, eFieldType.eDecimal, 0, "ppm", "Mn")                    '168
-        eFieldDefs(169) = New iFieldDef(eFieldSource.Feed, "MPAmt", False, False, True, False, False, eFieldType.eString, 0, "g", "MP")                     '169
+        eFieldDefs(169) = New iFieldDef(eFieldSource.Feed, "MPAmt", False, False, True, False, False, eFieldType.eDecimal, 0, "g", "MP")                    '169
         eFieldDefs(170) = New iFieldDef(eFieldSource.Feed, "NaPct", False, True, True, False, True, eFieldType.eDecimal, 2, "pctdm", "Na")                 '170
         eFieldDefs(171) = New iFieldDef(eFieldSource.Feed, "NDFAmt", True, False, True, False, True, eFieldType.eDecimal, 2, "kg", "NDF")                   '171
         eFieldDefs(172) = New iFieldDef(eFieldSource.Feed, "NDFPct", False, True, True, False, True, eFieldType.eDecimal, 2, "pctdm", "NDF")               '172
