@@ -89,12 +89,17 @@ ErrorHandler:
         End If
 
         'Execute
+        Dim AllSaved As Boolean = True
         For Each LabSample As Collection In LabSampleData
-            ' SaveFeedData logs its own failures and returns an empty string, which is not checked
-            ' here, so the message below follows every recognised file.
-            SaveFeedData(LabSample)
+            ' SaveFeedData logs its own failures and returns an empty string; the success message
+            ' below only follows when every sample was saved.
+            If SaveFeedData(LabSample).Length = 0 Then AllSaved = False
         Next
-        MsgBox(Translate("Message.LabImportSuccess", "Lab samples imported successfully", False))
+        If AllSaved Then
+            MsgBox(Translate("Message.LabImportSuccess", "Lab samples imported successfully", False))
+        Else
+            MsgBox(Translate("Error.LabImportFailed", "Some lab samples could not be imported", False))
+        End If
         Exit Sub
 
 NoInterface:
@@ -117,7 +122,7 @@ ErrorHandler:
         If FeedData.Count = 0 Then Return ""
         If Not FeedData.Contains("FeedName") Then Return ""
         If Not FeedData.Contains("FeedRef") Then Return ""
-        Dim ib As intDataBind
+        Dim ib As intDataBind = Nothing
         Dim dr As DataRow
         Dim FeedName As String = ""
         If FeedData.Contains("FeedName") Then FeedName = CType(FeedData("FeedName"), iKeyValue).Value
@@ -187,6 +192,7 @@ ErrorHandler:
         Return FeedRef
 
 ErrorHandler:
+        If ib IsNot Nothing Then ib.Dispose()
         Call LogError("LabSampleImport.SaveFeedData Line " & CStr(Err.Erl), CStr(Err.Number), Err.Description, True)
         Return ""
     End Function
@@ -366,6 +372,9 @@ ErrorHandler:
                 If uomExported.ToUpper = "LBS" Or uomExported.ToUpper = "LB" Then
                     AmountUOM = "lb"
                     EnergyUOM = "mcal/lb"
+                ElseIf uomExported.Trim.ToUpper = "KG" Then
+                    AmountUOM = "kg"
+                    EnergyUOM = "mcal/kg"
                 End If
 
                 'Convert Data to Database UOM
