@@ -57,6 +57,7 @@ Friend Class MixRec
 
     Friend Function Load() As Boolean
 
+        If _dbBind IsNot Nothing Then _dbBind.Dispose()
         Select Case _tbSource
             Case eFieldSource.Mix
                 _dbTable = "MixMixes"
