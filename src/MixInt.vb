@@ -416,6 +416,8 @@ ErrorHandler:
 
 ErrorHandler:
         ' Errors here return False without being logged.
+        If MixTable IsNot Nothing Then MixTable.Dispose()
+        If FeedTable IsNot Nothing Then FeedTable.Dispose()
         Return False
     End Function
 
@@ -468,6 +470,8 @@ ErrorHandler:
         Return True
 
 ErrorHandler:
+        LogError("MixInt.Export Line " + Err.Erl.ToString, Err.Number, Err.Description, True)
+        If ExportFile IsNot Nothing Then ExportFile.Close()
         Return False
     End Function
 

@@ -163,6 +163,9 @@ ErrorHandler:
         mTotBind = Nothing
         Return True
 ErrorHandler:
+        If Not mBind Is Nothing Then mBind.Dispose()
+        If Not mFeedBind Is Nothing Then mFeedBind.Dispose()
+        If Not mTotBind Is Nothing Then mTotBind.Dispose()
     End Function
     ''' <summary>
     ''' With an empty RatFile, this asks for a path and starts a new file with header lines;
@@ -219,14 +222,18 @@ ErrorHandler:
         If CloseFile Then MsgBox(Translate("Message.FileExportSuccess", "The file has been exported successfully", False))
         Return True
 ErrorHandler:
+        Logging.LogError("RatInt.Export Line " & Err.Erl, Err.Number, Err.Description, True)
+        If Not mWriter Is Nothing Then mWriter.Close()
     End Function
     Friend Function Excel() As Boolean
         On Error GoTo ErrorHandler
         Dim mfrmExcel As New frmRationExcel("Ration", Nothing, 0, Me)
         mfrmExcel.MdiParent = mdiMain
         mfrmExcel.Show()
-        Exit Function
+        Return True
 ErrorHandler:
+        Logging.LogError("RatInt.Excel Line " & Err.Erl, Err.Number, Err.Description, True)
+        Return False
     End Function
     Friend Function Scan() As Boolean
         On Error GoTo ErrorHandler

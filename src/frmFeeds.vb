@@ -686,6 +686,7 @@ ErrorHandler:
 
 ErrorHandler:
         LogError("frmFeeds.mnuOptionsExport.Click Line " & Err.Erl, Err.Number, Err.Description, True)
+        If SW1 IsNot Nothing Then SW1.Close()
     End Sub
 
     Private Sub mnuOptionsLabSamples_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuOptionsLabSamples.Click
