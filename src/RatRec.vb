@@ -34,6 +34,7 @@ Friend Class RatRec
         End Get
     End Property
     Private Function Load() As Boolean
+        If _dbBind IsNot Nothing Then _dbBind.Dispose()
         _dbBind = ActiveRep.Database.DataBind("SELECT * FROM RatRations WHERE RationID=" & _RationID)
         With _dbBind.DataView()
             If .Count = 0 Then
