@@ -66,7 +66,6 @@ ErrorHandler:
             If line.Trim.ToString.Length > 0 Then
                 If line.Trim.ToString.ToUpper = "BEGIN RATION" Then
                     'Start New Ration
-                    RatID = 0
                     RationName = ""
                     coRationCols.Clear()
                     DataSection = "RatData"
@@ -203,6 +202,7 @@ ErrorHandler:
                         coFeedCols.Clear()
                     End If  'Has Data
                 End If 'End Feed Tag
+                If line.Trim.ToString.ToUpper = "BEGIN RATION" Then RatID = 0
             End If  'Not Blank Line
         Next 'Each line in FileTxt
 
