@@ -161,7 +161,7 @@ ErrorHandler:
                         DatabaseUIDPath = ConfigLine.ToLower.Replace("DatabaseUid=".ToLower, "")
                         If (DatabaseUIDPath.Length > 0) Then Me.DatabaseUid = DatabaseUIDPath
                     Case ConfigLine.ToLower.StartsWith("DatabasePwd=".ToLower)
-                        DatabasePWDPath = ConfigLine.ToLower.Replace("DatabasePwd=".ToLower, "")
+                        DatabasePWDPath = ConfigLine.Substring("DatabasePwd=".Length)
                         If (DatabasePWDPath.Length > 0) Then Me.DatabasePwd = DatabasePWDPath
                 End Select
             Next
@@ -354,7 +354,7 @@ ErrorHandler:
             While Not ImportStreamReader.EndOfStream
                 rawline = ImportStreamReader.ReadLine
                 If InStr(rawline, "=") > 0 Then
-                    PropertyList.Add(New iKeyValue(rawline.Split("=")(0).ToString.Trim, rawline.Split("=")(1).ToString.Trim))
+                    PropertyList.Add(New iKeyValue(rawline.Split("=")(0).ToString.Trim, rawline.Substring(InStr(rawline, "=")).Trim))
                 End If
             End While
             ImportStreamReader.Close()
@@ -629,6 +629,7 @@ CleanUp:
         mdiMain.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        mdiMain.Cursor = Cursors.Default
         LogError("Repository.ImportLanguageFile Line " & Err.Erl, Err.Number, Err.Description)
     End Sub
 
