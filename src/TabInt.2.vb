@@ -589,7 +589,7 @@ Partial Class TabInt
 
                 Dim family As String = lOY.ConField.FieldTrans
                 Dim unit As String = lOY.ConField.UOMName
-                If lOY.ConField.FieldName.StartsWith("Custom") And Not _CustomHdrs Is Nothing Then
+                If lOY.ConField.FieldName.StartsWith("Custom") And Not _CustomHdrs Is Nothing AndAlso Not lOY.FeedField Is Nothing Then
                     ' The custom header is looked up by the feed field's name, so all rows of one
                     ' layout entry share one header entry; this row takes its ConUOM.
                     If _CustomHdrs.Contains(lOY.FeedField.FieldName) Then
@@ -643,7 +643,7 @@ Partial Class TabInt
 
                 Dim family As String = lOY.TotField.FieldTrans
                 Dim unit As String = lOY.TotField.UOMName
-                If lOY.TotField.FieldName.StartsWith("Custom") And Not _CustomHdrs Is Nothing Then
+                If lOY.TotField.FieldName.StartsWith("Custom") And Not _CustomHdrs Is Nothing AndAlso Not lOY.FeedField Is Nothing Then
                     If _CustomHdrs.Contains(lOY.FeedField.FieldName) Then
                         family = CType(_CustomHdrs.Item(lOY.FeedField.FieldName), iCustomHeader).FieldName
                         unit = CType(_CustomHdrs.Item(lOY.FeedField.FieldName), iCustomHeader).TotUOM
@@ -698,7 +698,7 @@ Partial Class TabInt
 
                     Dim family As String = lOY.ReqField.FieldTrans
                     Dim unit As String = lOY.ReqField.UOMName
-                    If lOY.ReqField.FieldName.StartsWith("Custom") And Not _CustomHdrs Is Nothing Then
+                    If lOY.ReqField.FieldName.StartsWith("Custom") And Not _CustomHdrs Is Nothing AndAlso Not lOY.FeedField Is Nothing Then
                         If _CustomHdrs.Contains(lOY.FeedField.FieldName) Then
                             family = CType(_CustomHdrs.Item(lOY.FeedField.FieldName), iCustomHeader).FieldName
                             ' Requirement rows use the custom header's TotUOM, the same unit as
@@ -754,7 +754,7 @@ Partial Class TabInt
 
                     Dim family As String = lOY.DifField.FieldTrans
                     Dim unit As String = lOY.DifField.UOMName
-                    If lOY.DifField.FieldName.StartsWith("Custom") And Not _CustomHdrs Is Nothing Then
+                    If lOY.DifField.FieldName.StartsWith("Custom") And Not _CustomHdrs Is Nothing AndAlso Not lOY.FeedField Is Nothing Then
                         If _CustomHdrs.Contains(lOY.FeedField.FieldName) Then
                             family = CType(_CustomHdrs.Item(lOY.FeedField.FieldName), iCustomHeader).FieldName
                             ' Difference rows also use TotUOM, matching totals and requirements.
