@@ -89,15 +89,19 @@ Partial Friend Class TabInt
                 End If
 
                 RaiseEvent GridLabel(sender, iField, CustLabel, CustUOM)
+            Else
+                CustDlg.Dispose()
             End If
         End If
         If bSort Then
-            ' The array is sized once, from the column count of whichever grid is clicked first.
+            ' The array grows to fit the column count of the grid that is clicked.
             ' Every entry starts Descending so the first click on a column sorts Ascending.
-            If _GridSortOrder Is Nothing Then
-                ReDim _GridSortOrder(CType(sender, DataGridView).Columns.Count - 1)
+            If _GridSortOrder Is Nothing OrElse _GridSortOrder.Length < CType(sender, DataGridView).Columns.Count Then
+                Dim iOld As Integer = 0
+                If _GridSortOrder IsNot Nothing Then iOld = _GridSortOrder.Length
+                ReDim Preserve _GridSortOrder(CType(sender, DataGridView).Columns.Count - 1)
 
-                For i As Integer = 0 To _GridSortOrder.Length - 1
+                For i As Integer = iOld To _GridSortOrder.Length - 1
                     _GridSortOrder(i) = ComponentModel.ListSortDirection.Descending
                 Next
             End If
@@ -146,6 +150,7 @@ errHandler:
         Edit = sender.HitTest(e.X, e.Y)
         _GridColNum = Edit.ColumnIndex
         _GridRowNum = Edit.RowIndex
+        If e.Button = Windows.Forms.MouseButtons.Left Then _GridDragRow = -1
 
         If e.Button = Windows.Forms.MouseButtons.Left And Edit.Type = DataGridViewHitTestType.Cell Then
             ' A left click on a cell or row header records the drag source. A right click only
