@@ -71,6 +71,10 @@ On Error GoTo eTrap
         Dim txtD As TextBox
         Dim lblD As Label
 
+        Do While panTextBoxList.Controls.Count > 0
+            panTextBoxList.Controls(0).Dispose()
+        Loop
+
         For Each dRow In DatTbl.Rows
             txtD = New TextBox
             ' Controls are named "txt" or "lbl" plus the key value, so keys should be unique per
