@@ -22,6 +22,7 @@ Friend Class TotRec
         _dbBind.Dispose() : _dbBind = Nothing
     End Sub
     Friend Function Load() As Boolean
+        On Error GoTo ErrorHndlr
         ' Only Mix and Ration pick a table. Any other source keeps the previous table, which
         ' starts as RatTotals/RationID.
         Select Case _tbSource
@@ -29,6 +30,7 @@ Friend Class TotRec
             Case eFieldSource.Ration : _dbTable = "RatTotals" : _dbRecID = "RationID"
         End Select
 
+        If Not _dbBind Is Nothing Then _dbBind.Dispose()
         _dbBind = ActiveRep.Database.DataBind("SELECT * FROM " & _dbTable & " WHERE " & _dbRecID & " = " & _RecID)
         With _dbBind.DataView()
             ' A blank row is added when none exists, so row 0 is always present.
@@ -66,7 +68,7 @@ Friend Class TotRec
                     Dim tFld As New iFieldStr(DefFld, tmpVar)
                     Fields.Add(tFld, DefFld.FieldName)
                 Case Else
-                    GoTo ErrorHndlr
+                    Err.Raise(5, "TotRec.Load", "Unknown field type for " & DefFld.FieldName)
             End Select
         Next DefFld
         Return True
