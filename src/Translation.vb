@@ -226,6 +226,7 @@ ErrorHandler:
                         Dim NewTranslate As New frmTranslation(LangID)
 
                         NewTranslate.ShowDialog()
+                        NewTranslate.Dispose()
                         TransCount += 1
 
                     End If
