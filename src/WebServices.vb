@@ -43,7 +43,7 @@ L0:
                 End If
                 strErrorDesc = ""
                 If .Split(New Char() {"-"}).Length > 3 Then
-                    strErrorDesc = .Split(New Char() {"-"})(3).Trim
+                    strErrorDesc = .Split(New Char() {"-"}, 4)(3).Trim
                 End If
                 Dim strLog1 As New ErrorLogging.strErrorLog
                 strLog1.LogDate = dtMessage
@@ -143,6 +143,8 @@ L0:
         strVers = v_ws.GetZippedVersion
         ZipFileName = strVers & ".zip"
         CheckForUpdates = (Repository.VersionToInteger(strVers) > Repository.VersionToInteger(CurrentVersion))
+        v_ws.Dispose()
+        v_ws = Nothing
         Exit Function
 L0:
         v_ws.Dispose()
@@ -177,6 +179,8 @@ L0:
         LogVersion = False
         Dim v_ws As Versioning.Versioning = New Versioning.Versioning
         LogVersion = v_ws.LogVersion(ApplicationName, ApplicationVersion, UserName, CompanyName, Environment.MachineName.ToString())
+        v_ws.Dispose()
+        v_ws = Nothing
         Exit Function
 L0:
         v_ws.Dispose()
