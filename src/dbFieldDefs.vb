@@ -1362,14 +1362,15 @@ Friend Class dbFieldDefs
                 ' tables. A table name that matches nothing leaves the result empty rather than
                 ' Nothing.
                 If TableName = "" Or TableName = elstFld.TableName Then
-                    ' Adds the entry under its FieldName as the key. Keys in a
+                    ' Adds the entry under its FieldName as the key when a table is named. The list
+                    ' of all tables carries no keys. Keys in a
                     ' Microsoft.VisualBasic.Collection must be unique and are compared without
                     ' regard to case. A second Add with a key that is already present raises an
                     ' ArgumentException, so "CPPct" and "cppct" would collide as well. Every field
                     ' name is distinct within each table in the array, and this keyed Add relies
                     ' on that. Keep names unique per table, ignoring case, when adding or renaming
                     ' a column.
-                    olstFields.Add(elstFld, elstFld.FieldName)
+                    olstFields.Add(elstFld, If(TableName = "", Nothing, elstFld.FieldName))
                 End If
 
             Next
