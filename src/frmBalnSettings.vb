@@ -4,6 +4,8 @@
 ''' </summary>
 Friend Class frmBalnSettings
 
+    Private blnSolveFailed As Boolean
+
 #Region "Form Load / Unload Events"
     Private Sub Form_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         On Error GoTo L0
@@ -20,6 +22,7 @@ Friend Class frmBalnSettings
             MsgBox(Translation.Translate("Error.NoRequirements", "The requirements have not been correctly defined.  Please re-calculate your ration and try again.", False), MsgBoxStyle.Exclamation, Translation.Translate("Title.Invalid", "", False))
             ' Cancels through the button so the dialog closes the same way as a user cancel.
             butCancel.PerformClick()
+            Exit Sub
         End If
 
         Call LoadGrids()
@@ -209,28 +212,28 @@ L0:
                         'requirements for carbs are expressed as % not lbs
                         CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMinCon").Value = CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMin").Value / CType(sender, DataGridView).Rows(1).Cells("ConstReq").Value * 100
                     Else
-                        CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMinCon").Value = CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMin").Value / CType(sender, DataGridView).Rows(0).Cells("ConstReq").Value * 100
+                        CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMinCon").Value = CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMin").Value / CType(sender, DataGridView).Rows(0).Cells("ConstReq").Value * ConPctFactor(CType(sender, DataGridView), e.RowIndex)
                     End If
                 Case "ConstMinCon"
                     If e.RowIndex = 2 Then
                         'requirements for carbs are expressed as % not lbs
                         CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMin").Value = (CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMinCon").Value / 100) * CType(sender, DataGridView).Rows(1).Cells("ConstReq").Value
                     Else
-                        CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMin").Value = (CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMinCon").Value / 100) * CType(sender, DataGridView).Rows(0).Cells("ConstReq").Value
+                        CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMin").Value = (CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMinCon").Value / ConPctFactor(CType(sender, DataGridView), e.RowIndex)) * CType(sender, DataGridView).Rows(0).Cells("ConstReq").Value
                     End If
                 Case "ConstMax"
                     If e.RowIndex = 2 Then
                         'requirements for carbs are expressed as % not lbs
                         CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMaxCon").Value = CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMax").Value / CType(sender, DataGridView).Rows(1).Cells("ConstReq").Value * 100
                     Else
-                        CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMaxCon").Value = CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMax").Value / CType(sender, DataGridView).Rows(0).Cells("ConstReq").Value * 100
+                        CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMaxCon").Value = CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMax").Value / CType(sender, DataGridView).Rows(0).Cells("ConstReq").Value * ConPctFactor(CType(sender, DataGridView), e.RowIndex)
                     End If
                 Case "ConstMaxCon"
                     If e.RowIndex = 2 Then
                         'requirements for carbs are expressed as % not lbs
                         CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMax").Value = CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMaxCon").Value / 100 * CType(sender, DataGridView).Rows(1).Cells("ConstReq").Value
                     Else
-                        CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMax").Value = CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMaxCon").Value / 100 * CType(sender, DataGridView).Rows(0).Cells("ConstReq").Value
+                        CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMax").Value = CType(sender, DataGridView).Rows(e.RowIndex).Cells("ConstMaxCon").Value / ConPctFactor(CType(sender, DataGridView), e.RowIndex) * CType(sender, DataGridView).Rows(0).Cells("ConstReq").Value
                     End If
             End Select
         End If
@@ -242,6 +245,12 @@ L0:
         Call LogError("frmSettings.GridView_CellValidated " & "Line " & Err.Erl, Err.Number, Err.Description, True)
         Exit Sub
     End Sub
+
+    'Nel concentration is per unit of DM, the others are a percent of DM
+    Private Function ConPctFactor(ByVal dgv As DataGridView, ByVal intRow As Integer) As Decimal
+        If CStr(dgv.Rows(intRow).Cells("ConstIndex").Value) = "Nel" Then Return 1
+        Return 100
+    End Function
 #End Region
 
 #Region "Form Button Events"
@@ -268,7 +277,8 @@ L0:
         Application.DoEvents()
 
         'verify that no issues are pending
-        If BalancerHalt = True Then frmRun.Dispose() : frmRun = Nothing : Exit Sub
+        If BalancerHalt = True And blnSolveFailed = True Then BalancerHalt = False
+        If BalancerHalt = True Then frmRun.Dispose() : frmRun = Nothing : Me.Cursor = Cursors.Default : Exit Sub
 
         'load feed data
         iFeedInputs = New List(Of iFeedInput)
@@ -348,8 +358,9 @@ L0:
         frmRun.Dispose()
         frmRun = Nothing
         Me.Cursor = Cursors.Default
-        ' Both failure paths set BalancerHalt, so any later Solve click returns at the halt check.
+        ' Both failure paths set BalancerHalt for the caller; a later Solve click here tries again.
         BalancerHalt = True
+        blnSolveFailed = True
         MsgBox(Translation.Translate("Error.NoFeedCost", "The feed cost data has not been specified for one or more feeds.", False), MsgBoxStyle.Exclamation, Translation.Translate("Title.Invalid", "", False))
         Exit Sub
 L1:
@@ -358,6 +369,7 @@ L1:
         frmRun = Nothing
         Me.Cursor = Cursors.Default
         BalancerHalt = True
+        blnSolveFailed = True
         Call LogError("frmSettings.butSolve.Click " & "Line " & Err.Erl, Err.Number, Err.Description, True)
         Exit Sub
     End Sub
