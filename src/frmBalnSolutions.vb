@@ -216,6 +216,7 @@ ErrHandler:
 ErrHandler:
 
         Me.Cursor = Cursors.Default
+        If Disp IsNot Nothing Then Disp.Dispose()
 
         Logging.LogError("frmSolutions.butAccept.Click Line " & Err.Erl, Err.Number, Err.Description, True)
 
