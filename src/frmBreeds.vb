@@ -50,9 +50,12 @@ PROC_ERR:
             Dim Ans As Integer
             Ans = MsgBox(Translate("Error.SaveChanges", "", False), MsgBoxStyle.YesNoCancel, Translate("Title.SaveChanges", "", False))
             If Ans = MsgBoxResult.Yes Then
-                ' Yes saves and then lets the close go on. No falls through and discards the
-                ' changes.
+                ' Yes saves and lets the close go on only if the save succeeded. No falls through
+                ' and discards the changes.
                 mnuSave.PerformClick()
+                If HasChanged Then
+                    GoTo PROC_CANCEL
+                End If
             End If
             If Ans = MsgBoxResult.Cancel Then
                 GoTo PROC_CANCEL
@@ -150,8 +153,7 @@ PROC_ERR:
         ' This pushes the value of a cell still being edited into the data before saving; without
         ' it, that value is lost.
         gvAppData.CommitEdit(DataGridViewDataErrorContexts.Commit)
-        Breeds.Save()
-        HasChanged = False
+        If Breeds.Save() Then HasChanged = False
 
 PROC_EXIT:
         Exit Sub
