@@ -113,7 +113,7 @@ ErrorCatch:
             RaiseEvent CatalogChanged()
         Else
             SelCatID = CInt(Me.ddCatalog.SelectedValue)
-            SelCatName = Me.ddCatalog.SelectedText.ToString
+            SelCatName = Me.ddCatalog.GetItemText(Me.ddCatalog.SelectedItem)
         End If
 
         Me.DialogResult = Windows.Forms.DialogResult.OK
