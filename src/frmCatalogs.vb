@@ -113,9 +113,11 @@ L1:
             End If
         End If
 
-        ' Every validated cell stamps the current login on its row, so each saved row records who
+        ' Every edited cell stamps the current login on its row, so each saved row records who
         ' last edited it.
-        gvAppData.Rows(RowIndex).Cells("LogUser").Value = Authorization.User.LoginUser
+        If gvAppData.IsCurrentCellDirty Then
+            gvAppData.Rows(RowIndex).Cells("LogUser").Value = Authorization.User.LoginUser
+        End If
 
         Exit Sub
 L0:
@@ -277,11 +279,14 @@ L0:
         On Error GoTo L0
 
         ' Rebinding replaces the previous data, dropping grid edits that were not saved.
+        Dim oldBind As intDataBind = dbBind
         dbBind = Repository.ActiveRep.Database.DataBind("SELECT * FROM RatCatalogs ORDER BY CatalogName")
+        _DelList.Clear()
 
         ' Only the designer columns are shown. They are matched to fields by DataPropertyName.
         gvAppData.AutoGenerateColumns = False
         gvAppData.DataSource = dbBind.DataView()
+        If oldBind IsNot Nothing Then oldBind.Dispose()
         HasChanged = False
 
         Exit Sub

@@ -231,9 +231,9 @@ ErrorHandler:
             End If
         End If
 
-        ' This runs for every validated cell, not only FeedRef, so any touched row records the
+        ' This runs for every edited cell, not only FeedRef, so any edited row records the
         ' current login user.
-        gvAppData.Rows(RowIndex).Cells("LogUser").Value = User.LoginUser
+        If gvAppData.IsCurrentCellDirty Then gvAppData.Rows(RowIndex).Cells("LogUser").Value = User.LoginUser
         Exit Sub
 
 ErrorHandler:

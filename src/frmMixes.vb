@@ -164,8 +164,8 @@ ErrorHandler:
             End If
         End If
 
-        ' LogUser is stamped on every validated cell, whether or not the value changed.
-        gvAppData.Rows(RowIndex).Cells("LogUser").Value = Authorization.User.LoginUser
+        ' LogUser is stamped only on an edited cell.
+        If gvAppData.IsCurrentCellDirty Then gvAppData.Rows(RowIndex).Cells("LogUser").Value = Authorization.User.LoginUser
 
         Exit Sub
 
