@@ -70,7 +70,7 @@ Partial Class frmConnect
         Me.ddAppConnect.Location = New System.Drawing.Point(82, 41)
         Me.ddAppConnect.Name = "ddAppConnect"
         Me.ddAppConnect.Size = New System.Drawing.Size(308, 21)
-        Me.ddAppConnect.Sorted = True
+        Me.ddAppConnect.Sorted = False
         Me.ddAppConnect.TabIndex = 2
         '
         'lblAppConnect
