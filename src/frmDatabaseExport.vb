@@ -42,6 +42,7 @@ ErrorHandler:
         fDialog.Filter = "Data Files (*.ncd)|*.ncd"
         fDialog.ShowDialog(mdiMain)
         FileNameText = fDialog.FileName.ToString
+        fDialog.Dispose()
 
         ' A cancelled dialog leaves FileName empty, so nothing is exported.
         If FileNameText.Length = 0 Then Exit Sub
@@ -71,6 +72,7 @@ ErrorHandler:
         Exit Sub
 
 ErrorHandler:
+        mdiMain.Cursor = Cursors.Default
         LogError("frmDatabaseExport.mnuSave.Click Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
