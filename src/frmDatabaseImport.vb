@@ -23,8 +23,6 @@ PROC_ERR:
     Private Sub frmDatabaseImport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         On Error GoTo PROC_ERR
 
-        ' Declining the warning sets _Halt, and a close is then cancelled here, keeping the dialog
-        ' open for a new selection.
         If _Halt Then
             e.Cancel = True
             Exit Sub
@@ -42,7 +40,6 @@ PROC_ERR:
         Dim Count As Integer
 
         If MsgBox(Translate("Message.DBImportWarning", "Warning:  This will replace all data in your database with the imported data.  All existing data will be permanently deleted.  Do you wish to continue?", False), MsgBoxStyle.YesNo, Translate("Form.DatabaseImport", "Database Import", False)) = MsgBoxResult.No Then
-            _Halt = True
             Exit Sub
         End If
         ' Cleared so that Me.Close below and later closes are not blocked.
@@ -63,6 +60,7 @@ PROC_ERR:
 
         Exit Sub
 PROC_ERR:
+        mdiMain.Cursor = Cursors.Default
         LogError("frmDatabaseImport.mnuSave.Click Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
