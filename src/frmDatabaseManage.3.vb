@@ -22,7 +22,7 @@ Partial Friend Class frmDatabaseManage
         For Each txRead In Repository.ActiveRep.Database.DataView("SELECT FeedType FROM MixMixes ORDER BY FeedType")
             ' Drops repeated FeedType values so each type appears once. The ORDER BY keeps the
             ' dropdown sorted.
-            If lstBackupMixType.Contains(txRead.Item("FeedType")) = False Then
+            If Not IsDBNull(txRead.Item("FeedType")) AndAlso lstBackupMixType.Contains(txRead.Item("FeedType")) = False Then
                 lstBackupMixType.Add(txRead.Item("FeedType"))
                 ddBackupMixType.Items.Add(Translation.Translate("Title." & txRead("FeedType"), txRead("FeedType"), False))
             End If

@@ -78,7 +78,7 @@ ErrHandler:
 
             ' The query has no DISTINCT, so duplicates are dropped here. The check is against the
             ' untranslated list, which stays in step with the combo.
-            If Not (lstRestoreMixType.Contains(grw("FeedType"))) Then
+            If Not IsDBNull(grw("FeedType")) AndAlso Not (lstRestoreMixType.Contains(grw("FeedType"))) Then
                 lstRestoreMixType.Add(grw("FeedType"))
                 ddRestoreMixType.Items.Add(Translation.Translate("Title." & grw("FeedType"), CStr(grw("FeedType")), False))
             End If
@@ -138,17 +138,17 @@ ErrHandler:
         ddRestoreRationClient.ValueMember = "ClientRef"
         ddRestoreRationClient.DisplayMember = "ClientName"
 
-        ' All four combos bind the same DataTable. On one form they share one binding position, so
-        ' picking a client in one combo moves the other three as well.
-        ddRestoreMixClient.DataSource = dtClient
+        ' All four combos show the same DataTable. Each of the other three binds its own DataView,
+        ' so each combo keeps its own binding position.
+        ddRestoreMixClient.DataSource = New DataView(dtClient)
         ddRestoreMixClient.ValueMember = "ClientRef"
         ddRestoreMixClient.DisplayMember = "ClientName"
 
-        ddRestoreFeedClient.DataSource = dtClient
+        ddRestoreFeedClient.DataSource = New DataView(dtClient)
         ddRestoreFeedClient.ValueMember = "ClientRef"
         ddRestoreFeedClient.DisplayMember = "ClientName"
 
-        ddRestoreSampleClient.DataSource = dtClient
+        ddRestoreSampleClient.DataSource = New DataView(dtClient)
         ddRestoreSampleClient.ValueMember = "ClientRef"
         ddRestoreSampleClient.DisplayMember = "ClientName"
 
@@ -179,15 +179,15 @@ ErrHandler:
         ddRestoreRationMill.ValueMember = "MillRef"
         ddRestoreRationMill.DisplayMember = "MillName"
 
-        ddRestoreMixMill.DataSource = dtRestoreMill
+        ddRestoreMixMill.DataSource = New DataView(dtRestoreMill)
         ddRestoreMixMill.ValueMember = "MillRef"
         ddRestoreMixMill.DisplayMember = "MillName"
 
-        ddRestoreFeedMill.DataSource = dtRestoreMill
+        ddRestoreFeedMill.DataSource = New DataView(dtRestoreMill)
         ddRestoreFeedMill.ValueMember = "MillRef"
         ddRestoreFeedMill.DisplayMember = "MillName"
 
-        ddRestoreSampleMill.DataSource = dtRestoreMill
+        ddRestoreSampleMill.DataSource = New DataView(dtRestoreMill)
         ddRestoreSampleMill.ValueMember = "MillRef"
         ddRestoreSampleMill.DisplayMember = "MillName"
 
