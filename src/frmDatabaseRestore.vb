@@ -42,9 +42,11 @@ ErrorHandler:
             ' Keeps the dialog open with nothing selected: FormClosing cancels while _Halt is set.
             _Halt = True
         Else
-            ' Each entry is the file name plus an optional " (date)" suffix, so the first
-            ' space-separated part is the file name.
-            SelFile = _Path & "\" & lbSettings.SelectedItem.ToString.Split(" "c)(0)
+            ' Each entry is the file name plus an optional " (date)" suffix, so the text
+            ' before the last " (" of an entry ending in ")" is the file name.
+            Dim sel As String = lbSettings.SelectedItem.ToString
+            If sel.EndsWith(")") AndAlso sel.LastIndexOf(" (") >= 0 Then sel = sel.Substring(0, sel.LastIndexOf(" ("))
+            SelFile = _Path & "\" & sel
             _Halt = False
             Me.Close()
         End If
@@ -78,13 +80,12 @@ ErrorHandler:
             Dim n As Integer
             Dim t As Integer
             ' Mid is 1-based: characters 1-4 are the year, 5-6 the month, 7-8 the day, and 10-13
-            ' are two more numbers. A non-digit there raises an error and stops listing the
-            ' remaining files.
-            m = CInt(Mid(f.Name, 5, 2))
-            d = CInt(Mid(f.Name, 7, 2))
-            y = CInt(Mid(f.Name, 1, 4))
-            n = CInt(Mid(f.Name, 10, 2))
-            t = CInt(Mid(f.Name, 12, 2))
+            ' are two more numbers. A non-digit there leaves the date off that entry.
+            Dim ok As Boolean = Integer.TryParse(Mid(f.Name, 5, 2), m) AndAlso _
+                Integer.TryParse(Mid(f.Name, 7, 2), d) AndAlso _
+                Integer.TryParse(Mid(f.Name, 1, 4), y) AndAlso _
+                Integer.TryParse(Mid(f.Name, 10, 2), n) AndAlso _
+                Integer.TryParse(Mid(f.Name, 12, 2), t)
 
             Dim tempDate As String = System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat.ShortDatePattern
             ' Two-letter tokens are replaced before single letters. For example, "M/d/yyyy" with
@@ -98,7 +99,7 @@ ErrorHandler:
 
             Dim tempName As String = f.Name
             ' If the result does not parse as a date, only the bare file name is shown.
-            If IsDate(tempDate) Then tempName += " (" & tempDate & ")"
+            If ok AndAlso IsDate(tempDate) Then tempName += " (" & tempDate & ")"
             lbSettings.Items.Add(tempName)
         Next
         Exit Sub
