@@ -12,8 +12,8 @@ Friend Class frmFeed
     Private fdData As iFeedRec = Nothing
     Private fdUOM As UOMInt = Nothing
     ''' <summary>
-    ''' The record's class when the dialog opened. Loading the type list overwrites
-    ''' fdData.FeedClass before LoadData shows the class.
+    ''' The record's class when the dialog opened. Loading the type list selects the first
+    ''' class before LoadData shows this one.
     ''' </summary>
     Private fdClass As String = ""
 
@@ -90,6 +90,7 @@ PROC_ERR:
             iResult = MsgBox(Translation.Translate("Error.SaveChanges", "", False), MsgBoxStyle.YesNoCancel, Translation.Translate("Title.SaveChanges", "", False))
             If iResult = MsgBoxResult.Yes Then
                 Call Me.butSave.PerformClick()
+                If Me.HasChanged Then GoTo EXIT_SUB
             End If
             If iResult = MsgBoxResult.Cancel Then GoTo EXIT_SUB
         End If
@@ -136,10 +137,10 @@ PROC_ERR:
                     End If
                     If sender.Name = "ddFeedType" Then
                         Call Me.LoadFeedClasses(colValue)
-                        ' When the type changes, fdData.FeedClass is set straight away to the
+                        ' When the type changes, the class drop-down is set straight away to the
                         ' first entry of the new class list. This happens only if that list has
                         ' entries.
-                        If Me.ddFeedClass.Items.Count > 0 Then fdData.FeedClass = Me.ddFeedClass.SelectedValue
+                        If Me.ddFeedClass.Items.Count > 0 Then Me.ddFeedClass.SelectedIndex = 0
                     End If
                     If sender.Name = "ddFeedClass" Then
                         Call Me.LoadProcessFactor(colValue)
@@ -330,6 +331,7 @@ PROC_ERR:
         On Error GoTo PROC_ERR
         If MsgBox(Translation.Translate("Error.Delete", "", False), MsgBoxStyle.YesNo, Translation.Translate("Title.Delete", "", False)) = MsgBoxResult.No Then Exit Sub
         fdData._FeedRec.Delete(False)
+        Me.HasChanged = False
         RaiseEvent FeedChanged(Me, Nothing)
         Me.Close()
 
@@ -457,9 +459,8 @@ PROC_ERR:
         Me.txtFeedRef.Enabled = (Me.fdData.FeedRef.Length = 0)
         Me.txtFeedName.Text = Me.fdData.FeedName
         ' Setting the feed type reloads the class list through Form_SelectionChanged, which also
-        ' sets fdData.FeedClass to the first class, so the class read in New is put back and the
-        ' type is set before the class. Setting the class then calls LoadProcessFactor, which
-        ' overwrites the process factor text box.
+        ' selects the first class, so the type is set before the class read in New. Setting the
+        ' class then calls LoadProcessFactor, which overwrites the process factor text box.
         Me.ddFeedType.SelectedValue = Me.fdData.FeedType
         Me.fdData.FeedClass = Me.fdClass
         Me.ddFeedClass.SelectedValue = Me.fdClass
