@@ -173,13 +173,15 @@ ErrorHandler:
     Private Sub lbReturn_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles lbReturn.DoubleClick
         On Error GoTo ErrorHandler
 
-        ' Substring(1) strips the F/M prefix to match the unprefixed FeedID in the grid. The row
+        ' The grid FeedID is given the current F/M prefix before it is compared with the stored ID. The row
         ' is deleted first, so the CellValueChanged raised by unticking finds nothing left to
         ' remove.
-        Dim sFeedID As String = dtReturn.Rows(lbReturn.SelectedIndex).Item("FeedID").ToString.Substring(1)
+        Dim sFeedID As String = dtReturn.Rows(lbReturn.SelectedIndex).Item("FeedID").ToString
+        Dim sPref As String = "F"
+        If CInt(ddTableSource.SelectedItem.Item("TableSource")) = eFieldSource.Mix Then sPref = "M"
         dtReturn.Rows(lbReturn.SelectedIndex).Delete()
         For Each dgRow As DataGridViewRow In gvSelect.Rows
-            If dgRow.Cells("FeedID").Value.ToString = sFeedID Then
+            If sPref & dgRow.Cells("FeedID").Value.ToString = sFeedID Then
                 dgRow.Cells("Checked").Value = False
             End If
         Next
