@@ -83,7 +83,7 @@ ErrHandler:
     Private Sub gvSamples_CellMouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles gvSamples.CellMouseUp
         On Error GoTo ErrHandler
 
-        If gvSamples.CurrentRow Is Nothing Then Exit Sub
+        If e.RowIndex < 0 OrElse gvSamples.CurrentRow Is Nothing Then Exit Sub
 
         ' Clicking any cell toggles the row's checkbox. The row is taken from CurrentRow, not from
         ' the clicked cell's row.
@@ -547,7 +547,7 @@ ErrHandler:
                     If col.DataPropertyName <> "LogDate" Then
                         If _OrigFeedRec.Fields.Contains(col.DataPropertyName) Then
                             Select Case _OrigFeedRec(col.DataPropertyName).FieldType
-                                Case eFieldType.eDecimal
+                                Case eFieldType.eDecimal, eFieldType.eInteger
                                     If IsNumeric(row.Cells(col.Name).Value) Then
                                         ' -1 marks a sample value as absent, so the feed keeps its
                                         ' own value for that field.
@@ -562,8 +562,8 @@ ErrHandler:
                                             If col.DataPropertyName = "RUPPct" Then _OrigFeedRec("RDPPct").DispValue = 100 - row.Cells(col.Name).Value
                                         End If
                                     End If
-                                ' Fields that are not decimal are copied as they are, without the
-                                ' -1 test.
+                                ' Fields that are not decimal or integer are copied as they are,
+                                ' without the -1 test.
                                 Case Else
                                     _OrigFeedRec(col.DataPropertyName).DispValue = row.Cells(col.Name).Value
                             End Select
