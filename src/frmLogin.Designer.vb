@@ -75,6 +75,7 @@ Partial Class frmLogin
         Me.txtPassword.Location = New System.Drawing.Point(79, 68)
         Me.txtPassword.MaxLength = 50
         Me.txtPassword.Name = "txtPassword"
+        Me.txtPassword.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
         Me.txtPassword.Size = New System.Drawing.Size(157, 20)
         Me.txtPassword.TabIndex = 4
         '
