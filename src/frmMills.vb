@@ -52,6 +52,7 @@ ErrorHandler:
             Dim iResult As Integer = MsgBox(Translation.Translate("Error.SaveChanges", "", False), MsgBoxStyle.YesNoCancel, Translation.Translate("Title.SaveChanges", "", False))
             If iResult = MsgBoxResult.Yes Then
                 mnuSave.PerformClick()
+                If Me.HasChanged Then GoTo Canceled
             End If
             If iResult = MsgBoxResult.Cancel Then GoTo Canceled
         End If
