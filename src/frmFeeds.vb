@@ -81,6 +81,7 @@ ErrorHandler:
             Select Case MsgBox(Translate("Error.SaveChanges", "", False), MsgBoxStyle.YesNoCancel, Translate("Title.SaveChanges", "", False))
                 Case MsgBoxResult.Yes
                     mnuSave.PerformClick()
+                    If HasChanged Then e.Cancel = True : Exit Sub
 
                 Case MsgBoxResult.No
 

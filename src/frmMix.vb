@@ -114,8 +114,10 @@ Err_Handler:
 
             'Save
             If Response = MsgBoxResult.Yes Then
-                ' PerformClick runs the save before the close continues.
+                ' PerformClick runs the save before the close continues. A failed save leaves
+                ' HasChanged set, and the form stays open.
                 mnuSave.PerformClick()
+                If HasChanged = True Then GoTo Err_Exit
             End If
 
             'Cancel close
@@ -435,6 +437,7 @@ Err_Handler:
         Exit Sub
 
 Err_Handler:
+        _FormInt.WaitOff("")
         Logging.LogError("frmMix.mnuSave.Click Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
