@@ -129,6 +129,7 @@ ErrorHandler:
             ddFeedClass.Enabled = True
         Else
             ddFeedClass.Enabled = False
+            FeedClass = ""
         End If
 
         Exit Sub
