@@ -48,11 +48,13 @@ Partial Friend Class frmMixReport
         If Not MillObj.Mills(_MixInt._MixRec.Item("MillRef").DataValue) Is Nothing Then _MillName = MillObj.Mills(_MixInt._MixRec.Item("MillRef").DataValue).MillName
         'Set up calculations for as fed
         Dim _IsConAsFed As Boolean = CType(panOptions.Controls.Find("cbxConAsFed", True)(0), CheckBox).Checked
+        Dim _converted As Boolean = False
         Dim _msg As String = ""
         ' The object is declared inside the single-line If, so it is not kept. Only the
         ' constructor call has an effect, and the matching DMConcentration call after the report
         ' runs under the same condition.
         If _IsConAsFed = True Then Dim _conAsFed = New CalcInt(_MixInt, _MixInt._TotRec, Nothing, ePropertyName.DataValue, ePropertyName.AsFedConcentration)
+        _converted = _IsConAsFed
         If _IsConAsFed = True Then _msg = Translation.Translate("Message.ConAsFed", "Concentrations are expressed on an As Fed basis", False)
         'Add data to table
         With _tbl
@@ -79,7 +81,7 @@ Partial Friend Class frmMixReport
                             ' AsFedCon is replaced by each feed's share of the as-fed total rather
                             ' than its own value. For example, an AsFedAmt of 250 against an
                             ' AsFedTot of 1000 gives 25.
-                            _Row.Item(_oFeedField.FieldName) = _oFeed.Fields.Item("AsFedAmt").DispValue / _lRatTot * 100
+                            _Row.Item(_oFeedField.FieldName) = If(_lRatTot = 0, 0D, _oFeed.Fields.Item("AsFedAmt").DispValue / _lRatTot * 100)
                         Else
                             _Row.Item(_oFeedField.FieldName) = _oFeedField.DispValue
                         End If
@@ -135,6 +137,7 @@ Partial Friend Class frmMixReport
         _report.ShowDialog(My.Forms.mdiMain)
         'Return calculations
         If _IsConAsFed = True Then Dim _return = New CalcInt(_MixInt, _MixInt._TotRec, Nothing, ePropertyName.DataValue, ePropertyName.DMConcentration)
+        _converted = False
         'Return mix override
         _MixInt._MixRec = _save
         ' The table is disposed only after the dialog has closed.
@@ -142,6 +145,8 @@ Partial Friend Class frmMixReport
         Me.Cursor = Cursors.Default
         Exit Sub
 ErrorHandler:
+        If _converted = True Then Dim _undo = New CalcInt(_MixInt, _MixInt._TotRec, Nothing, ePropertyName.DataValue, ePropertyName.DMConcentration)
+        If _save IsNot Nothing Then _MixInt._MixRec = _save
         Me.Cursor = Cursors.Default
         LogError("frmMixReport.MixConfig.Run Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
