@@ -129,6 +129,7 @@ Partial Friend Class frmMixReport
 
 ErrorHandler:
         Cursor = Cursors.Default
+        If blnAsFed Then Dim clsCalcReset As New CalcInt(_MixInt, _MixInt._TotRec, Nothing, ePropertyName.DataValue, ePropertyName.DMConcentration)
         LogError("frmMixReport.MixReport.Run Line " & Err.Erl, Err.Number, Err.Description, True)
 
     End Sub

@@ -331,6 +331,7 @@ Partial Friend Class frmMixReport
 ' Restores the cursor and logs the error. The reloaded mix record from above stays in place.
 ErrorHandler:
         Cursor = Cursors.Default
+        If AsFedCon Then DMCalcInt = New CalcInt(_MixInt, _MixInt._TotRec, Nothing, ePropertyName.DataValue, ePropertyName.DMConcentration)
         LogError("frmMixReport.MixAnalysis.Run Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
