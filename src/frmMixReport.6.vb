@@ -202,6 +202,8 @@ Partial Friend Class frmMixReport
 
 errProc:
         Me.Cursor = Cursors.Default
+        If swMixRec IsNot Nothing Then _MixInt._MixRec = swMixRec
+        If blnAsFed Then calcFeed = New CalcInt(_MixInt, _MixInt._TotRec, Nothing, ePropertyName.DataValue, ePropertyName.DMConcentration)
         ' Erl is 0 unless the failing statement has a numeric line label.
         Logging.LogError("frmMixReport.MixCustom.Run Line " & Err.Erl, Err.Number, Err.Description)
     End Sub
