@@ -306,6 +306,7 @@ Partial Class frmMixReport
 errExit:
     Me.Cursor = System.Windows.Forms.Cursors.Default
     LogError("frmMixReport.MixSummary.Run Line " & CStr(Err.Erl), CStr(Err.Number), Err.Description, True)
+    If blnConAsFed And calDM Is Nothing Then calDM = New CalcInt(_MixInt, _MixInt._TotRec, Nothing, ePropertyName.DataValue, ePropertyName.DMConcentration) 'Back to DM
   End Sub
 #End Region
 
