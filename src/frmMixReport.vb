@@ -4,8 +4,8 @@ Partial Friend Class frmMixReport
 
 #Region " Privates "
     ''' <summary>
-    ''' While True, FormClosing cancels the close. Delete sets it so the dialog stays open, and Ok
-    ''' and Cancel reset it to False.
+    ''' While True, FormClosing cancels the close. Delete sets it while it runs so the dialog stays
+    ''' open, and Ok and Cancel reset it to False.
     ''' </summary>
     Private _Halt As Boolean = False                   ' Return Value
     ''' <summary>
@@ -99,7 +99,8 @@ Err:
     ' Date: 1/21/2009
     Private Sub frmMixReport_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         On Error GoTo Err
-        ' Cancelling here keeps the dialog open after a delete until Ok or Cancel clears the flag.
+        ' Cancelling here keeps the dialog open while a delete runs or after a report run halts,
+        ' until Ok or Cancel clears the flag.
         If _Halt Then
             e.Cancel = True
             Exit Sub
@@ -136,6 +137,7 @@ Err:
 
         ' Loading
         _IsLoading = True
+        _HasChanged = False
 
         ' Clear Current Reports
         _ReportOpts.Clear()
@@ -168,6 +170,7 @@ Err:
             End If
 
             ' Cache out the local settings for this report
+            If Not Me._ReportTable Is Nothing Then Me._ReportTable.Dispose()
             Me._ReportTable = Repository.LocalRep.Database.DataBind("SELECT * FROM AppSettings WHERE SettingType='Report' AND SettingName='" & _ReportSel.ReportName.Replace("'", "''") & "' AND SettingTarget='" & _ReportSel.StandardName.Replace("'", "''") & "' ORDER BY SettingKey")
 
             ' --------------
@@ -296,8 +299,10 @@ Err:
         ' Refresh the list
         Me.lbReport.DataSource = _ReportDefs.DataTable
 
+        _Halt = False
         Exit Sub
 Err:
+        _Halt = False
         Call LogError("frmMixReport.butDelete.Click Line " & Err.Erl, Err.Number, Err.Description, True)
         Exit Sub
     End Sub
