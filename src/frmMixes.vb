@@ -55,7 +55,7 @@ ErrorHandler:
         If HasChanged And mnuSave.Enabled Then
             Ans = MsgBox(Translation.Translate("Error.SaveChanges"), MsgBoxStyle.YesNoCancel, Translation.Translate("Title.SaveChanges"))
             If Ans = MsgBoxResult.Yes Then mnuSave.PerformClick()
-            If Ans = MsgBoxResult.Cancel Then
+            If Ans = MsgBoxResult.Cancel Or (Ans = MsgBoxResult.Yes And HasChanged) Then
                 e.Cancel = True
                 Exit Sub
             End If
@@ -152,7 +152,7 @@ ErrorHandler:
             ' The grid check catches references typed into other rows that are not saved yet.
             For Each dr As DataGridViewRow In gvAppData.Rows
                 If Not IsDBNull(dr.Cells("MixID").Value) Then
-                    If dr.Cells("MixID").Value <> SelMixID And dr.Cells("FeedRef").Value = SelFeedRef Then
+                    If dr.Cells("MixID").Value <> SelMixID AndAlso Not IsDBNull(dr.Cells("FeedRef").Value) AndAlso dr.Cells("FeedRef").Value IsNot Nothing AndAlso dr.Cells("FeedRef").Value = SelFeedRef Then
                         CheckRef = True
                     End If
                 End If
@@ -326,12 +326,15 @@ ErrorHandler:
             SelSQL &= ")"
         End If
 
+        Dim OldData As intDataBind = dbData
         dbData = Repository.ActiveRep.Database.DataBind(SelSQL)
         gvAppData.AutoGenerateColumns = False
         gvAppData.DataSource = dbData.DataView
-        ' Every refresh replaces dbData and clears HasChanged, so unsaved grid edits are dropped
-        ' here. The prompt in the DropDown handler is what protects them.
+        If OldData IsNot Nothing Then OldData.Dispose()
+        ' Every refresh replaces dbData, clears HasChanged and the queued deletes, so unsaved
+        ' grid edits are dropped here. The prompt in the DropDown handler is what protects them.
         HasChanged = False
+        _DelList.Clear()
 
         Exit Sub
 
