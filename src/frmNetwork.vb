@@ -82,8 +82,9 @@ ErrorHandler:
 
         Dim w As New FolderBrowserDialog
         w.SelectedPath = Repository.LocalRep.DataFolder
-        w.ShowDialog(mdiMain)
-        Me.txtNetDataDir.Text = w.SelectedPath.ToString
+        If w.ShowDialog(mdiMain) = DialogResult.OK Then
+            Me.txtNetDataDir.Text = w.SelectedPath.ToString
+        End If
 
         Exit Sub
 ErrorHandler:
