@@ -292,6 +292,7 @@ ErrHandler:
 
       FeedEdit = New frmFeed("Ration", CType(FeedGrid.Rows(RowIndex).DataBoundItem, iFeedRec), _RatInt._UOMInt)
       FeedEdit.Showdialog(Me)
+      FeedEdit.Dispose()
       Calculate(CType(FeedGrid.Rows(RowIndex).DataBoundItem, iFeedRec), Nothing)
       LoadFeedData(True)
 
@@ -308,6 +309,7 @@ ErrHandler:
 
     Exit Sub
 ErrHandler:
+    mdiMain.Cursor = Cursors.Default
     LogError(MySub & " Line " & Err.Erl, Err.Number, Err.Description, True)
 
   End Sub
@@ -328,6 +330,7 @@ ErrHandler:
     For Each MyRow In RowIndex
       LabSample = New frmLabSample(CType(_TabInt.FeedGrid.Rows(MyRow).DataBoundItem, iFeedRec)._FeedRec, _RatInt._UOMInt)
       LabSample.ShowDialog(Me)
+      LabSample.Dispose()
       Calculate(CType(_TabInt.FeedGrid.Rows(MyRow).DataBoundItem, iFeedRec), CType(_TabInt.FeedGrid.Rows(MyRow).DataBoundItem, iFeedRec)._FeedRec("DMPct"))
     Next
 
