@@ -44,6 +44,7 @@ Partial Class frmRation
         Exit Sub
 
 ErrorHandler:
+        _FormInt.WaitOff("")
         LogError("frmRation.mnuSave.Click Line " & Err.Erl, Err.Number, Err.Description, True)
 
     End Sub
@@ -123,7 +124,7 @@ ErrorHandler:
         Exit Sub
 
 ErrorHandler:
-        dlgRationSelect.Dispose()
+        If dlgRationSelect IsNot Nothing Then dlgRationSelect.Dispose()
         dlgRationSelect = Nothing
         _FormInt.WaitOff("")
         LogError("frmRation.mnuSave.Click Line " & Err.Erl, Err.Number, Err.Description, True)
@@ -219,6 +220,7 @@ ErrorHandler:
         ' it closes.
         frmFeedInput = New frmFeed("Ration", CType(_TabInt.FeedGrid(-1).CurrentRow.DataBoundItem, iFeedRec), _RatInt._UOMInt)
         frmFeedInput.Showdialog(Me)
+        frmFeedInput.Dispose()
         LoadFeedData(True)
         mdiMain.Cursor = Cursors.Default
         ' The ration is marked changed whatever the dialog returned.
@@ -226,6 +228,8 @@ ErrorHandler:
         Exit Sub
 
 ErrorHandler:
+        If frmFeedInput IsNot Nothing Then frmFeedInput.Dispose()
+        mdiMain.Cursor = Cursors.Default
         LogError("frmRation.mnuFeedsEdit.Click Line " & Err.Erl, Err.Number, Err.Description, True)
 
     End Sub
@@ -400,7 +404,7 @@ ErrorHandler:
         Exit Sub
 
 ErrorHandler:
-        dlgRationSelect.Dispose()
+        If dlgRationSelect IsNot Nothing Then dlgRationSelect.Dispose()
         dlgRationSelect = Nothing
         _FormInt.WaitOff("")
         LogError("frmRation.mnuOptionsCopy.Click Line " & Err.Erl, Err.Number, Err.Description, True)
@@ -423,12 +427,13 @@ ErrorHandler:
         ' The dialog result is not checked. An empty file name is what stops the import when
         ' nothing was picked.
         FileName = dlgOpenFile.FileName.ToString
+        dlgOpenFile.Dispose()
         If FileName.ToString.Length = 0 Then Exit Sub
         If File.Exists(FileName) = False Then Exit Sub
         fiCheck = New FileInfo(FileName)
         ' The ration name is the file name with its extension text removed, e.g. "herd.ncr" gives
         ' "herd". Replace removes every occurrence of that text, not only the trailing one.
-        RationName = fiCheck.Name.Replace(fiCheck.Extension, "")
+        If fiCheck.Extension.Length > 0 Then RationName = fiCheck.Name.Replace(fiCheck.Extension, "") Else RationName = fiCheck.Name
 
         CatalogID = _RatInt._RatRec("CatalogID").DataValue
         dlgCatalogSelect = New frmCatalogSelect(CatalogID, "")

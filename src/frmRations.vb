@@ -574,7 +574,7 @@ L0:
         tFile = New System.IO.FileInfo(sFilePath)
         ' The ration name is the file name with the extension removed, so "Mix.ncr" gives "Mix".
         ' Replace removes every occurrence, so "Mix.ncr.ncr" also gives "Mix".
-        sRation = tFile.Name.Replace(tFile.Extension, "")
+        If tFile.Extension.Length > 0 Then sRation = tFile.Name.Replace(tFile.Extension, "") Else sRation = tFile.Name
 
 
         iCatalogID = -1
@@ -712,7 +712,7 @@ L0:
         If sFilePath.ToString.Length = 0 Then Exit Sub
         If System.IO.File.Exists(sFilePath) = False Then Exit Sub
         tFile = New System.IO.FileInfo(sFilePath)
-        sRation = tFile.Name.Replace(tFile.Extension, "")
+        If tFile.Extension.Length > 0 Then sRation = tFile.Name.Replace(tFile.Extension, "") Else sRation = tFile.Name
 
 
         iCatalogID = -1
