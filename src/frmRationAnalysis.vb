@@ -158,9 +158,12 @@ ErrLabel:
 
         ' Refresh rebuilds the analysis from the current ration, then reloads the grid and status
         ' for the selected tab.
+        Dim oldAnalysisRec As AnalysisRec = _AnalysisRec
         _AnalysisRec = New AnalysisRec(_RatInt)
 
         Call ChangeTab(Nothing, Nothing)
+
+        If Not oldAnalysisRec Is Nothing Then oldAnalysisRec.Dispose()
 
         Exit Sub
 
