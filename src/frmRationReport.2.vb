@@ -244,6 +244,7 @@ ErrHandler:
         Exit Sub
 ErrHandler:
         Me.Cursor = Cursors.Default
+        If blnConAsFed Then CalcDM = New CalcInt(_RatInt, _RatInt._TotRec, Nothing, ePropertyName.DataValue, ePropertyName.DMConcentration)
         Call LogError("frmRationReport.RationReport.Run Line " & Err.Erl, Err.Number, Err.Description, True)
         Exit Sub
     End Sub

@@ -242,6 +242,7 @@ ErrorHandler:
 
 ErrorHandler:
     Cursor = Cursors.Default
+    If blnConAsFed Then calcReset = New CalcInt(_RatInt, _RatInt._TotRec, Nothing, ePropertyName.DataValue, ePropertyName.DMConcentration)
     LogError("frmRationReport.RationCustom.Run Line " & CStr(Err.Erl), CStr(Err.Number), Err.Description, True)
   End Sub
 
