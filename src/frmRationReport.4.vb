@@ -37,6 +37,7 @@ Partial Friend Class frmRationReport
         Dim datasources As List(Of Microsoft.Reporting.WinForms.ReportDataSource)
         Dim frmRep As frmReport
         Dim MixRecSave As MixRec
+        Dim bolMixSaved As Boolean
 
         ' Find(...)(0) fails unless MixConfig_Opt has already created controls with these names.
         ' The error handler then logs it.
@@ -106,6 +107,7 @@ Partial Friend Class frmRationReport
         dt.Columns.Add("MillName", GetType(String))
 
         MixRecSave = _RatInt._MixRec
+        bolMixSaved = True
         ' Swap in a MixRec for the chosen mix so FeedName and the cost fields come from that mix
         ' and not from the ration's current one.
         _RatInt._MixRec = New MixRec(eFieldSource.Ration, _RatInt._UOMInt, -1, strMixRef, _RatInt._RationID)
@@ -243,6 +245,8 @@ Partial Friend Class frmRationReport
         Exit Sub
 Err_Handler:
         Cursor = Cursors.Default
+        If bolMixSaved Then _RatInt._MixRec = MixRecSave
+        If bolConAsFed Then fc = New CalcInt(_RatInt, _RatInt._TotRec, Nothing, ePropertyName.DataValue, ePropertyName.DMConcentration)
         LogError("frmRationReport.MixConfig.Run Line " & Err.Erl, Err.Number, _
                  Err.Description, True)
     End Sub
@@ -387,7 +391,7 @@ Err_Handler:
         Dim dd_Mix As ComboBox
 
         dd_Mix = CType(Me.panOptions.Controls.Find("ddMix", True)(0), ComboBox)
-        If dd_Mix.Items.Contains(GetSetting(_ReportSel.ReportName, _ReportSel.StandardName, _
+        If MixListHas(dd_Mix, GetSetting(_ReportSel.ReportName, _ReportSel.StandardName, _
                                             dd_Mix.Name)) Then
             dd_Mix.SelectedValue = GetSetting(_ReportSel.ReportName, _ReportSel.StandardName, _
                                                 dd_Mix.Name)
@@ -420,4 +424,11 @@ Err_Handler:
         LogError("frmRationReport.MixConfig.Cust Line " & Err.Erl, Err.Number, _
                  Err.Description, True)
     End Sub
+
+    Private Function MixListHas(ByVal dd As ComboBox, ByVal strRef As String) As Boolean
+        For Each drv As DataRowView In dd.Items
+            If drv.Item("FeedRef").ToString() = strRef Then Return True
+        Next
+        Return False
+    End Function
 End Class
