@@ -369,6 +369,7 @@ Partial Friend Class frmRationReport
         ' This runs only after ShowDialog returns, so the report has already read every value
         ' while the as-fed setting was active.
         If blnConAsFed Then
+            blnConAsFed = False
             Dim DMCalc As New CalcInt(_RatInt, _RatInt._TotRec, Nothing, ePropertyName.DataValue, ePropertyName.DMConcentration)
         End If
 
@@ -381,6 +382,10 @@ Partial Friend Class frmRationReport
 
 Err_ErrorHandler:
         Me.Cursor = Cursors.Default
+        If blnConAsFed Then
+            blnConAsFed = False
+            Dim DMCalc As New CalcInt(_RatInt, _RatInt._TotRec, Nothing, ePropertyName.DataValue, ePropertyName.DMConcentration)
+        End If
         LogError("frmRationReport.RationSummary.Run Line " & Err.Erl, Err.Number, Err.Description, True)
 
     End Sub
