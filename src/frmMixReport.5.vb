@@ -241,6 +241,7 @@ Partial Friend Class frmMixReport
 
 ErrorHandler:
 
+        _IsLoading = False
         Me.Cursor = Cursors.Default
         LogError("frmMixReport.MixAnalysis.Ctr Line " & Err.Erl, Err.Number, Err.Description, True)
 

@@ -389,6 +389,7 @@ errProc:
         Exit Sub
 
 errProc:
+        _IsLoading = False
         Me.Cursor = Cursors.Default
         Logging.LogError("frmMixReport.MixCustom.Ctr Line " & Err.Erl, Err.Number, Err.Description)
 

@@ -169,6 +169,7 @@ Partial Friend Class frmMixReport
         Me.Cursor = Cursors.Default
         Exit Sub
 HandleErr:
+        _IsLoading = False
         Me.Cursor = Cursors.Default
         Logging.LogError("frmMixReport.MixSummary.Ctr Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub

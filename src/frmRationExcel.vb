@@ -876,6 +876,8 @@ ErrorRationList_Run:
 
 ErrorCustomLoad:
 
+        _IsLoading = False
+
         Me.Cursor = Cursors.Default
 
         Logging.LogError _

@@ -89,6 +89,7 @@ Partial Class frmRationReport
 ' Any failure, including a missing named control, is logged here and not raised, and the cursor is
 ' restored.
 ErrorHandler:
+        _IsLoading = False
         Me.Cursor = Cursors.Default
         Logging.LogError("frmRationReport.RationCustom.Ctr Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub

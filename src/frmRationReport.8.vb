@@ -233,6 +233,7 @@ Partial Friend Class frmRationReport
         _IsLoading = False
         Me.Cursor = Cursors.Default : Exit Sub
 HandleErr:
+        _IsLoading = False
         Me.Cursor = Cursors.Default
         Logging.LogError("frmRationReport.RationSummary.Ctr Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
