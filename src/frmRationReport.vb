@@ -215,7 +215,7 @@ ErrorHandler:
 
         'Check Close
         If _Halt Then
-            ' Delete sets this so the dialog stays open after a report is removed; Ok and Cancel
+            ' Delete sets this so the dialog stays open while a report is removed; Ok and Cancel
             ' clear it before closing.
             e.Cancel = True : Exit Sub
         End If
@@ -249,6 +249,7 @@ ErrorHandler:
 
         'Setup Loading
         _IsLoading = True
+        _HasChanged = False
         ' Options and controls of the previous report are dropped before the new report's
         ' procedures rebuild them; Ok stays disabled unless a known report loads.
         _ReportOpts.Clear()
@@ -269,6 +270,7 @@ ErrorHandler:
             If _ReportDefs.Contains(ReportType) Then _ReportSel = _ReportDefs(ReportType) Else GoTo ErrorHandler
             ' Apostrophes are doubled so report names containing them stay inside the SQL string
             ' literal. Ok saves this table after the save procedure runs.
+            If _ReportTable IsNot Nothing Then _ReportTable.Dispose()
             _ReportTable = Repository.LocalRep.Database.DataBind("SELECT * FROM AppSettings WHERE SettingType='Report' AND " & _
                 "SettingName='" & _ReportSel.ReportName.Replace("'", "''") & "' AND " & _
                 "SettingTarget='" & _ReportSel.StandardName.Replace("'", "''") & "' ORDER BY SettingKey")
@@ -396,9 +398,12 @@ ErrorHandler:
         'Reload Report Combo List
         lbReport.DataSource = _ReportDefs.DataTable
 
+        'Allow Closing
+        _Halt = False
         Exit Sub
 
 ErrorHandler:
+        _Halt = False
         LogError("frmRationReport.butDelete.Click Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
