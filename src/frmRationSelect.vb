@@ -113,7 +113,7 @@ ErrorHandler:
 
     Else
       SelCatID = CInt(ddCatalog.SelectedValue)
-      SelCatName = ddCatalog.SelectedText
+      SelCatName = ddCatalog.GetItemText(ddCatalog.SelectedItem)
     End If
 
     SelRatName = txtRationName.Text
