@@ -51,6 +51,7 @@ Friend Class frmRations
         Me.InitializeComponent()
         ' CatalogID preselects that catalog in the dropdown; 0 matches none.
         Me.SelCatID = CatalogID
+        Me.RationType = RationType
 
         Exit Sub
 L0:
@@ -110,8 +111,10 @@ L0:
         If Me.HasChanged = True And Me.mnuSave.Enabled = True Then
             Select Case MsgBox(Translation.Translate("Error.SaveChanges"), MsgBoxStyle.YesNoCancel, Translation.Translate("Title.SaveChanges"))
                 Case MsgBoxResult.Yes
-                    ' After a Yes save the close goes on; No closes without saving.
+                    ' After a successful Yes save the close goes on, and a failed save keeps the
+                    ' form open; No closes without saving.
                     Me.mnuSave.PerformClick()
+                    If Me.HasChanged = True Then GoTo L0
                 Case MsgBoxResult.Cancel
                     GoTo L0
             End Select
@@ -412,6 +415,7 @@ L0:
         If sMill.Length > 0 Then sCmd &= " AND (MillRef IS NULL OR MillRef='' OR MillRef='All' OR MillRef IN (" & sMill & "))"
         sCmd &= " ORDER BY RationDate DESC"
         ' Replaces the binding each refresh; edits not yet saved in the old view are lost.
+        Dim oldData As intDataBind = Me.dbData
         Me.dbData = Repository.ActiveRep.Database.DataBind(sCmd)
         For Each rData As DataRowView In Me.dbData.DataView
             ' Rations whose catalog has no RatCatalogs row have no key in colCat and keep the
@@ -422,6 +426,9 @@ L0:
         Next
         Me.gvAppData.AutoGenerateColumns = False
         Me.gvAppData.DataSource = Me.dbData.DataView
+        If oldData Is Nothing = False Then oldData.Dispose()
+        ' Deletes queued against the old view are dropped along with its other unsaved edits.
+        Me._DelList.Clear()
         Me.HasChanged = False
 
         Exit Sub
@@ -568,6 +575,7 @@ L0:
         ofdImport.Filter = "Ration Files (*.ncr)|*.ncr|All Files (*.*)|*.*"
         ofdImport.ShowDialog(mdiMain)
         sFilePath = ofdImport.FileName.ToString
+        ofdImport.Dispose()
         ' The dialog result is not checked; an empty FileName is what signals Cancel.
         If sFilePath.ToString.Length = 0 Then Exit Sub
         If System.IO.File.Exists(sFilePath) = False Then Exit Sub
@@ -709,6 +717,7 @@ L0:
         ofdImport.Filter = "Ration Files (*.ncr)|*.ncr|All Files (*.*)|*.*"
         ofdImport.ShowDialog(mdiMain)
         sFilePath = ofdImport.FileName.ToString
+        ofdImport.Dispose()
         If sFilePath.ToString.Length = 0 Then Exit Sub
         If System.IO.File.Exists(sFilePath) = False Then Exit Sub
         tFile = New System.IO.FileInfo(sFilePath)
