@@ -58,6 +58,7 @@ On Error GoTo Err_Handler
 ' Any failure while loading disposes the form instead of showing it.
 Err_Handler:
         Me.Cursor = Cursors.Default
+        LogError("frmReport.Load Line " & Err.Erl, Err.Number, Err.Description, True)
         Me.Dispose()
         Exit Sub
     End Sub
