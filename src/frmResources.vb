@@ -32,7 +32,9 @@ err_Renamed:
 			
 			Select Case MsgBox(Translation.Translate("Error.SaveChanges", "", False), MsgBoxStyle.YesNoCancel, Translation.Translate("Title.SaveChanges", "", False))
 				
-				Case MsgBoxResult.Yes : Me.mnuSave.PerformClick()
+				Case MsgBoxResult.Yes
+					Me.mnuSave.PerformClick()
+					If Me.HasChanged Then GoTo cancel_close
 				Case MsgBoxResult.Cancel : GoTo cancel_close
 				
 			End Select
@@ -166,6 +168,7 @@ err_Renamed:
 		
 		' TransOld and TransNew are empty columns, filled from the translations below.
 		Dim sSQL As String = "SELECT *,'' AS TransOld,'' AS TransNew FROM AppLinks ORDER BY LinkName"
+        Dim oldBind As intDataBind = Me.dbBind
         Me.dbBind = Repository.ActiveRep.Database.DataBind(sSQL)
 		
 		For Each row As DataRowView In Me.dbBind.DataView
@@ -177,6 +180,7 @@ err_Renamed:
         ' Only the designer's columns are shown, matched by DataPropertyName.
         Me.gvAppData.AutoGenerateColumns = False
         Me.gvAppData.DataSource = Me.dbBind.DataView
+        If oldBind IsNot Nothing Then oldBind.Dispose()
 		
 		Me.HasChanged = False
 		
