@@ -35,6 +35,7 @@ trap:
             If intResult = MsgBoxResult.Yes Then
                 'save the changes
                 Call mnuSave.PerformClick()
+                If HasChanged Then GoTo cleanup
             ElseIf intResult = MsgBoxResult.Cancel Then
                 'do not exit
                 GoTo cleanup
@@ -92,8 +93,8 @@ trap:
             End If
         End If
 
-        ' This reloads even when no dialog was shown, and it resets HasChanged.
-        Call mnuRefresh.PerformClick()
+        ' This reloads only when there are no unsaved changes, even when no dialog was shown.
+        If Not HasChanged Then Call mnuRefresh.PerformClick()
         Exit Sub
 trap:
         Call Logging.LogError("frmRoles.gvAppData.DoubleClick Line " & Err.Erl, Err.Number, Err.Description, True)
@@ -210,6 +211,7 @@ trap:
 
         'start our save
         Call dbBind.Save()
+        _DelList.Clear()
 
         ' This is reached only if every step succeeded. After a logged error the form stays marked
         ' as changed.
@@ -223,6 +225,8 @@ trap:
         On Error GoTo trap
 
         'initialize data bind
+        Dim oldBind As intDataBind = dbBind
+        _DelList.Clear()
         dbBind = Repository.ActiveRep.Database.DataBind("SELECT *, '' AS TransOld, '' AS TransNew FROM AppRoles")
         'pre-translate roles
         Dim dvRow As DataRowView
@@ -235,6 +239,7 @@ trap:
         'setup grid to view
         gvAppData.AutoGenerateColumns = False
         gvAppData.DataSource = dbBind.DataView
+        If oldBind IsNot Nothing Then oldBind.Dispose()
 
         HasChanged = False
         Exit Sub
