@@ -53,11 +53,18 @@ ErrorHandler:
 
         On Error GoTo ErrorHandler
 
-        ' Yes saves and then closes, No closes without saving, Cancel keeps the form open.
+        ' Commits a pending checkbox edit so CellValueChanged marks the form as changed.
+        If gvAppData.IsCurrentCellInEditMode Then gvAppData.CommitEdit(DataGridViewDataErrorContexts.Commit)
+
+        ' Yes saves and then closes unless the save fails, No closes without saving, Cancel keeps the form open.
         If HasChanged And mnuSave.Enabled Then
             Select Case MsgBox(Translate("Error.SaveChanges", "", False), MsgBoxStyle.YesNoCancel, Translate("Title.SaveChanges", "", False))
                 Case MsgBoxResult.Yes
                     mnuSave.PerformClick()
+                    If HasChanged Then
+                        e.Cancel = True
+                        Exit Sub
+                    End If
                 Case MsgBoxResult.Cancel
                     e.Cancel = True
                     Exit Sub
