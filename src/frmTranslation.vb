@@ -44,6 +44,10 @@ ErrorHandler:
             Select Case MsgBox(Translate("Error.SaveChanges", "", False), MsgBoxStyle.YesNoCancel, Translate("Title.SaveChanges", "", False))
                 Case MsgBoxResult.Yes
                     butSave_Click(sender, Nothing)
+                    If HasChanged Then
+                        e.Cancel = True
+                        Exit Sub
+                    End If
                 Case MsgBoxResult.Cancel
                     e.Cancel = True
                     Exit Sub
@@ -86,7 +90,7 @@ ErrorHandler:
         LogError("frmTranslation.tabTrans.Selecting Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
-    Private Sub txtTranslation_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTranslation.TextChanged
+    Private Sub txtTranslation_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTranslation.TextChanged, txtEnglish.TextChanged
         On Error Resume Next
         HasChanged = True
 
@@ -113,9 +117,9 @@ ErrorHandler:
                                             "INSERT INTO AppTranslations (TransRef,TransEnglish,Trans" & tabTrans.SelectedTab.Name & _
                                             ") VALUES ('','" & txtEnglish.Text.Replace("'", "''") & "','" & txtTranslation.Text.Replace("'", "''") & "')")
             End If
-            ' This reads back the new ID by the translation just saved, so later saves update this
-            ' row instead of inserting another.
-            SelTransID = CurRep.Database.DataValue("SELECT TransID FROM AppTranslations WHERE Trans" & tabTrans.SelectedTab.Name & "='" & txtTranslation.Text.Replace("'", "''") & "'", Nothing)
+            ' This reads back the new ID by the translation just saved, newest first, so later
+            ' saves update this row instead of inserting another.
+            SelTransID = CurRep.Database.DataValue("SELECT TransID FROM AppTranslations WHERE Trans" & tabTrans.SelectedTab.Name & "='" & txtTranslation.Text.Replace("'", "''") & "' ORDER BY TransID DESC", Nothing)
 
         Else
             ' Update
@@ -190,6 +194,7 @@ ErrorHandler:
         On Error GoTo ErrorHandler
         Dim CurRep As RepositoryObj = IIf(ActiveRep IsNot Nothing, ActiveRep, LocalRep)
 
+        Dim oldBind As intDataBind = dbBind
         dbBind = CurRep.Database.DataBind("SELECT * FROM AppTranslations WHERE TransID = " & SelTransID.ToString)
         If SelTransID = 0 Then
             ' A zero ID matches no row, so a blank row is added for Item(0) to bind to.
@@ -197,6 +202,9 @@ ErrorHandler:
         End If
         txtEnglish.DataBindings.Clear()
         txtTranslation.DataBindings.Clear()
+        If oldBind IsNot Nothing Then
+            oldBind.Dispose()
+        End If
         If tabTrans.SelectedTab.Name.ToString.ToLower = "english" Then
             lblEnglish.Text = "Reference"
             txtEnglish.DataBindings.Add("Text", dbBind.DataView.Item(0), "TransRef")
