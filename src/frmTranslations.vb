@@ -34,9 +34,10 @@ ErrorHandler:
         If HasChanged And mnuSave.Enabled Then
             Select Case MsgBox(Translate("Error.SaveChanges", "", False), MsgBoxStyle.YesNoCancel, Translate("Title.SaveChanges", "", False))
                 Case MsgBoxResult.Yes
-                    ' A failed save is logged inside the save handler, and closing still
-                    ' continues.
+                    ' A failed save is logged inside the save handler, and the form then
+                    ' stays open.
                     Call mnuSave.PerformClick()
+                    If HasChanged Then GoTo Canceled
                 Case MsgBoxResult.Cancel
                     GoTo Canceled
             End Select
@@ -78,6 +79,8 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         Dim resForm As Windows.Forms.DialogResult
+        ' The refresh after the dialog drops unsaved grid edits, so they are offered for saving first.
+        If HasChanged And mnuSave.Enabled Then If MsgBox(Translate("Error.SaveChanges", "", False), MsgBoxStyle.YesNo, Translate("Title.SaveChanges", "", False)) = MsgBoxResult.Yes Then Call mnuSave.PerformClick()
         With New frmTranslation(0)
             resForm = .ShowDialog(Me)
             If resForm = Windows.Forms.DialogResult.OK Then
@@ -96,6 +99,7 @@ ErrorHandler:
         If gvAppData.RowCount > 0 Then
             If gvAppData.CurrentRow IsNot Nothing Then
                 Dim resForm As Windows.Forms.DialogResult
+                If HasChanged And mnuSave.Enabled Then If MsgBox(Translate("Error.SaveChanges", "", False), MsgBoxStyle.YesNo, Translate("Title.SaveChanges", "", False)) = MsgBoxResult.Yes Then Call mnuSave.PerformClick()
                 With New frmTranslation(CInt(gvAppData.CurrentRow.Cells("TransID").Value))
                     resForm = .ShowDialog(Me)
                     If resForm = Windows.Forms.DialogResult.OK Then
@@ -162,11 +166,13 @@ ErrorHandler:
 
         ' Only the grid's data source is replaced here, not its columns. A language column added
         ' by import appears only after LoadLanguages runs again, which happens only on Load.
+        Dim dbOld As intDataBind = dbData
         dbData = Repository.ActiveRep.Database.DataBind("SELECT * FROM AppTranslations")
         ' Keeps the grid to the columns built by LoadLanguages, so TransRef, TransType and any
         ' other table fields stay hidden.
         gvAppData.AutoGenerateColumns = False
         gvAppData.DataSource = dbData.DataView()
+        If dbOld IsNot Nothing Then dbOld.Dispose()
 
         ' Rebinding drops the previous data view, so deletions and edits not yet saved are
         ' discarded along with the flag.
