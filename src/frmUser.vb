@@ -68,6 +68,10 @@ ErrorHandler:
             Response = MsgBox(Translate("Error.SaveChanges", "", False), MsgBoxStyle.YesNoCancel, Translate("Title.SaveChanges", "", False))
             If Response = MsgBoxResult.Yes Then
                 butSave_Click(sender, Nothing)
+                If HasChanged Then
+                    e.Cancel = True
+                    Exit Sub
+                End If
             End If
             If Response = MsgBoxResult.Cancel Then
                 e.Cancel = True
@@ -109,9 +113,10 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         If MsgBox(Translate("Error.Delete", "", False), MsgBoxStyle.YesNo, Translate("Title.Delete", "", False)) = MsgBoxResult.No Then Exit Sub
-        ActiveRep.Database.Execute("DELETE FROM RatCatalogsUsers WHERE UserName='" & txtUserName.Text.Replace("'", "''") & "'")
-        ActiveRep.Database.Execute("DELETE FROM SetClientsUsers WHERE UserName='" & txtUserName.Text.Replace("'", "''") & "'")
-        ActiveRep.Database.Execute("DELETE FROM SetMillsUsers WHERE UserName='" & txtUserName.Text.Replace("'", "''") & "'")
+        Dim StoredName As String = ActiveRep.Database.DataValue("SELECT UserName FROM AppUsers WHERE UserID=" & SelUserID.ToString, "").ToString
+        ActiveRep.Database.Execute("DELETE FROM RatCatalogsUsers WHERE UserName='" & StoredName.Replace("'", "''") & "'")
+        ActiveRep.Database.Execute("DELETE FROM SetClientsUsers WHERE UserName='" & StoredName.Replace("'", "''") & "'")
+        ActiveRep.Database.Execute("DELETE FROM SetMillsUsers WHERE UserName='" & StoredName.Replace("'", "''") & "'")
         ActiveRep.Database.Execute("DELETE FROM AppUsers WHERE UserID=" & SelUserID.ToString)
         DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
