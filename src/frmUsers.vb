@@ -33,10 +33,12 @@ ErrHandler:
         On Error GoTo ErrHandler
 
         ' Yes saves and closes, No closes without saving, Cancel keeps the form open. A failed
-        ' save is logged inside its own handler, so closing still goes on.
+        ' save is logged inside its own handler, and the form then stays open.
         If HasChanged And mnuSave.Enabled Then
             Select Case MsgBox(Translate("Error.SaveChanges", "", False), MsgBoxStyle.YesNoCancel, Translate("Title.SaveChanges", "", False))
-                Case MsgBoxResult.Yes : mnuSave.PerformClick()
+                Case MsgBoxResult.Yes
+                    mnuSave.PerformClick()
+                    If HasChanged Then GoTo ErrCancel
                 Case MsgBoxResult.Cancel : GoTo ErrCancel
             End Select
         End If
@@ -85,6 +87,7 @@ ErrHandler:
             ' An OK result reloads the grid, which also clears any deletions not yet saved.
             Case Windows.Forms.DialogResult.OK : mnuRefresh.PerformClick()
         End Select
+        dlgOpen.Dispose()
         dlgOpen = Nothing
         Exit Sub
 
@@ -102,6 +105,7 @@ ErrHandler:
                 Select Case dlgOpen.ShowDialog(Me)
                     Case Windows.Forms.DialogResult.OK : mnuRefresh.PerformClick()
                 End Select
+                dlgOpen.Dispose()
                 dlgOpen = Nothing
             End If
         End If
@@ -178,10 +182,12 @@ ErrHandler:
         RoleID.DisplayMember = "RoleName"
         RoleID.ValueMember = "RoleID"
 
+        Dim oldData As intDataBind = dbData
         dbData = Repository.ActiveRep.Database.DataBind("SELECT *, FirstName+' '+LastName AS FullName FROM AppUsers ORDER BY FirstName, LastName")
         ' Only the designer columns are shown. They bind by DataPropertyName.
         gvAppData.AutoGenerateColumns = False
         gvAppData.DataSource = dbData.DataView
+        If oldData IsNot Nothing Then oldData.Dispose()
         ' A fresh load drops any queued deletions.
         _DelList.Clear()
 
