@@ -311,7 +311,7 @@ End Class
 ''' </summary>
 Friend Class iAnalysisStr : Inherits iAnalysisField
     Private _UOMInt As UOMInt = Nothing
-    Private _FieldValue As String = 0
+    Private _FieldValue As String = ""
 
     Public Property DataValue() As String
         Get
