@@ -13,8 +13,8 @@ Friend Class iBalancerYield
         ' and 12.8 after gives 0.3.
         BalancerFeed.DMAmt = BalancerFeed.DMAmt + 1
         YieldPerKg = BalancerConstraint.ConstValue - FormerConst
-        ' On exit the feed's DMAmt is 0, whatever it held before.
-        BalancerFeed.DMAmt = 0
+        ' On exit the feed's DMAmt is restored to what it held before.
+        BalancerFeed.DMAmt = FormerVal
     End Sub
 End Class
 
