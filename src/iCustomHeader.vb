@@ -27,8 +27,10 @@ Friend Class iCustomHeader
 
         ' This must stay ahead of the suffix tests. Percent units total in the ration's amount
         ' unit.
-        If FeedUOM = "ppm" Or FeedUOM = "ppb" Then
+        If FeedUOM = "ppm" Then
             TotUOM = "mg"
+        ElseIf FeedUOM = "ppb" Then
+            TotUOM = "µg"
         ElseIf FeedUOM.StartsWith("pct") Then
             TotUOM = AmountUOM
         ElseIf FeedUOM.EndsWith("/kg") Then
