@@ -727,7 +727,7 @@ Partial Class mdiMain
         '
         Me.mnuExit.Image = My.Resources.Resources.close
         Me.mnuExit.Name = "mnuExit"
-        Me.mnuExit.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.X), System.Windows.Forms.Keys)
+        Me.mnuExit.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.Q), System.Windows.Forms.Keys)
         Me.mnuExit.Size = New System.Drawing.Size(53, 20)
         Me.mnuExit.Tag = "Action.Exit"
         Me.mnuExit.Text = "E&xit"
