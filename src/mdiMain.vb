@@ -250,6 +250,8 @@ ErrorHandler:
 
         Exit Sub
 ErrorHandler:
+        Me.Cursor = Cursors.Default
+
         Call Logging.LogError("mdiMain.mnuSetupBreeds.Click Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
@@ -536,6 +538,8 @@ ErrorHandler:
 
         Exit Sub
 ErrorHandler:
+        Me.Cursor = Cursors.Default
+
         Call Logging.LogError("mdiMain.mnuUtilsZipDB.Click Line " & Err.Erl, Err.Number, Err.Description, True)
     End Sub
 
