@@ -34,6 +34,18 @@ Public Class DatabaseUtilityTests
     End Sub
 
     <Fact>
+    Public Sub RestoreList_ABackupRenamedWithASpace_IsListedAndPicked()
+        Dialogs(Sub() Repository.ActiveRep.Database.BackupDatabase(), Press("OK"))
+        Dim Folder As String = Path.Combine(Data, "backups", "database")
+        File.Move(Directory.GetFiles(Folder, "*.ncb").Single, Path.Combine(Folder, "old backup.ncb"))
+        Dim F As New frmDatabaseRestore(Folder)
+        Dialogs(Sub() F.Show())
+        CType(F.Controls.Find("lbSettings", True)(0), ListBox).SelectedIndex = 0
+        F.butSave.PerformClick()
+        Assert.True(File.Exists(F.SelFile))
+    End Sub
+
+    <Fact>
     Public Sub ExportThenImport_BringsTheChosenDataSetsBack()
         Execute("INSERT INTO SetClients (ClientRef,ClientName) VALUES ('C1','Smith Farm')")
         Execute("INSERT INTO RatCatalogs (CatalogName) VALUES ('Herd')")
