@@ -46,6 +46,24 @@ Public Class DatabaseUtilityTests
     End Sub
 
     <Fact>
+    Public Sub BackupDatabase_AfterARationsFeedsAreAllRemoved_RestoresTheNextRationsFeeds()
+        Execute("INSERT INTO RatRations (CatalogID,RationType,RationName) VALUES (1,0,'Emptied')")
+        Execute("INSERT INTO RatRations (CatalogID,RationType,RationName) VALUES (1,0,'Fed')")
+        Execute("INSERT INTO RatFeeds (RationID,FeedName) VALUES (1,'Hay')")
+        Execute("INSERT INTO RatFeeds (RationID,FeedName) VALUES (2,'Corn')")
+        Execute("DELETE FROM RatFeeds WHERE RationID=1")
+        Dialogs(Sub() Repository.ActiveRep.Database.BackupDatabase(), Press("OK"))
+        Execute("DELETE FROM RatFeeds WHERE RationID=2")
+        Dialogs(Sub() Repository.ActiveRep.Database.RestoreDatabase(),
+                Sub(D)
+                    CType(D.Controls.Find("lbSettings", True)(0), ListBox).SelectedIndex = 0
+                    CType(D, frmDatabaseRestore).butSave.PerformClick()
+                End Sub, Press("OK"))
+        Assert.Equal("Corn", Stored("SELECT * FROM RatFeeds WHERE RationID=2", "FeedName"))
+        Assert.Equal("", ErrorsLogged())
+    End Sub
+
+    <Fact>
     Public Sub ExportThenImport_BringsTheChosenDataSetsBack()
         Execute("INSERT INTO SetClients (ClientRef,ClientName) VALUES ('C1','Smith Farm')")
         Execute("INSERT INTO RatCatalogs (CatalogName) VALUES ('Herd')")
