@@ -242,6 +242,62 @@ Public Class RationTests
         Assert.Equal("", ErrorsLogged())
     End Sub
 
+    <Fact>
+    Public Sub Lists_DeleteThenRefresh_SaveKeepsWhatTheListShowsAgain()
+        Dim CatA As Integer = AddCatalog("Herd A")
+        Dim RatID As Integer = SaveRation(NewRation("S-CSIL", 40D), "Ration A", CatA)
+        ' A refresh brings a deleted ration back, and a Save after it deletes nothing of it.
+        Dim F As New frmRations(CatA, eRationType.Ration)
+        Dialogs(Sub() F.Show())
+        F.gvAppData.CurrentCell = F.gvAppData.Rows(0).Cells("RationName")
+        Dialogs(Sub() F.mnuRecordDelete.PerformClick(), Press("Yes"))
+        F.mnuRefresh.PerformClick()
+        F.mnuSave.PerformClick()
+        F.mnuRefresh.PerformClick()
+        Assert.Equal("Ration A", Listed(F))
+        Assert.Equal("S-CSIL", Stored("SELECT * FROM RatFeeds WHERE RationID=" & RatID, "FeedRef"))
+        Dialogs(Sub() F.Close())
+
+        ' The same for a catalog, with no prompt to delete its rations.
+        Dim C As New frmCatalogs
+        Dialogs(Sub() C.Show())
+        C.gvAppData.CurrentCell = C.gvAppData.Rows(0).Cells("CatalogName")
+        Dialogs(Sub() C.mnuRecordDelete.PerformClick(), Press("Yes"))
+        C.mnuRefresh.PerformClick()
+        Dialogs(Sub() C.mnuSave.PerformClick())
+        Assert.Equal("Herd A", CatalogObj.Catalogs(CatA).CatalogName)
+        Assert.Equal(RatID.ToString, Stored("SELECT * FROM RatRations", "RationID"))
+        Dialogs(Sub() C.Close())
+        Assert.Equal("", ErrorsLogged())
+    End Sub
+
+    <Fact>
+    Public Sub Import_FileWithoutExtension_AddsTheRation()
+        Dim CatA As Integer = AddCatalog("Herd A")
+        SaveRation(NewRation("S-CSIL", 40D), "Ration A", CatA)
+        Dim F As New frmRations(CatA, eRationType.Ration)
+        Dialogs(Sub() F.Show())
+        ' The export is picked under All Files once its extension is taken off.
+        Dim NcrFile As String = Path.Combine(Repository.LocalRep.DataFolder, "ration.ncr")
+        Dim Plain As String = Path.Combine(Repository.LocalRep.DataFolder, "ration")
+        F.gvAppData.CurrentCell = F.gvAppData.Rows(0).Cells("RationName")
+        Dialogs(Sub() F.mnuOptionsExport.PerformClick(), PickFile(NcrFile), Press("OK"))
+        File.Move(NcrFile, Plain)
+        Dim PickCatalog As Action(Of Form) = Sub(D) CType(D, frmCatalogSelect).butOk.PerformClick()
+        Dialogs(Sub() F.mnuOptionsImport.PerformClick(), PickFile(Plain), PickCatalog, Press("OK"))
+        Assert.Equal("Ration A;Ration A 1", Listed(F))
+
+        ' The ration editor imports the same way.
+        Dim E As New frmRation(CatA, RationID("Ration A"), eRationType.Ration)
+        Dialogs(Sub() E.Show())
+        Dialogs(Sub() E.mnuOptionsImport.PerformClick(), PickFile(Plain), PickCatalog, Press("OK"))
+        Dialogs(Sub() E.Close())
+        F.mnuRefresh.PerformClick()
+        Assert.Equal("Ration A;Ration A 1;Ration A 2", Listed(F))
+        Dialogs(Sub() F.Close())
+        Assert.Equal("", ErrorsLogged())
+    End Sub
+
     ''' <summary>A new ration for a 2nd-lactation Holstein holding FeedRef, as-fed kg pairs from
     ''' SetFeeds, added through Add Feed and recalculated per feed as the feed grid does.</summary>
     Private Function NewRation(ParamArray FeedAmounts() As Object) As RatInt
