@@ -60,6 +60,21 @@ Public Class BalancerTests
     End Sub
 
     <Fact>
+    Public Sub Settings_SolveAfterAMissingCost_SolvesWithThatFeedLeftOut()
+        Dim R As RatInt = NewRation("S-CSIL", "S-LHAY", "S-CORNFG", "S-SBM48", "S-WMIDDS", "S-DDGS")
+        R._FeedInt.Feed("S-DDGS")("CostAmt").DataValue = 0
+        Balancer.BalancerData = Nothing
+        Dim fS As frmBalnSettings = Settings(R)
+        Dialogs(Sub() fS.butSolve.PerformClick(), Press("OK"))
+        Assert.Null(Balancer.BalancerData)
+        ' The user unticks the feed with no cost and solves again.
+        For Each Row As DataGridViewRow In fS.gvFeeds.Rows
+            If Row.Cells("FeedName").Value = R._FeedInt.Feed("S-DDGS")("FeedName").DispValue Then Row.Cells("FeedEnabled").Value = False
+        Next
+        Solve(fS)
+    End Sub
+
+    <Fact>
     Public Sub RunningForm_CancelWhilePaused_StopsTheSolver()
         Solve(Settings(NewRation("S-CSIL", "S-LHAY", "S-CORNFG", "S-SBM48", "S-WMIDDS", "S-DDGS")))
         Balancer.frmRun = New frmRunning("Balancing", True)

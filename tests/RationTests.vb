@@ -197,6 +197,24 @@ Public Class RationTests
     End Sub
 
     <Fact>
+    Public Sub RequirementsAndAnalysis_AtDaysInMilk315And365_AreComputed()
+        Dim R As RatInt = NewRation("S-CSIL", 40D, "S-SBM48", 3D)
+        R._RatRec("BodyCondScore").DataValue = 3
+        ' Day 315 ends the condition gain term and day 365 the weight gain term.
+        For Each Days As Integer In {315, 365}
+            R._RatRec("DaysInMilk").DataValue = Days
+            Dim A As AnalysisRec = Nothing
+            Dialogs(Sub()
+                        R.Calculate(Nothing, Nothing)
+                        A = New AnalysisRec(R)
+                    End Sub)
+            Assert.True(R._TotRec.ReqDataValues.NelReq > 0)
+            Assert.NotEqual("", A("ForCon").DispValue)
+        Next
+        Assert.Equal("", ErrorsLogged())
+    End Sub
+
+    <Fact>
     Public Sub Units_PoundRationShowsKilogramValuesConverted()
         Dim R As RatInt = NewRation("S-CSIL", 40D)
         R._UOMInt.AmountUOM = "lb"
