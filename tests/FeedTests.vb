@@ -84,6 +84,18 @@ Public Class FeedTests
     End Sub
 
     <Fact>
+    Public Sub ImportFeed_FeedWithoutRef_IsSkippedAndTheNextImported()
+        Dim F As frmFeeds = OpenList("User")
+        Dim NcfFile As String = Path.Combine(Repository.LocalRep.DataFolder, "import", "noref.ncf")
+        File.WriteAllLines(NcfFile, {"Feeds File", "Begin Feed", "FeedName" & vbTab & "No Ref", "End Feed",
+                                     "Begin Feed", "FeedRef" & vbTab & "T2", "FeedName" & vbTab & "Second", "FeedSource" & vbTab & "User", "End Feed"})
+        Dialogs(Sub() F.mnuOptionsImport.PerformClick(), PickFile(NcfFile))
+        Assert.Equal("T2|Second", Stored("SELECT * FROM SetFeeds WHERE FeedSource='User'", "FeedRef", "FeedName"))
+        Dialogs(Sub() F.Close())
+        Assert.Equal("", ErrorsLogged())
+    End Sub
+
+    <Fact>
     Public Sub ImportLabSample_ReadsEachFormat_IntoTheLabList()
         Dim F As frmFeeds = OpenList("Lab")
         Dim Folder As String = Path.Combine(Repository.LocalRep.DataFolder, "import")
