@@ -136,6 +136,22 @@ Public Class FeedTests
         Assert.Equal("", ErrorsLogged())
     End Sub
 
+    <Fact>
+    Public Sub ImportLabSample_KilogramFile_KeepsItsEnergiesForAPoundUser()
+        OpenList("Lab").Close()
+        Dim Amino As String = Path.Combine(Repository.LocalRep.DataFolder, "import", "amino.ncls")
+        File.WriteAllText(Amino, "AminoCow Lab Analysis File" & vbCrLf & "Version 4.0 [kg]" & vbCrLf & "Reference" & vbTab & "AC1" & vbCrLf &
+                "Feed" & vbTab & "Amino Hay" & vbCrLf & "NEL" & vbTab & "1.6" & vbCrLf & "End Feed" & vbCrLf & "End File")
+        Repository.AmountUOM = "lb" : Repository.EnergyUOM = "mcal/lb"
+        Try
+            Dialogs(Sub() LabSampleImport.ImportOtherLabSample(Amino), Press("OK"))
+        Finally
+            Repository.AmountUOM = "kg" : Repository.EnergyUOM = "mcal/kg"
+        End Try
+        Assert.Equal(1.6D, CDec(Stored("SELECT * FROM SetSamples", "NelEnr")))
+        Assert.Equal("", ErrorsLogged())
+    End Sub
+
     ''' <summary>A fresh data folder with the feed list of Source open, as the Feeds menu shows it.</summary>
     Private Function OpenList(ByVal Source As String) As frmFeeds
         StartFresh()

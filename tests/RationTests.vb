@@ -230,6 +230,19 @@ Public Class RationTests
     End Sub
 
     <Fact>
+    Public Sub Units_LiquidBulkAndMilligramPairs_ConvertBothWays()
+        ' A gallon holds 3.785 liters, a short ton is 0.907 tonne and a gram 1000 mg.
+        Assert.Equal(3.7854D, ConvertUOMValue(1D, "g/liter", "g/gallon", 4))
+        Assert.Equal(1D, ConvertUOMValue(3.78541178D, "mg/gallon", "mg/liter", 4))
+        Assert.Equal(0.9072D, ConvertUOMValue(1D, "ton", "tonne", 4))
+        Assert.Equal(1D, ConvertUOMValue(0.90718474D, "tonne", "ton", 4))
+        Assert.Equal(453.5924D, ConvertUOMValue(1D, "g/kg", "mg/lb", 4))
+        Assert.Equal(1D, ConvertUOMValue(453.59237D, "mg/lb", "g/kg", 4))
+        Assert.Equal(2.2046D, ConvertUOMValue(1D, "kg/liter", "lb/liter", 4))
+        Assert.Equal(1D, ConvertUOMValue(2.20462262D, "lb/liter", "kg/liter", 4))
+    End Sub
+
+    <Fact>
     Public Sub NutrientTabs_RevisitedAndSorted_KeepOneHeaderAndSortByField()
         Dim R As RatInt = NewRation("S-CSIL", 40D, "S-SBM48", 3D)
         Dim Frm As New Form, Tabs As New TabControl With {.Dock = DockStyle.Fill}

@@ -298,4 +298,47 @@ Public Class ReportTests
         NoErrorLogged()
         StopProgram()
     End Sub
+
+    <Fact>
+    Public Sub Import_NittanyCowFeedLeftOpen_IsSavedWithItsOwnRation()
+        StartFresh()
+        Dim Cat As intDataBind = Repository.ActiveRep.Database.DataBind("SELECT * FROM RatCatalogs")
+        Cat.Insert()("CatalogName") = "Herd A"
+        Cat.Save()
+        RationImport.ImportNittanyCowRation(Repository.ActiveRep.Database.DataValue("SELECT CatalogID FROM RatCatalogs", 0), Lines(
+            "Begin Ration", "RationName=First", "Begin Feed", "FeedRef=S-CSIL", "FeedName=Corn Silage", "AsFedAmt=30",
+            "Begin Ration", "RationName=Second", "Begin Feed", "FeedRef=S-LHAY", "FeedName=Alfalfa hay", "AsFedAmt=10", "End Feed", "End Ration", "End File"))
+        Dim Got = From r In Repository.ActiveRep.Database.DataView("SELECT * FROM RatRations").Cast(Of DataRowView)
+                  From f In Repository.ActiveRep.Database.DataView("SELECT * FROM RatFeeds WHERE RationID=" & r("RationID")).Cast(Of DataRowView)
+                  Select r("RationName") & "|" & f("FeedRef")
+        Assert.Equal({"First|S-CSIL", "Second|S-LHAY"}, Got.OrderBy(Function(g) g).ToArray)
+        NoErrorLogged()
+        StopProgram()
+    End Sub
+
+    <Fact>
+    Public Sub Import_XmlUnderACommaDecimalCulture_ReadsTheDotDecimals()
+        StartFresh()
+        Dim Cat As intDataBind = Repository.ActiveRep.Database.DataBind("SELECT * FROM RatCatalogs")
+        Cat.Insert()("CatalogName") = "Imports"
+        Cat.Save()
+        Dim CatID As Integer = Repository.ActiveRep.Database.DataValue("SELECT CatalogID FROM RatCatalogs", 0)
+        Dim Analysis As String = String.Concat({"sampleid>S1", "describe>silage", "datesampled>2024-01-01", "drymatter>62.5", "aciddetergentfiber_dm>25", "neutraldetergentfiber_dm>40",
+            "nonfibercarbohydrates_dm>40", "starch_dm>30", "netenergylactation>0.7", "crudeprotein_dm>8", "crudefat_dm>3", "phosphorus_dm>0.2", "calcium_dm>0.2", "sulfur_dm>0.1",
+            "potassium_dm>1", "magnesium_dm>0.2", "sodium_dm>0", "chloride_dm>0.2", "copper_ppm>5", "iron_ppm>100", "manganese_ppm>30", "selenium_ppm>0", "zinc_ppm>20"}.Select(Function(e) "<" & e & "</" & e.Split(">"c)(0) & ">"))
+        File.WriteAllLines(Path.Combine(Home, "ration.xml"), {"<?xml version=""1.0"" encoding=""UTF-8""?>", "<Farm><feeds><feed>" & Analysis & "</feed></feeds>",
+                     "<Ration><Rationinfo/><Feed><sampleid>S1</sampleid><feedname>Corn silage</feedname><feedcost>0</feedcost><feedamount>10</feedamount></Feed></Ration></Farm>"})
+        Dim Culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Answer(Sub() RationImport.ImportRation(CatID, "xml import", Path.Combine(Home, "ration.xml")))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = Culture
+        End Try
+        ' 10 lb of dry matter at 62.5% is 16 lb, or 7.3 kg, as fed.
+        Dim RatID As Integer = Repository.ActiveRep.Database.DataValue("SELECT RationID FROM RatRations", 0)
+        Assert.Equal("7.3", CDec(Repository.ActiveRep.Database.DataView("SELECT * FROM RatFeeds WHERE RationID=" & RatID)(0)("AsFedAmt")).ToString("0.0"))
+        NoErrorLogged()
+        StopProgram()
+    End Sub
 End Class
