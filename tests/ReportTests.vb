@@ -174,6 +174,29 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Delete_ThenClose_ClosesTheForm()
+        StartFresh()
+        Dim Rat As RatInt = MakeRation()
+        Dim MixI As MixInt = MakeMix()
+        Saved("Report", "My Custom", "Custom Ration Report", "AsFedAmt", "True")
+        Saved("Report", "My Mix", "Custom Mix Report", "AsFedAmt", "True")
+        RationReports.Reload(False)
+        MixReports.Reload(False)
+        Dim RatForm As New frmRationReport("Ration List", 0, Rat)
+        Dim MixForm As New frmMixReport("Mix List", MixI)
+        For Each Pair In {Tuple.Create(CType(RatForm, Form), RatForm.lbReport, RatForm.butDelete, "My Custom"), Tuple.Create(CType(MixForm, Form), MixForm.lbReport, MixForm.butDelete, "My Mix")}
+            Pair.Item1.Show()
+            Answer(Sub() Pair.Item2.SelectedValue = Pair.Item4)
+            Answer(Sub() Pair.Item3.PerformClick())
+            ' As the title bar's close button does.
+            Answer(Sub() Pair.Item1.Close())
+            Assert.True(Pair.Item1.IsDisposed, Pair.Item1.Name)
+        Next
+        NoErrorLogged()
+        StopProgram()
+    End Sub
+
+    <Fact>
     Public Sub MixPrint_EachReportGetsTheMixsValues_AndOkClosesTheForm()
         StartFresh()
         Dim MixI As MixInt = MakeMix()
@@ -211,6 +234,26 @@ Public Class ReportTests
                     Assert.Contains(Column("Ration_Totals", "NutTot1").Concat(Column("Ration_Totals", "NutTot2")), Function(v) v.StartsWith(Total))
             End Select
         Next
+        NoErrorLogged()
+        StopProgram()
+    End Sub
+
+    <Fact>
+    Public Sub MixConfiguration_OfAMixWithNoAmountsYet_ShowsTheReport()
+        StartFresh()
+        Dim MixFile As String = Path.Combine(Home, "empty.ncm")
+        File.WriteAllLines(MixFile, Lines("Mixes File", "Begin Mix", "FeedRef=MIX2", "FeedName=New Mix", "AmountUOM=kg", "EnergyUOM=mcal/kg", "CostUOM=kg", "CostAmt=0.3",
+            "Begin Feed", "MixID=0", "FeedRef=S-CORNFG", "FeedName=Corn Grain", "FeedMixed=False", "AsFedAmt=0", "DMPct=88", "End Feed", "End Mix", "End File"))
+        Mix.ImportMix(MixFile)
+        Dim MixI As New MixInt(CInt(Repository.ActiveRep.Database.DataValue("SELECT MixID FROM MixMixes", 0)))
+        MixI.Calculate(Nothing, Nothing)
+        Saved("Report", "Mix Configuration Report", "Mix Configuration Report", "txtSize", "1000", "txtPrecision", "1")
+        MixReports.Reload(False)
+        Dim Form As New frmMixReport("Mix Configuration Report", MixI)
+        Form.Show()
+        Answer(Sub() Form.butOk.PerformClick())
+        Assert.Equal("Mix Configuration Report", Seen("Title"))
+        Assert.Equal({0D}, Column("Reporting_Ration", "AsFedCon").Select(Function(v) CDec(v)))
         NoErrorLogged()
         StopProgram()
     End Sub
