@@ -287,6 +287,81 @@ Public Class SetupTests
         Assert.Equal("", ErrorsLogged())
     End Sub
 
+    <Fact>
+    Public Sub BalancerFeeds_SaveFollowsTheBalancerFeedsPermission()
+        FullPermissions()
+        Authorization.Permissions("SetClients.Edit").IsEnabled = False
+        Dim F As New frmBalnFeeds
+        Dialogs(Sub() F.Show())
+        Assert.True(F.mnuSave.Enabled)
+        Assert.False(F.gvAppData.ReadOnly)
+        F.Close()
+        Authorization.Permissions("SetClients.Edit").IsEnabled = True
+        Authorization.Permissions("SetBalnFeeds").IsEnabled = False
+        F = New frmBalnFeeds
+        Dialogs(Sub() F.Show())
+        Assert.False(F.mnuSave.Enabled)
+        Assert.True(F.gvAppData.ReadOnly)
+        F.Close()
+    End Sub
+
+    <Fact>
+    Public Sub User_DeletedAfterNameTyped_RemovesOnlyItsOwnAccess()
+        FullPermissions()
+        AddUser("ann", "pw", -1)
+        AddUser("bob", "pw", -1)
+        For Each T As String In {"RatCatalogsUsers", "SetClientsUsers", "SetMillsUsers"}
+            Repository.ActiveRep.Database.Execute("INSERT INTO " & T & " (UserName,IsEnabled) VALUES ('ann',1)")
+            Repository.ActiveRep.Database.Execute("INSERT INTO " & T & " (UserName,IsEnabled) VALUES ('bob',1)")
+        Next
+        Dim Ann As Integer = CInt(Repository.ActiveRep.Database.DataValue("SELECT UserID FROM AppUsers WHERE UserName='ann'", 0))
+        Dialogs(Sub() Call New frmUser(Ann).ShowDialog(),
+                Sub(D)
+                    With CType(D, frmUser)
+                        .txtUserName.Text = "bob"
+                        ' Delete asks to confirm, and closing then asks to save the typed name.
+                        .BeginInvoke(New Action(AddressOf .butDelete.PerformClick))
+                    End With
+                End Sub, Press("Yes"), Press("No"))
+        Assert.Equal("bob", Stored("SELECT * FROM AppUsers", "UserName"))
+        Assert.Equal("bob;bob;bob", String.Join(";", {"RatCatalogsUsers", "SetClientsUsers", "SetMillsUsers"}.Select(Function(T) Stored("SELECT * FROM " & T, "UserName"))))
+    End Sub
+
+    <Fact>
+    Public Sub RolesPermissions_TickStillInTheCell_IsOfferedForSavingOnClose()
+        FullPermissions()
+        Dim Role As Integer = CInt(Repository.ActiveRep.Database.DataValue("SELECT RoleID FROM AppRoles WHERE RoleName='Admin'", -1))
+        Dim P As New frmRolesPermissions(Role)
+        Dialogs(Sub() P.Show())
+        Dim Cell As DataGridViewCell = P.gvAppData.Rows.Cast(Of DataGridViewRow).First(Function(R) R.Cells("PermRef").Value = "SetClients.Edit").Cells("IsEnabled")
+        Dim Ticked As Boolean = Not CBool(Cell.Value)
+        P.gvAppData.CurrentCell = Cell
+        P.gvAppData.BeginEdit(True)
+        CType(Cell, IDataGridViewEditingCell).EditingCellFormattedValue = Ticked
+        P.gvAppData.NotifyCurrentCellDirty(True)
+        Dialogs(Sub() P.Close(), Press("Yes"))
+        Assert.Equal(Ticked.ToString, Stored("SELECT * FROM AppRolesPermissions WHERE RoleID=" & Role & " AND PermRef='SetClients.Edit'", "IsEnabled"))
+    End Sub
+
+    <Fact>
+    Public Sub Translation_NewRowWithAnExistingText_KeepsItsOwnId()
+        Repository.ActiveRep.Database.Execute("INSERT INTO AppTranslations (TransRef,TransEnglish) VALUES ('Title.Barn','Barn')")
+        Dialogs(Sub() Call New frmTranslation(0).ShowDialog(),
+                Sub(D)
+                    With CType(D, frmTranslation)
+                        .tabTrans.SelectedTab = .tabTrans.TabPages("English")
+                        .txtEnglish.Text = "Title.Shed"
+                        .txtTranslation.Text = "Barn"
+                        ' Leaving the tab saves the new row; the Spanish tab then edits that row.
+                        .tabTrans.SelectedTab = .tabTrans.TabPages("Spanish")
+                        .txtTranslation.Text = "Cobertizo"
+                        .butSave.PerformClick()
+                    End With
+                End Sub)
+        Assert.Equal("Title.Barn|Barn|;Title.Shed|Barn|Cobertizo", Stored("SELECT * FROM AppTranslations WHERE TransRef IN ('Title.Barn','Title.Shed') ORDER BY TransRef", "TransRef", "TransEnglish", "TransSpanish"))
+        Assert.Equal("", ErrorsLogged())
+    End Sub
+
     ''' <summary>The permissions a Network licence grants, as PermissionDefs.Update gives them; the licence is not changed.</summary>
     Private Sub FullPermissions()
         Authorization.Permissions.Update("Network", -1, eLoginLevel.User)
