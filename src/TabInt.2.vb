@@ -442,15 +442,15 @@ Partial Class TabInt
 
         ' One pass per layout entry of the selected tab, in list order. Each entry adds or updates
         ' one column in every grid, so column positions stay in step across them.
-        For Each lOY As iTabLayout In Layout.TabLayouts.List(CStr(_TabCtrl.TabPages(_TabCtrl.SelectedIndex).Tag))
+        For Each LayoutEntry As iTabLayout In Layout.TabLayouts.List(CStr(_TabCtrl.TabPages(_TabCtrl.SelectedIndex).Tag))
             Dim fname As String = ""
             ' Layout entries without a feed field are named after their total field, so an entry
             ' needs at least one of the two. fname is the shared suffix that ties one entry's
             ' columns together across all grids.
-            If lOY.FeedField Is Nothing Then
-                fname = lOY.TotField.FieldName
+            If LayoutEntry.FeedField Is Nothing Then
+                fname = LayoutEntry.TotField.FieldName
             Else
-                fname = lOY.FeedField.FieldName
+                fname = LayoutEntry.FeedField.FieldName
             End If
 
             ' Declared as Object so the same late-bound property sets work for combo, check box
@@ -474,18 +474,18 @@ Partial Class TabInt
             FeedCol.Name = dgyFeed.Name & "_" & fname
             ' Layout columns keep their layout entry in Tag, while the fixed columns keep a field
             ' name string.
-            FeedCol.Tag = lOY
+            FeedCol.Tag = LayoutEntry
             FeedCol.Width = 60
             ' DataGridView also freezes every column left of a frozen one, so an IsFrozen entry
             ' freezes all earlier layout entries too.
-            FeedCol.Frozen = lOY.IsFrozen
+            FeedCol.Frozen = LayoutEntry.IsFrozen
 
 
-            If Not lOY.FeedField Is Nothing Then
-                FeedCol.DataPropertyName = lOY.FeedField.FieldName
-                FeedCol.Visible = lOY.FeedField.IsVisible
+            If Not LayoutEntry.FeedField Is Nothing Then
+                FeedCol.DataPropertyName = LayoutEntry.FeedField.FieldName
+                FeedCol.Visible = LayoutEntry.FeedField.IsVisible
                 FeedCol.SortMode = DataGridViewColumnSortMode.NotSortable
-                FeedCol.ReadOnly = IIf(lOY.FeedField.IsEditable, False, True)
+                FeedCol.ReadOnly = IIf(LayoutEntry.FeedField.IsEditable, False, True)
 
                 If fname = "CostUOM" Then
                     ' Combobox
@@ -510,35 +510,35 @@ Partial Class TabInt
                     ' Number and percent fields use "N" plus the field's precision, so Precision 2
                     ' shows 1234.567 as 1,234.57. String fields limit input to Precision
                     ' characters. Other field types get no format or limit.
-                    Select Case lOY.FeedField.FieldType
+                    Select Case LayoutEntry.FeedField.FieldType
                         Case Is = eFieldType.eInteger, eFieldType.eDecimal
-                            FeedCol.DefaultCellStyle.Format = "N" & lOY.FeedField.Precision
+                            FeedCol.DefaultCellStyle.Format = "N" & LayoutEntry.FeedField.Precision
                             FeedCol.MaxInputLength = 10
                         Case Is = eFieldType.eDateTime
                             FeedCol.DefaultCellStyle.Format = "d"
                             FeedCol.MaxInputLength = 20
                         Case Is = eFieldType.eString
-                            FeedCol.DefaultCellStyle.Format = "S" & lOY.FeedField.Precision
-                            FeedCol.MaxInputLength = lOY.FeedField.Precision
+                            FeedCol.DefaultCellStyle.Format = "S" & LayoutEntry.FeedField.Precision
+                            FeedCol.MaxInputLength = LayoutEntry.FeedField.Precision
                     End Select
                 End If
 
-                Dim family As String = lOY.FeedField.FieldTrans
-                Dim unit As String = lOY.FeedField.UOMName
+                Dim header As String = LayoutEntry.FeedField.FieldTrans
+                Dim unit As String = LayoutEntry.FeedField.UOMName
                 ' For fields whose names start with Custom, a matching custom header replaces both
                 ' the translated name and the unit.
-                If lOY.FeedField.FieldName.StartsWith("Custom") And Not _CustomHdrs Is Nothing Then
-                    If _CustomHdrs.Contains(lOY.FeedField.FieldName) Then
-                        family = CType(_CustomHdrs.Item(lOY.FeedField.FieldName), iCustomHeader).FieldName
-                        unit = CType(_CustomHdrs.Item(lOY.FeedField.FieldName), iCustomHeader).FeedUOM
+                If LayoutEntry.FeedField.FieldName.StartsWith("Custom") And Not _CustomHdrs Is Nothing Then
+                    If _CustomHdrs.Contains(LayoutEntry.FeedField.FieldName) Then
+                        header = CType(_CustomHdrs.Item(LayoutEntry.FeedField.FieldName), iCustomHeader).FieldName
+                        unit = CType(_CustomHdrs.Item(LayoutEntry.FeedField.FieldName), iCustomHeader).FeedUOM
                     End If
                 End If
 
-                FeedCol.HeaderText = family
+                FeedCol.HeaderText = header
                 ' And does not short-circuit in VB, so the UOMs lookup is evaluated for every
                 ' unit, including "" and "-". Custom units are shown as given; others are swapped
                 ' for their translated name when the lookup finds one.
-                If unit.Length > 0 And Not unit = "-" And Not UOMs.Item(_UOMInt.Convert(unit)) Is Nothing And Not lOY.FeedField.FieldName.StartsWith("Custom") Then unit = UOMs.Item(_UOMInt.Convert(unit)).UOMTrans
+                If unit.Length > 0 And Not unit = "-" And Not UOMs.Item(_UOMInt.Convert(unit)) Is Nothing And Not LayoutEntry.FeedField.FieldName.StartsWith("Custom") Then unit = UOMs.Item(_UOMInt.Convert(unit)).UOMTrans
                 ' An empty unit or "-" means no unit line. Example: header "Cost" with unit "kg"
                 ' becomes "Cost", a line break, then "(kg)".
                 If unit.Length > 0 And Not unit = "-" Then
@@ -562,44 +562,44 @@ Partial Class TabInt
             End If
 
             ConCol.Name = dgyCon.Name & "_" & fname
-            ConCol.Tag = lOY
+            ConCol.Tag = LayoutEntry
             ConCol.Width = 60
-            ConCol.Frozen = lOY.IsFrozen
+            ConCol.Frozen = LayoutEntry.IsFrozen
             ' Concentration, total, requirement and difference columns are always text columns and
             ' follow the same format and header rules as feed text columns.
-            If Not lOY.ConField Is Nothing Then
-                ConCol.DataPropertyName = lOY.ConField.FieldName
-                ConCol.Visible = lOY.ConField.IsVisible
+            If Not LayoutEntry.ConField Is Nothing Then
+                ConCol.DataPropertyName = LayoutEntry.ConField.FieldName
+                ConCol.Visible = LayoutEntry.ConField.IsVisible
                 ConCol.SortMode = DataGridViewColumnSortMode.NotSortable
-                ConCol.ReadOnly = IIf(lOY.ConField.IsEditable, False, True)
+                ConCol.ReadOnly = IIf(LayoutEntry.ConField.IsEditable, False, True)
                 ConCol.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 ConCol.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
 
-                Select Case lOY.ConField.FieldType
+                Select Case LayoutEntry.ConField.FieldType
                     Case Is = eFieldType.eInteger, eFieldType.eDecimal
-                        ConCol.DefaultCellStyle.Format = "N" & lOY.ConField.Precision
+                        ConCol.DefaultCellStyle.Format = "N" & LayoutEntry.ConField.Precision
                         ConCol.MaxInputLength = 10
                     Case Is = eFieldType.eDateTime
                         ConCol.DefaultCellStyle.Format = "d"
                         ConCol.MaxInputLength = 20
                     Case Is = eFieldType.eString
-                        ConCol.DefaultCellStyle.Format = "S" & lOY.ConField.Precision
-                        ConCol.MaxInputLength = lOY.ConField.Precision
+                        ConCol.DefaultCellStyle.Format = "S" & LayoutEntry.ConField.Precision
+                        ConCol.MaxInputLength = LayoutEntry.ConField.Precision
                 End Select
 
-                Dim family As String = lOY.ConField.FieldTrans
-                Dim unit As String = lOY.ConField.UOMName
-                If lOY.ConField.FieldName.StartsWith("Custom") And Not _CustomHdrs Is Nothing AndAlso Not lOY.FeedField Is Nothing Then
+                Dim header As String = LayoutEntry.ConField.FieldTrans
+                Dim unit As String = LayoutEntry.ConField.UOMName
+                If LayoutEntry.ConField.FieldName.StartsWith("Custom") And Not _CustomHdrs Is Nothing AndAlso Not LayoutEntry.FeedField Is Nothing Then
                     ' The custom header is looked up by the feed field's name, so all rows of one
                     ' layout entry share one header entry; this row takes its ConUOM.
-                    If _CustomHdrs.Contains(lOY.FeedField.FieldName) Then
-                        family = CType(_CustomHdrs.Item(lOY.FeedField.FieldName), iCustomHeader).FieldName
-                        unit = CType(_CustomHdrs.Item(lOY.FeedField.FieldName), iCustomHeader).ConUOM
+                    If _CustomHdrs.Contains(LayoutEntry.FeedField.FieldName) Then
+                        header = CType(_CustomHdrs.Item(LayoutEntry.FeedField.FieldName), iCustomHeader).FieldName
+                        unit = CType(_CustomHdrs.Item(LayoutEntry.FeedField.FieldName), iCustomHeader).ConUOM
                     End If
                 End If
 
-                ConCol.HeaderText = family
-                If unit.Length > 0 And Not unit = "-" And Not UOMs.Item(_UOMInt.Convert(unit)) Is Nothing And Not lOY.ConField.FieldName.StartsWith("Custom") Then unit = UOMs.Item(_UOMInt.Convert(unit)).UOMTrans
+                ConCol.HeaderText = header
+                If unit.Length > 0 And Not unit = "-" And Not UOMs.Item(_UOMInt.Convert(unit)) Is Nothing And Not LayoutEntry.ConField.FieldName.StartsWith("Custom") Then unit = UOMs.Item(_UOMInt.Convert(unit)).UOMTrans
                 If unit.Length > 0 And Not unit = "-" Then
                     ConCol.HeaderText = ConCol.HeaderText & vbCrLf & "(" & unit & ")"
                 End If
@@ -618,40 +618,40 @@ Partial Class TabInt
             End If
 
             TotCol.Name = dgyTot.Name & "_" & fname
-            TotCol.Tag = lOY
+            TotCol.Tag = LayoutEntry
             TotCol.Width = 60
-            TotCol.Frozen = lOY.IsFrozen
-            If Not lOY.TotField Is Nothing Then
-                TotCol.DataPropertyName = lOY.TotField.FieldName
-                TotCol.Visible = lOY.TotField.IsVisible
+            TotCol.Frozen = LayoutEntry.IsFrozen
+            If Not LayoutEntry.TotField Is Nothing Then
+                TotCol.DataPropertyName = LayoutEntry.TotField.FieldName
+                TotCol.Visible = LayoutEntry.TotField.IsVisible
                 TotCol.SortMode = DataGridViewColumnSortMode.NotSortable
-                TotCol.ReadOnly = IIf(lOY.TotField.IsEditable, False, True)
+                TotCol.ReadOnly = IIf(LayoutEntry.TotField.IsEditable, False, True)
                 TotCol.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                 TotCol.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
 
-                Select Case lOY.TotField.FieldType
+                Select Case LayoutEntry.TotField.FieldType
                     Case Is = eFieldType.eInteger, eFieldType.eDecimal
-                        TotCol.DefaultCellStyle.Format = "N" & lOY.TotField.Precision
+                        TotCol.DefaultCellStyle.Format = "N" & LayoutEntry.TotField.Precision
                         TotCol.MaxInputLength = 10
                     Case Is = eFieldType.eDateTime
                         TotCol.DefaultCellStyle.Format = "d"
                         TotCol.MaxInputLength = 20
                     Case Is = eFieldType.eString
-                        TotCol.DefaultCellStyle.Format = "S" & lOY.TotField.Precision
-                        TotCol.MaxInputLength = lOY.TotField.Precision
+                        TotCol.DefaultCellStyle.Format = "S" & LayoutEntry.TotField.Precision
+                        TotCol.MaxInputLength = LayoutEntry.TotField.Precision
                 End Select
 
-                Dim family As String = lOY.TotField.FieldTrans
-                Dim unit As String = lOY.TotField.UOMName
-                If lOY.TotField.FieldName.StartsWith("Custom") And Not _CustomHdrs Is Nothing AndAlso Not lOY.FeedField Is Nothing Then
-                    If _CustomHdrs.Contains(lOY.FeedField.FieldName) Then
-                        family = CType(_CustomHdrs.Item(lOY.FeedField.FieldName), iCustomHeader).FieldName
-                        unit = CType(_CustomHdrs.Item(lOY.FeedField.FieldName), iCustomHeader).TotUOM
+                Dim header As String = LayoutEntry.TotField.FieldTrans
+                Dim unit As String = LayoutEntry.TotField.UOMName
+                If LayoutEntry.TotField.FieldName.StartsWith("Custom") And Not _CustomHdrs Is Nothing AndAlso Not LayoutEntry.FeedField Is Nothing Then
+                    If _CustomHdrs.Contains(LayoutEntry.FeedField.FieldName) Then
+                        header = CType(_CustomHdrs.Item(LayoutEntry.FeedField.FieldName), iCustomHeader).FieldName
+                        unit = CType(_CustomHdrs.Item(LayoutEntry.FeedField.FieldName), iCustomHeader).TotUOM
                     End If
                 End If
 
-                TotCol.HeaderText = family
-                If unit.Length > 0 And Not unit = "-" And Not UOMs.Item(_UOMInt.Convert(unit)) Is Nothing And Not lOY.TotField.FieldName.StartsWith("Custom") Then unit = UOMs.Item(_UOMInt.Convert(unit)).UOMTrans
+                TotCol.HeaderText = header
+                If unit.Length > 0 And Not unit = "-" And Not UOMs.Item(_UOMInt.Convert(unit)) Is Nothing And Not LayoutEntry.TotField.FieldName.StartsWith("Custom") Then unit = UOMs.Item(_UOMInt.Convert(unit)).UOMTrans
                 If unit.Length > 0 And Not unit = "-" Then
                     TotCol.HeaderText = TotCol.HeaderText & vbCrLf & "(" & unit & ")"
                 End If
@@ -673,42 +673,42 @@ Partial Class TabInt
                 End If
 
                 ReqCol.Name = dgyReq.Name & "_" & fname
-                ReqCol.Tag = lOY
+                ReqCol.Tag = LayoutEntry
                 ReqCol.Width = 60
-                ReqCol.Frozen = lOY.IsFrozen
-                If Not lOY.ReqField Is Nothing Then
-                    ReqCol.DataPropertyName = lOY.ReqField.FieldName
-                    ReqCol.Visible = lOY.ReqField.IsVisible
+                ReqCol.Frozen = LayoutEntry.IsFrozen
+                If Not LayoutEntry.ReqField Is Nothing Then
+                    ReqCol.DataPropertyName = LayoutEntry.ReqField.FieldName
+                    ReqCol.Visible = LayoutEntry.ReqField.IsVisible
                     ReqCol.SortMode = DataGridViewColumnSortMode.NotSortable
-                    ReqCol.ReadOnly = IIf(lOY.ReqField.IsEditable, False, True)
+                    ReqCol.ReadOnly = IIf(LayoutEntry.ReqField.IsEditable, False, True)
                     ReqCol.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                     ReqCol.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
 
-                    Select Case lOY.ReqField.FieldType
+                    Select Case LayoutEntry.ReqField.FieldType
                         Case Is = eFieldType.eInteger, eFieldType.eDecimal
-                            ReqCol.DefaultCellStyle.Format = "N" & lOY.ReqField.Precision
+                            ReqCol.DefaultCellStyle.Format = "N" & LayoutEntry.ReqField.Precision
                             ReqCol.MaxInputLength = 10
                         Case Is = eFieldType.eDateTime
                             ReqCol.DefaultCellStyle.Format = "d"
                             ReqCol.MaxInputLength = 20
                         Case Is = eFieldType.eString
-                            ReqCol.DefaultCellStyle.Format = "S" & lOY.ReqField.Precision
-                            ReqCol.MaxInputLength = lOY.ReqField.Precision
+                            ReqCol.DefaultCellStyle.Format = "S" & LayoutEntry.ReqField.Precision
+                            ReqCol.MaxInputLength = LayoutEntry.ReqField.Precision
                     End Select
 
-                    Dim family As String = lOY.ReqField.FieldTrans
-                    Dim unit As String = lOY.ReqField.UOMName
-                    If lOY.ReqField.FieldName.StartsWith("Custom") And Not _CustomHdrs Is Nothing AndAlso Not lOY.FeedField Is Nothing Then
-                        If _CustomHdrs.Contains(lOY.FeedField.FieldName) Then
-                            family = CType(_CustomHdrs.Item(lOY.FeedField.FieldName), iCustomHeader).FieldName
+                    Dim header As String = LayoutEntry.ReqField.FieldTrans
+                    Dim unit As String = LayoutEntry.ReqField.UOMName
+                    If LayoutEntry.ReqField.FieldName.StartsWith("Custom") And Not _CustomHdrs Is Nothing AndAlso Not LayoutEntry.FeedField Is Nothing Then
+                        If _CustomHdrs.Contains(LayoutEntry.FeedField.FieldName) Then
+                            header = CType(_CustomHdrs.Item(LayoutEntry.FeedField.FieldName), iCustomHeader).FieldName
                             ' Requirement rows use the custom header's TotUOM, the same unit as
                             ' the totals row.
-                            unit = CType(_CustomHdrs.Item(lOY.FeedField.FieldName), iCustomHeader).TotUOM
+                            unit = CType(_CustomHdrs.Item(LayoutEntry.FeedField.FieldName), iCustomHeader).TotUOM
                         End If
                     End If
 
-                    ReqCol.HeaderText = family
-                    If unit.Length > 0 And Not unit = "-" And Not UOMs.Item(_UOMInt.Convert(unit)) Is Nothing And Not lOY.ReqField.FieldName.StartsWith("Custom") Then unit = UOMs.Item(_UOMInt.Convert(unit)).UOMTrans
+                    ReqCol.HeaderText = header
+                    If unit.Length > 0 And Not unit = "-" And Not UOMs.Item(_UOMInt.Convert(unit)) Is Nothing And Not LayoutEntry.ReqField.FieldName.StartsWith("Custom") Then unit = UOMs.Item(_UOMInt.Convert(unit)).UOMTrans
                     If unit.Length > 0 And Not unit = "-" Then
                         ReqCol.HeaderText = ReqCol.HeaderText & vbCrLf & "(" & unit & ")"
                     End If
@@ -729,41 +729,41 @@ Partial Class TabInt
                 End If
 
                 DifCol.Name = dgyDif.Name & "_" & fname
-                DifCol.Tag = lOY
+                DifCol.Tag = LayoutEntry
                 DifCol.Width = 60
-                DifCol.Frozen = lOY.IsFrozen
-                If Not lOY.DifField Is Nothing Then
-                    DifCol.DataPropertyName = lOY.DifField.FieldName
-                    DifCol.Visible = lOY.DifField.IsVisible
+                DifCol.Frozen = LayoutEntry.IsFrozen
+                If Not LayoutEntry.DifField Is Nothing Then
+                    DifCol.DataPropertyName = LayoutEntry.DifField.FieldName
+                    DifCol.Visible = LayoutEntry.DifField.IsVisible
                     DifCol.SortMode = DataGridViewColumnSortMode.NotSortable
-                    DifCol.ReadOnly = IIf(lOY.DifField.IsEditable, False, True)
+                    DifCol.ReadOnly = IIf(LayoutEntry.DifField.IsEditable, False, True)
                     DifCol.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleRight
                     DifCol.HeaderCell.Style.Alignment = DataGridViewContentAlignment.MiddleRight
 
-                    Select Case lOY.DifField.FieldType
+                    Select Case LayoutEntry.DifField.FieldType
                         Case Is = eFieldType.eInteger, eFieldType.eDecimal
-                            DifCol.DefaultCellStyle.Format = "N" & lOY.DifField.Precision
+                            DifCol.DefaultCellStyle.Format = "N" & LayoutEntry.DifField.Precision
                             DifCol.MaxInputLength = 10
                         Case Is = eFieldType.eDateTime
                             DifCol.DefaultCellStyle.Format = "d"
                             DifCol.MaxInputLength = 20
                         Case Is = eFieldType.eString
-                            DifCol.DefaultCellStyle.Format = "S" & lOY.DifField.Precision
-                            DifCol.MaxInputLength = lOY.DifField.Precision
+                            DifCol.DefaultCellStyle.Format = "S" & LayoutEntry.DifField.Precision
+                            DifCol.MaxInputLength = LayoutEntry.DifField.Precision
                     End Select
 
-                    Dim family As String = lOY.DifField.FieldTrans
-                    Dim unit As String = lOY.DifField.UOMName
-                    If lOY.DifField.FieldName.StartsWith("Custom") And Not _CustomHdrs Is Nothing AndAlso Not lOY.FeedField Is Nothing Then
-                        If _CustomHdrs.Contains(lOY.FeedField.FieldName) Then
-                            family = CType(_CustomHdrs.Item(lOY.FeedField.FieldName), iCustomHeader).FieldName
+                    Dim header As String = LayoutEntry.DifField.FieldTrans
+                    Dim unit As String = LayoutEntry.DifField.UOMName
+                    If LayoutEntry.DifField.FieldName.StartsWith("Custom") And Not _CustomHdrs Is Nothing AndAlso Not LayoutEntry.FeedField Is Nothing Then
+                        If _CustomHdrs.Contains(LayoutEntry.FeedField.FieldName) Then
+                            header = CType(_CustomHdrs.Item(LayoutEntry.FeedField.FieldName), iCustomHeader).FieldName
                             ' Difference rows also use TotUOM, matching totals and requirements.
-                            unit = CType(_CustomHdrs.Item(lOY.FeedField.FieldName), iCustomHeader).TotUOM
+                            unit = CType(_CustomHdrs.Item(LayoutEntry.FeedField.FieldName), iCustomHeader).TotUOM
                         End If
                     End If
 
-                    DifCol.HeaderText = family
-                    If unit.Length > 0 And Not unit = "-" And Not UOMs.Item(_UOMInt.Convert(unit)) Is Nothing And Not lOY.DifField.FieldName.StartsWith("Custom") Then unit = UOMs.Item(_UOMInt.Convert(unit)).UOMTrans
+                    DifCol.HeaderText = header
+                    If unit.Length > 0 And Not unit = "-" And Not UOMs.Item(_UOMInt.Convert(unit)) Is Nothing And Not LayoutEntry.DifField.FieldName.StartsWith("Custom") Then unit = UOMs.Item(_UOMInt.Convert(unit)).UOMTrans
                     If unit.Length > 0 And Not unit = "-" Then
                         DifCol.HeaderText = DifCol.HeaderText & vbCrLf & "(" & unit & ")"
                     End If
