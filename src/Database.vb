@@ -331,7 +331,7 @@ ErrorHandler:
         Dim strLineDB As String
         Dim FieldList As Collection
         Dim FieldDef As dbFieldDef
-        Dim DataAdapter As DataRowView
+        Dim TableRow As DataRowView
         Dim strFieldVal As String
         Dim dbFieldDef As dbFieldDef
 
@@ -344,32 +344,32 @@ ErrorHandler:
         TableOutput.WriteLine(strLineOT)
 
         'Write each data row
-        For Each DataAdapter In TableRows
+        For Each TableRow In TableRows
             ' Nothing marks the first field, so an empty first value still gets its tab after it.
             strLineDB = Nothing
             For Each dbFieldDef In FieldList
                 strFieldVal = ""
                 If TableRows.Table.Columns.Contains(dbFieldDef.FieldName) Then
                     If dbFieldDef.FieldType = eFieldType.eBoolean Then
-                        If IsDBNull(DataAdapter(dbFieldDef.FieldName)) Then
+                        If IsDBNull(TableRow(dbFieldDef.FieldName)) Then
                             'Set Boolean false if value is dbnull
                             strFieldVal = "false"
                         Else
-                            strFieldVal = CBool(DataAdapter(dbFieldDef.FieldName)).ToString()
+                            strFieldVal = CBool(TableRow(dbFieldDef.FieldName)).ToString()
                         End If
                     ElseIf dbFieldDef.FieldType = eFieldType.eIdentity Or dbFieldDef.FieldType = eFieldType.eInteger Or _
                         dbFieldDef.FieldType = eFieldType.eDecimal Then
-                        If IsDBNull(DataAdapter(dbFieldDef.FieldName)) Then
+                        If IsDBNull(TableRow(dbFieldDef.FieldName)) Then
                             'Set integer to zero if value is dbnull
                             strFieldVal = "0"
                         Else
-                            strFieldVal = DataAdapter(dbFieldDef.FieldName).ToString()
+                            strFieldVal = TableRow(dbFieldDef.FieldName).ToString()
                         End If
                     Else
-                        If IsDBNull(DataAdapter(dbFieldDef.FieldName)) Then
+                        If IsDBNull(TableRow(dbFieldDef.FieldName)) Then
                             strFieldVal = ""
                         Else
-                            strFieldVal = DataAdapter(dbFieldDef.FieldName).ToString()
+                            strFieldVal = TableRow(dbFieldDef.FieldName).ToString()
                         End If
                     End If
                 Else
