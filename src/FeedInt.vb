@@ -1173,19 +1173,19 @@ ErrorHandler:
 
         Dim iAdd As Integer = 0
         Dim sRef As String = MixRef
-        Dim bGood As Boolean = False
+        Dim bInUse As Boolean = False
         Do
-            bGood = False
+            bInUse = False
             For Each Feed As FeedRec In Feeds
                 If Feed.IsAvailable And Feed("FeedRef").DataValue = sRef Then
-                    bGood = True
+                    bInUse = True
 
                     iAdd += 1
                     sRef = MixRef & " " & iAdd.ToString
 
                 End If
             Next
-        Loop While bGood
+        Loop While bInUse
 
         Return sRef
 
