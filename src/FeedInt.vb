@@ -332,7 +332,6 @@ ErrorHandler:
                     ' no further mix row.
                     Dim continueLoop As Boolean = True
                     Dim i As Integer = -1
-                    Dim dn As Integer
                     Dim isMixed As Boolean
                     Dim it As String
                     Do
@@ -342,7 +341,6 @@ ErrorHandler:
                         i += 1
                         If i <= dataviews.Count - 1 Then
                             For x As Integer = i To dataviews.Count - 1
-                                dn = -1
                                 it = dataviews(x).Item("FeedRef")
                                 ' In a ration, each library mix row is copied into a new
                                 ' RatFeeds row and keeps its library FeedOrder. Elsewhere, the

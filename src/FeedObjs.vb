@@ -171,13 +171,11 @@ Friend Class iFieldNum
     End Sub
     Public Sub UseCalcValue()
         If Me.CalcValAvailable Then
-            Dim vOverridden As Boolean = _LiveValue <> _CalcValue
             _LiveValue = _CalcValue
         End If
     End Sub
     Public Sub UseUserValue()
         If Me.UserValAvailable Then
-            Dim vOverridden As Boolean = _LiveValue <> _UserValue
             _LiveValue = _UserValue
         End If
     End Sub
