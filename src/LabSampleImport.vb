@@ -24,21 +24,21 @@ Module LabSampleImport
     Friend Function ImportLabSample() As Boolean
         On Error GoTo ErrorHandler
 
-        Dim MilkImportFile As String = ""
+        Dim LabImportFile As String = ""
 
         Dim FileDialog As New OpenFileDialog
         FileDialog.InitialDirectory = LocalRep.DataFolder
         FileDialog.Filter = "Lab Sample Files (*.ncls)|*.ncls|All Files (*.*)|*.*"
         FileDialog.ShowDialog(mdiMain)
-        MilkImportFile = FileDialog.FileName.ToString
+        LabImportFile = FileDialog.FileName.ToString
 
         'Do you have data to import with?
-        If MilkImportFile.ToString.Length = 0 Then Return False
+        If LabImportFile.ToString.Length = 0 Then Return False
         ' A cancelled dialog leaves FileName empty, so the check above returns False.
-        If Not File.Exists(MilkImportFile) Then Return False
+        If Not File.Exists(LabImportFile) Then Return False
         ' Returns True once a file exists, whether or not a reader recognised it;
         ' ImportOtherLabSample shows its own message.
-        ImportOtherLabSample(MilkImportFile)
+        ImportOtherLabSample(LabImportFile)
 
         Return True
 
