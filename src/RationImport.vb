@@ -269,7 +269,7 @@ ErrorHandler:
                 For Each feedItem As Collection In rationItem.RatFeeds
                     'Feed
                     HaltImport = False
-                    Dim FeedRef As Object = SaveFeedData(RatID, feedItem)
+                    SaveFeedData(RatID, feedItem)
 
                     If HaltImport Then Exit Sub
                 Next
