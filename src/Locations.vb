@@ -138,16 +138,16 @@ Class CountryDefs
             t.Columns.Add("CurrencySymbol", GetType(String))
 
             For Each cd As iCountryDef In eCountryDefs
-                Dim DoIt As Boolean = False
+                Dim AlreadyListed As Boolean = False
                 For Each r As DataRow In t.Rows
-                    ' DoIt becomes True when the symbol is already in the table, so each symbol is
+                    ' AlreadyListed becomes True when the symbol is in the table already, so each is
                     ' added once. With the four countries all using "$", the result is a single
                     ' "$" row.
                     If r("CurrencySymbol") = cd.CurrencySymbol Then
-                        DoIt = True
+                        AlreadyListed = True
                     End If
                 Next
-                If Not DoIt Then
+                If Not AlreadyListed Then
                     t.Rows.Add(New Object() {(cd.CurrencySymbol)})
                 End If
             Next
