@@ -75,9 +75,9 @@ ErrorHandler:
         Dim MixingData As New Collection
         Dim FeedData As New Collection
         Dim MixID As Integer = 0
-        Dim MixRef As String = ""
-        Dim MixName As String = ""
         Dim FeedRef As String = ""
+        Dim MixName As String = ""
+        Dim MixRef As String = ""
         Dim ObjectType As String = "MixData"
         Dim iKeyValue As iKeyValue
 
@@ -101,13 +101,13 @@ ErrorHandler:
 
                 If MixFileItem.Trim.ToString.ToUpper = "BEGIN MIX" Then
                     MixID = 0
-                    FeedRef = ""
+                    MixRef = ""
                     MixingData.Clear()
                     ObjectType = "MixData"
                 End If
 
                 If MixFileItem.Trim.ToString.ToUpper = "BEGIN FEED" Then
-                    MixRef = ""
+                    FeedRef = ""
                     FeedData.Clear()
                     ObjectType = "FeedData"
                 End If
@@ -126,9 +126,9 @@ ErrorHandler:
                         FeedData.Add(iKeyValue, iKeyValue.Key)
                     End If
 
-                    If ObjectType = "MixData" And iKeyValue.Key.ToUpper = "FEEDREF" Then FeedRef = iKeyValue.Value
+                    If ObjectType = "MixData" And iKeyValue.Key.ToUpper = "FEEDREF" Then MixRef = iKeyValue.Value
                     If ObjectType = "MixData" And iKeyValue.Key.ToUpper = "FEEDNAME" Then MixName = iKeyValue.Value
-                    If ObjectType = "FeedData" And iKeyValue.Key.ToUpper = "FEEDREF" Then MixRef = iKeyValue.Value
+                    If ObjectType = "FeedData" And iKeyValue.Key.ToUpper = "FEEDREF" Then FeedRef = iKeyValue.Value
                 End If
 
                 ' A "Begin Feed" line also saves the pending mix, so the mix row and its MixID
@@ -136,11 +136,11 @@ ErrorHandler:
                 ' so the later "End Mix" finds nothing left to insert.
                 If MixFileItem.Trim.ToString.ToUpper = "END MIX" Or MixFileItem.Trim.ToString.ToUpper = "END FILE" Or MixFileItem.Trim.ToString.ToUpper = "BEGIN FEED" Then
 
-                    If FeedRef.ToString.Length > 0 And MixingData.Count > 0 Then
-                        FeedRef = NextMixRef(FeedRef)
+                    If MixRef.ToString.Length > 0 And MixingData.Count > 0 Then
+                        MixRef = NextMixRef(MixRef)
                         MixName = NextMixName(MixName)
 
-                        Dim MixTable As intDataBind = Repository.ActiveRep.Database.DataBind("SELECT * FROM MixMixes WHERE FeedRef='" + FeedRef.ToString.Replace("'", "''") + "'")
+                        Dim MixTable As intDataBind = Repository.ActiveRep.Database.DataBind("SELECT * FROM MixMixes WHERE FeedRef='" + MixRef.ToString.Replace("'", "''") + "'")
                         Dim MixRow As DataRow = MixTable.Insert
                         Dim MixColumn As DataColumn
                         Dim MixObject As iKeyValue
@@ -164,7 +164,7 @@ ErrorHandler:
                                         MixRow(MixObject.Key) = "User"
                                     Else
                                         If MixColumn.ColumnName.ToString.ToUpper = "FEEDREF" Then
-                                            MixRow(MixObject.Key) = FeedRef
+                                            MixRow(MixObject.Key) = MixRef
                                         Else
                                             If MixColumn.ColumnName.ToString.ToUpper = "FEEDNAME" Then
                                                 MixRow(MixObject.Key) = MixName
@@ -188,7 +188,7 @@ ErrorHandler:
                         ' The new MixID is read back by FeedRef, which is unambiguous because
                         ' NextMixRef made the reference unique. If no row is found, MixID
                         ' becomes 0.
-                        MixID = Repository.ActiveRep.Database.DataValue("SELECT MixID FROM MixMixes WHERE FeedRef='" + FeedRef.ToString.Replace("'", "''") + "'", 0)
+                        MixID = Repository.ActiveRep.Database.DataValue("SELECT MixID FROM MixMixes WHERE FeedRef='" + MixRef.ToString.Replace("'", "''") + "'", 0)
 
                     End If
                 End If
@@ -197,9 +197,9 @@ ErrorHandler:
                 ' next "Begin Mix" starts.
                 If MixFileItem.Trim.ToString.ToUpper = "END FEED" Or MixFileItem.Trim.ToString.ToUpper = "END FILE" Or MixFileItem.Trim.ToString.ToUpper = "BEGIN MIX" Then
 
-                    If MixRef.ToString.Length > 0 And FeedData.Count > 0 Then
+                    If FeedRef.ToString.Length > 0 And FeedData.Count > 0 Then
 
-                        Dim FeedTable As intDataBind = Repository.ActiveRep.Database.DataBind("SELECT * FROM MixFeeds WHERE MixID=" + MixID.ToString.Replace("'", "''") + " AND FeedRef='" + MixRef.ToString.Replace("'", "''") + "'")
+                        Dim FeedTable As intDataBind = Repository.ActiveRep.Database.DataBind("SELECT * FROM MixFeeds WHERE MixID=" + MixID.ToString.Replace("'", "''") + " AND FeedRef='" + FeedRef.ToString.Replace("'", "''") + "'")
                         Dim FeedRow As DataRow = FeedTable.Insert
                         Dim FeedColumn As DataColumn
                         Dim FeedObject As iKeyValue
