@@ -278,22 +278,22 @@ Partial Class TabInt
         ' Each fixed column is looked up by grid name plus suffix and reused, or else created. Its
         ' properties are reapplied either way and it is added only when new, so calling LoadGrid
         ' again does not duplicate columns.
-        Dim OrderCol As DataGridViewTextBoxColumn
+        Dim IDCol As DataGridViewTextBoxColumn
         If dgyFeed.Columns.Contains(dgyFeed.Name & "_FeedID") Then
-            OrderCol = dgyFeed.Columns(dgyFeed.Name & "_FeedID")
+            IDCol = dgyFeed.Columns(dgyFeed.Name & "_FeedID")
         Else
-            OrderCol = New DataGridViewTextBoxColumn
+            IDCol = New DataGridViewTextBoxColumn
         End If
 
-        OrderCol.Name = dgyFeed.Name & "_FeedID"
+        IDCol.Name = dgyFeed.Name & "_FeedID"
         ' FeedID is bound but hidden, and kept frozen with the other fixed columns at the left.
-        OrderCol.Tag = "FeedID"
-        OrderCol.DataPropertyName = "FeedID"
-        OrderCol.HeaderText = ""
-        OrderCol.ReadOnly = True
-        OrderCol.Visible = False
-        OrderCol.Frozen = True
-        If Not dgyFeed.Columns.Contains(dgyFeed.Name & "_FeedID") Then dgyFeed.Columns.Add(OrderCol)
+        IDCol.Tag = "FeedID"
+        IDCol.DataPropertyName = "FeedID"
+        IDCol.HeaderText = ""
+        IDCol.ReadOnly = True
+        IDCol.Visible = False
+        IDCol.Frozen = True
+        If Not dgyFeed.Columns.Contains(dgyFeed.Name & "_FeedID") Then dgyFeed.Columns.Add(IDCol)
 
 
         Dim NumCol As DataGridViewTextBoxColumn
