@@ -340,7 +340,7 @@ ErrHandler:
         Dim Wdth As Integer
         Dim ScrBarSize As Decimal
         Dim GrpWdth As Integer
-        Dim ChrWdth As Integer
+        Dim FirstAmtCol As Integer
         Dim Wdth2 As Integer
         Dim Wdth1 As Integer
 
@@ -404,11 +404,11 @@ ErrHandler:
         If Not ConDGV Is Nothing Then ConDGV.Width = CInt(SumPnl.Width - ScrBarSize)
 
         ' see if any of the feeds have column headings that are wider than the cells
-        ChrWdth = SourceDGV.Columns(SourceDGV.Name & "_AsFedAmt").Index
+        FirstAmtCol = SourceDGV.Columns(SourceDGV.Name & "_AsFedAmt").Index
         ' Columns from _AsFedAmt onward are only ever widened, never shrunk. Each gets the largest
         ' of 60 px, the wider of its two header lines plus 25 px, and its AllCells preferred
         ' width. Example: header lines measuring 48 and 70 px give 95.
-        For Cnt = ChrWdth To SourceDGV.Columns.Count - 1
+        For Cnt = FirstAmtCol To SourceDGV.Columns.Count - 1
             GrpWdth = 60
             If SourceDGV.Columns(Cnt).HeaderText.Contains(vbCrLf) Then
                 ' The TextBox exists only to supply a Graphics for MeasureString and is disposed
@@ -436,8 +436,8 @@ ErrHandler:
             End If
         Next Cnt
         If TotDGV.RowCount > 0 Then
-            ChrWdth = TotDGV.Columns(TotDGV.Name & "_AsFedAmt").Index
-            For Cnt = ChrWdth To TotDGV.Columns.Count - 1
+            FirstAmtCol = TotDGV.Columns(TotDGV.Name & "_AsFedAmt").Index
+            For Cnt = FirstAmtCol To TotDGV.Columns.Count - 1
                 GrpWdth = 60
                 If TotDGV.Columns(Cnt).HeaderText.Contains(vbCrLf) Then
                     Dim t = New TextBox()
