@@ -145,14 +145,14 @@ errHandler:
     End Sub
     Private Sub GridView_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         On Error GoTo errHandler
-        Dim Edit As DataGridView.HitTestInfo
+        Dim HitInfo As DataGridView.HitTestInfo
 
-        Edit = sender.HitTest(e.X, e.Y)
-        _GridColNum = Edit.ColumnIndex
-        _GridRowNum = Edit.RowIndex
+        HitInfo = sender.HitTest(e.X, e.Y)
+        _GridColNum = HitInfo.ColumnIndex
+        _GridRowNum = HitInfo.RowIndex
         If e.Button = Windows.Forms.MouseButtons.Left Then _GridDragRow = -1
 
-        If e.Button = Windows.Forms.MouseButtons.Left And Edit.Type = DataGridViewHitTestType.Cell Then
+        If e.Button = Windows.Forms.MouseButtons.Left And HitInfo.Type = DataGridViewHitTestType.Cell Then
             ' A left click on a cell or row header records the drag source. A right click only
             ' selects the cell, so it does not start a drag.
             _GridDragRow = _GridRowNum
@@ -163,14 +163,14 @@ errHandler:
             CType(sender, DataGridView).Rows.Item(_GridRowNum).Cells(_GridColNum).Selected = True
         End If
 
-        If e.Button = Windows.Forms.MouseButtons.Right And Edit.Type = DataGridViewHitTestType.Cell Then
+        If e.Button = Windows.Forms.MouseButtons.Right And HitInfo.Type = DataGridViewHitTestType.Cell Then
             CType(sender, DataGridView).MultiSelect = False
             CType(sender, DataGridView).SelectionMode = DataGridViewSelectionMode.CellSelect
 
             CType(sender, DataGridView).Rows.Item(_GridRowNum).Cells(_GridColNum).Selected = True
         End If
 
-        If Edit.Type = DataGridViewHitTestType.RowHeader Then
+        If HitInfo.Type = DataGridViewHitTestType.RowHeader Then
             _GridDragRow = _GridRowNum
 
             CType(sender, DataGridView).MultiSelect = True
