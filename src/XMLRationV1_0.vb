@@ -202,7 +202,7 @@ Partial Module XMLRation
 
                 ' These defaults stand when no ration Feed has a matching sampleid, giving an
                 ' unnamed feed with zero cost and amount.
-                Dim feedName As String = "", cost As Decimal = 0, amount As Decimal = 0, dmp As Decimal = 0
+                Dim feedName As String = "", cost As Decimal = 0, amount As Decimal = 0, asFed As Decimal = 0
                 ' Only the first Feed with an equal sampleid is used, and later duplicates are
                 ' ignored.
                 For Each xFeed As Xml.XmlNode In rationFeeds
@@ -211,13 +211,13 @@ Partial Module XMLRation
                         feedName = xFeed.SelectSingleNode("feedname").InnerText
                         cost = Decimal.Parse(xFeed.SelectSingleNode("feedcost").InnerText, System.Globalization.CultureInfo.InvariantCulture)
                         amount = Decimal.Parse(xFeed.SelectSingleNode("feedamount").InnerText, System.Globalization.CultureInfo.InvariantCulture)
-                        ' feedamount is the dry matter amount, and dmp ends up holding the as-fed
+                        ' feedamount is the dry matter amount, and asFed ends up holding the as-fed
                         ' amount.
-                        dmp = amount
+                        asFed = amount
                         ' As-fed equals dry matter divided by the DM fraction. Example: 10 lb at
                         ' 40% DM gives 10 / 0.4 = 25 lb. A zero or negative DM leaves as-fed equal
                         ' to the dry matter amount.
-                        If drymatter > 0 Then dmp = amount / (drymatter / 100)
+                        If drymatter > 0 Then asFed = amount / (drymatter / 100)
                         Exit For
                     End If
                 Next
@@ -248,9 +248,9 @@ Partial Module XMLRation
                 If Not colFeed.Contains("FeedName") Then colFeed.Add(New iKeyValue("FeedName", feedName), "FeedName")
                 If Not colFeed.Contains("FeedSource") Then colFeed.Add(New iKeyValue("FeedSource", "User"), "FeedSource")
 
-                ' AsfedAmt comes from dmp and DMAmt from amount, both converted from AmountUOM to
+                ' AsfedAmt comes from asFed and DMAmt from amount, both converted from AmountUOM to
                 ' kg.
-                If Not colFeed.Contains("AsfedAmt") Then colFeed.Add(New iKeyValue("AsfedAmt", ConvertUOMValue(dmp, AmountUOM, "kg", 15)), "AsfedAmt")
+                If Not colFeed.Contains("AsfedAmt") Then colFeed.Add(New iKeyValue("AsfedAmt", ConvertUOMValue(asFed, AmountUOM, "kg", 15)), "AsfedAmt")
                 If Not colFeed.Contains("DMAmt") Then colFeed.Add(New iKeyValue("DMAmt", ConvertUOMValue(amount, AmountUOM, "kg", 15)), "DMAmt")
                 If Not colFeed.Contains("DMPct") Then colFeed.Add(New iKeyValue("DMPct", drymatter), "DMPct")
 
