@@ -65,7 +65,7 @@ err_Handler:
                     ' unchanged.
                     InitData()
                     Dim NDF As String = ""
-                    Dim NpfNDF As String = ""
+                    Dim aNDF As String = ""
                     Dim FS As String = ""
                     Dim WSC As String = ""
                     Dim ESC As String = ""
@@ -105,7 +105,7 @@ err_Handler:
                             Case "Sugar_ESC".ToLower : SecName = "" : ESC = SecVal
                             Case "Starch".ToLower : SecName = "StarchPct"
                             Case "ADF".ToLower : SecName = "ADFPct"
-                            Case "aNDF".ToLower : SecName = "" : NpfNDF = SecVal
+                            Case "aNDF".ToLower : SecName = "" : aNDF = SecVal
                             Case "Lignin".ToLower : SecName = "LigninPct"
 
                             Case "Met".ToLower : SecName = "MetPct"
@@ -165,9 +165,9 @@ err_Handler:
                     Next
 
                     'Have to set NDF after everything else is done.
-                    If NpfNDF.Length > 0 Then
+                    If aNDF.Length > 0 Then
                         ' aNDF takes precedence over NDF.
-                        Data.Add(New iKeyValue("NDFPct", NpfNDF), "NDFPct")
+                        Data.Add(New iKeyValue("NDFPct", aNDF), "NDFPct")
                     ElseIf NDF.Length > 0 Then
                         Data.Add(New iKeyValue("NDFPct", NDF), "NDFPct")
                     End If
