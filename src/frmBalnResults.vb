@@ -58,30 +58,30 @@ ClosingError:
     Private Sub LoadSolution(ByVal SolIndex As Integer)
         On Error GoTo SolError
         Dim ReqValue, TotalValue As Decimal
-        For Each Solution As iBalancerConst In ConstList
+        For Each BalnConst As iBalancerConst In ConstList
             Dim NewRow As Integer = Me.gvConstraints.Rows.Add
-            ReqValue = CallByName(Balancer.BalancerRation._TotRec.ReqDispValues, Balancer.BalancerConstraints(Solution.ConstRef).ReqField, CallType.Get)
-            If Solution.ConstRef = "NDFForTot" Then
+            ReqValue = CallByName(Balancer.BalancerRation._TotRec.ReqDispValues, Balancer.BalancerConstraints(BalnConst.ConstRef).ReqField, CallType.Get)
+            If BalnConst.ConstRef = "NDFForTot" Then
                 ' The NDFForTot requirement is shown at 70% of the stored value, so a stored 30
                 ' appears as 21.
                 ReqValue = ReqValue * 0.7
             End If
             ' Converts BalnValue from the field's unit into the ration's display unit, picked from
             ' its amount, energy and bulk units.
-            TotalValue = Conversion.ConvertUOMValue(Solution.ConstField.BalnValue, Solution.ConstField.UOMName, _
-                Conversion.UOMs.ConvertUOM(Solution.ConstField.UOMName, Balancer.BalancerRation._UOMInt.AmountUOM, _
+            TotalValue = Conversion.ConvertUOMValue(BalnConst.ConstField.BalnValue, BalnConst.ConstField.UOMName, _
+                Conversion.UOMs.ConvertUOM(BalnConst.ConstField.UOMName, Balancer.BalancerRation._UOMInt.AmountUOM, _
                                             Balancer.BalancerRation._UOMInt.EnergyUOM, Balancer.BalancerRation._UOMInt.BulkUOM), 15)
             ' Rounds to the field's own precision before storing the number back as a Decimal;
             ' with precision 2, 12.3456 becomes 12.35.
-            TotalValue = FormatNumber(IIf(TotalValue = 0, 0, TotalValue), Solution.ConstField.Precision, TriState.True, TriState.False, TriState.True)
-            Me.gvConstraints.Rows(NewRow).Cells("ConIndex").Value = Solution.ConstRef
-            Me.gvConstraints.Rows(NewRow).Cells("Constraint").Value = Solution.ConstField.FieldTrans
+            TotalValue = FormatNumber(IIf(TotalValue = 0, 0, TotalValue), BalnConst.ConstField.Precision, TriState.True, TriState.False, TriState.True)
+            Me.gvConstraints.Rows(NewRow).Cells("ConIndex").Value = BalnConst.ConstRef
+            Me.gvConstraints.Rows(NewRow).Cells("Constraint").Value = BalnConst.ConstField.FieldTrans
             Me.gvConstraints.Rows(NewRow).Cells("Total").Value = TotalValue
             Me.gvConstraints.Rows(NewRow).Cells("Required").Value = ReqValue
 
             ' The highlight compares the raw ConstValue with ConstMin and ConstMax, not the
             ' converted, rounded Total shown beside it.
-            If Solution.ConstValue < Solution.ConstMin Or Solution.ConstValue > Solution.ConstMax Then
+            If BalnConst.ConstValue < BalnConst.ConstMin Or BalnConst.ConstValue > BalnConst.ConstMax Then
                 Me.gvConstraints.Rows(NewRow).Cells("Total").Style.BackColor = Color.LightPink
             End If
         Next
