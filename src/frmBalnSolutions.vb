@@ -188,21 +188,20 @@ ErrHandler:
         Me.Cursor = Cursors.WaitCursor
 
         Dim sMessage As String = Translation.Translate("Message.LoadSolution", "Loading selected solution into the ration... Please be patient...", False)
-        Dim frm As New frmRunning(sMessage, False)
-        frm.Cursor = Cursors.WaitCursor
-        Dim Disp As frmRunning = frm
-        Disp.Show(Me)
+        Dim frmRun As New frmRunning(sMessage, False)
+        frmRun.Cursor = Cursors.WaitCursor
+        frmRun.Show(Me)
 
         Dim curFR As iFeedResult
         For Each curFR In CurSol.FeedResults
             ' The amount is stored on the record before CalcInt is built from it.
             curFR.FeedRecord("DMAmt").DataValue = curFR.DMAmt
             ' The object is created only for its side effects and is not used afterwards.
-            Dim Dispose As Object = New CalcInt(Balancer.BalancerRation, curFR.FeedRecord, curFR.FeedRecord("DMAmt"), ePropertyName.DataValue, ePropertyName.DMConcentration)
+            Dim Calc As Object = New CalcInt(Balancer.BalancerRation, curFR.FeedRecord, curFR.FeedRecord("DMAmt"), ePropertyName.DataValue, ePropertyName.DMConcentration)
         Next
 
-        Disp.Dispose()
-        Disp = Nothing
+        frmRun.Dispose()
+        frmRun = Nothing
 
         Me.Cursor = Cursors.Default
 
@@ -216,7 +215,7 @@ ErrHandler:
 ErrHandler:
 
         Me.Cursor = Cursors.Default
-        If Disp IsNot Nothing Then Disp.Dispose()
+        If frmRun IsNot Nothing Then frmRun.Dispose()
 
         Logging.LogError("frmSolutions.butAccept.Click Line " & Err.Erl, Err.Number, Err.Description, True)
 
