@@ -42,12 +42,12 @@ ErrorLabel:
         ' Prompts only when an edit began and saving is enabled. Yes saves and then closes, No
         ' closes without saving, and Cancel keeps the form open.
         If Me.HasChanged And mnuSave.Enabled Then
-            Dim oErr As Integer = MsgBox(Translation.Translate("Error.SaveChanges", "", False), MsgBoxStyle.YesNoCancel, Translation.Translate("Title.SaveChanges", "", False))
-            If oErr = MsgBoxResult.Yes Then
+            Dim iResult As Integer = MsgBox(Translation.Translate("Error.SaveChanges", "", False), MsgBoxStyle.YesNoCancel, Translation.Translate("Title.SaveChanges", "", False))
+            If iResult = MsgBoxResult.Yes Then
                 mnuSave.PerformClick()
             End If
 
-            If oErr = MsgBoxResult.Cancel Then
+            If iResult = MsgBoxResult.Cancel Then
                 e.Cancel = True
                 Exit Sub
             End If
