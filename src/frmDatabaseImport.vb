@@ -83,7 +83,7 @@ PROC_ERR:
         Dim FilePath As String
         Dim DataPath As String
         Dim Item As String
-        Dim Transfer As New Collection
+        Dim ImportNames As New Collection
         Dim Count As Integer
 
         Dim Dialog As New OpenFileDialog
@@ -101,10 +101,10 @@ PROC_ERR:
         For Each Item In _ZipList
             ' The data folder prefix is stripped to get the table name used as the Transfers key.
             ' The Collection key is ExportName, so a duplicate name raises an error.
-            If Transfers(Item.Replace(DataPath & "\", "")) Then Transfer.Add(Transfers.Item(Item.Replace(DataPath & "\", "")).ExportName, Transfers.Item(Item.Replace(DataPath & "\", "")).ExportName)
+            If Transfers(Item.Replace(DataPath & "\", "")) Then ImportNames.Add(Transfers.Item(Item.Replace(DataPath & "\", "")).ExportName, Transfers.Item(Item.Replace(DataPath & "\", "")).ExportName)
         Next
 
-        lbSettings.DataSource = Transfers.DataTable(Transfer)
+        lbSettings.DataSource = Transfers.DataTable(ImportNames)
         lbSettings.ValueMember = "ExportName"
         lbSettings.DisplayMember = "ExportTrans"
 
