@@ -26,30 +26,30 @@ Partial Friend Class frmDatabaseManage
         ' This gathers every staged file path across all sections. A table file is added only when
         ' its extract reports success, so the backup holds only files that were written.
         Dim tqRatData As List(Of String) = New List(Of String)
-        Dim strRationData As String = ""
-        Dim strRationQuery As String = ""
+        Dim strList As String = ""
+        Dim strWhere As String = ""
 #End Region
 
 #Region "Build Ration Database"
         tData = New DataView
-        strRationQuery = ""
+        strWhere = ""
 
         ' With Select checked but nothing selected, the filter stays empty and the condition below
         ' skips the whole section, so nothing is exported rather than everything.
         If Me.rbBackupRationSelect.Checked Then
             If Me.selBackupRation.Count > 0 Then
-                strRationData = ""
+                strList = ""
                 For Each foo As iKeyValue In Me.selBackupRation
                     ' Keys are joined without quotes. Keys 3, 7 and 12 give "3,7,12", which
                     ' becomes " WHERE RationID IN (3,7,12)", so each key must already be a valid
                     ' SQL literal for the ID column.
-                    strRationData &= IIf(strRationData.Length > 0, ",", "") & foo.Key
+                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
                 Next
-                strRationQuery = " WHERE RationID IN (" & strRationData & ")"
+                strWhere = " WHERE RationID IN (" & strList & ")"
             End If
         End If
 
-        If Me.rbBackupRationAll.Checked Or strRationQuery.Length > 0 Then
+        If Me.rbBackupRationAll.Checked Or strWhere.Length > 0 Then
             Dim tCatalog As List(Of String) = New List(Of String)
             Dim strCatalogData As String = ""
             Dim strCatalogQuery As String = ""
@@ -57,7 +57,7 @@ Partial Friend Class frmDatabaseManage
             ' Catalogs are not picked by the user. They are taken from the rations being exported,
             ' so every exported ration keeps its catalog. DISTINCT already removes repeats, and
             ' the Contains check guards the list as well.
-            For Each tR As Data.DataRowView In ActiveRep.Database.DataView("SELECT DISTINCT CatalogID FROM RatRations" & strRationQuery)
+            For Each tR As Data.DataRowView In ActiveRep.Database.DataView("SELECT DISTINCT CatalogID FROM RatRations" & strWhere)
                 If Not tCatalog.Contains(tR("CatalogID")) Then tCatalog.Add(tR("CatalogID"))
             Next
 
@@ -74,13 +74,13 @@ Partial Friend Class frmDatabaseManage
             End If
             tData.Dispose()
 
-            tData = ActiveRep.Database.DataView("SELECT * FROM RatRations" & strRationQuery)
+            tData = ActiveRep.Database.DataView("SELECT * FROM RatRations" & strWhere)
             If ActiveRep.Database.ExtactToFile(tData, strDataFolder & "RatRations") Then
                 tqRatData.Add(strDataFolder & "RatRations")
             End If
             tData.Dispose()
 
-            tData = ActiveRep.Database.DataView("SELECT * FROM RatTotals" & strRationQuery)
+            tData = ActiveRep.Database.DataView("SELECT * FROM RatTotals" & strWhere)
             If ActiveRep.Database.ExtactToFile(tData, strDataFolder & "RatTotals") Then
                 tqRatData.Add(strDataFolder & "RatTotals")
             End If
@@ -108,26 +108,26 @@ Partial Friend Class frmDatabaseManage
 #Region "Build Mix Database"
         ' The filter is reset in every section so that one section's WHERE clause never carries
         ' into the next.
-        strRationQuery = ""
+        strWhere = ""
 
         If Me.rbBackupMixSelect.Checked Then
             If Me.selBackupMix.Count > 0 Then
-                strRationData = ""
+                strList = ""
                 For Each foo As iKeyValue In Me.selBackupMix
-                    strRationData &= IIf(strRationData.Length > 0, ",", "") & foo.Key
+                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
                 Next
-                strRationQuery = " WHERE MixID IN (" & strRationData & ")"
+                strWhere = " WHERE MixID IN (" & strList & ")"
             End If
         End If
 
-        If Me.rbBackupMixAll.Checked Or strRationQuery.Length > 0 Then
-            tData = ActiveRep.Database.DataView("SELECT * FROM MixMixes" & strRationQuery)
+        If Me.rbBackupMixAll.Checked Or strWhere.Length > 0 Then
+            tData = ActiveRep.Database.DataView("SELECT * FROM MixMixes" & strWhere)
             If ActiveRep.Database.ExtactToFile(tData, strDataFolder & "MixMixes") Then
                 tqRatData.Add(strDataFolder & "MixMixes")
             End If
             tData.Dispose()
 
-            tData = ActiveRep.Database.DataView("SELECT * FROM MixTotals" & strRationQuery)
+            tData = ActiveRep.Database.DataView("SELECT * FROM MixTotals" & strWhere)
             If ActiveRep.Database.ExtactToFile(tData, strDataFolder & "MixTotals") Then
                 tqRatData.Add(strDataFolder & "MixTotals")
             End If
@@ -148,20 +148,20 @@ Partial Friend Class frmDatabaseManage
 #End Region
 
 #Region "Build Feed Database"
-        strRationQuery = ""
+        strWhere = ""
 
         If Me.rbBackupFeedSelect.Checked Then
             If Me.selBackupFeed.Count > 0 Then
-                strRationData = ""
+                strList = ""
                 For Each foo As iKeyValue In Me.selBackupFeed
-                    strRationData &= IIf(strRationData.Length > 0, ",", "") & foo.Key
+                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
                 Next
-                strRationQuery = " WHERE FeedID IN (" & strRationData & ")"
+                strWhere = " WHERE FeedID IN (" & strList & ")"
             End If
         End If
 
-        If Me.rbBackupFeedAll.Checked Or strRationQuery.Length > 0 Then
-            tData = ActiveRep.Database.DataView("SELECT * FROM SetFeeds" & strRationQuery)
+        If Me.rbBackupFeedAll.Checked Or strWhere.Length > 0 Then
+            tData = ActiveRep.Database.DataView("SELECT * FROM SetFeeds" & strWhere)
             If ActiveRep.Database.ExtactToFile(tData, strDataFolder & "SetFeeds") Then
                 tqRatData.Add(strDataFolder & "SetFeeds")
             End If
@@ -170,21 +170,21 @@ Partial Friend Class frmDatabaseManage
 #End Region
 
 #Region "Build Sample Database"
-        strRationQuery = ""
+        strWhere = ""
 
         If Me.rbBackupSampleSelect.Checked Then
             If Me.selBackupSample.Count > 0 Then
-                strRationData = ""
+                strList = ""
                 For Each foo As iKeyValue In Me.selBackupSample
-                    strRationData &= IIf(strRationData.Length > 0, ",", "") & foo.Key
+                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
                 Next
                 ' Samples are filtered by FeedID, so the sample selection's keys are feed IDs.
-                strRationQuery = " WHERE FeedID IN (" & strRationData & ")"
+                strWhere = " WHERE FeedID IN (" & strList & ")"
             End If
         End If
 
-        If Me.rbBackupSampleAll.Checked Or strRationQuery.Length > 0 Then
-            tData = ActiveRep.Database.DataView("SELECT * FROM SetSamples" & strRationQuery)
+        If Me.rbBackupSampleAll.Checked Or strWhere.Length > 0 Then
+            tData = ActiveRep.Database.DataView("SELECT * FROM SetSamples" & strWhere)
             If ActiveRep.Database.ExtactToFile(tData, strDataFolder & "SetSamples") Then
                 tqRatData.Add(strDataFolder & "SetSamples")
             End If
@@ -193,20 +193,20 @@ Partial Friend Class frmDatabaseManage
 #End Region
 
 #Region "Build Client Database"
-        strRationQuery = ""
+        strWhere = ""
 
         If Me.rbBackupClientSelect.Checked Then
             If Me.selBackupClient.Count > 0 Then
-                strRationData = ""
+                strList = ""
                 For Each foo As iKeyValue In Me.selBackupClient
-                    strRationData &= IIf(strRationData.Length > 0, ",", "") & foo.Key
+                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
                 Next
-                strRationQuery = " WHERE ClientID IN (" & strRationData & ")"
+                strWhere = " WHERE ClientID IN (" & strList & ")"
             End If
         End If
 
-        If Me.rbBackupClientAll.Checked Or strRationQuery.Length > 0 Then
-            tData = ActiveRep.Database.DataView("SELECT * FROM SetClients" & strRationQuery)
+        If Me.rbBackupClientAll.Checked Or strWhere.Length > 0 Then
+            tData = ActiveRep.Database.DataView("SELECT * FROM SetClients" & strWhere)
             If ActiveRep.Database.ExtactToFile(tData, strDataFolder & "SetClients") Then
                 tqRatData.Add(strDataFolder & "SetClients")
             End If
@@ -215,20 +215,20 @@ Partial Friend Class frmDatabaseManage
 #End Region
 
 #Region "Build Mill Database"
-        strRationQuery = ""
+        strWhere = ""
 
         If Me.rbBackupMillSelect.Checked Then
             If Me.selBackupMill.Count > 0 Then
-                strRationData = ""
+                strList = ""
                 For Each foo As iKeyValue In Me.selBackupMill
-                    strRationData &= IIf(strRationData.Length > 0, ",", "") & foo.Key
+                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
                 Next
-                strRationQuery = " WHERE MillID IN (" & strRationData & ")"
+                strWhere = " WHERE MillID IN (" & strList & ")"
             End If
         End If
 
-        If Me.rbBackupMillAll.Checked Or strRationQuery.Length > 0 Then
-            tData = ActiveRep.Database.DataView("SELECT * FROM SetMills" & strRationQuery)
+        If Me.rbBackupMillAll.Checked Or strWhere.Length > 0 Then
+            tData = ActiveRep.Database.DataView("SELECT * FROM SetMills" & strWhere)
             If ActiveRep.Database.ExtactToFile(tData, strDataFolder & "SetMills") Then
                 tqRatData.Add(strDataFolder & "SetMills")
             End If
@@ -260,27 +260,27 @@ PROC_ERR:
     ''' </summary>
     Private Function KillTables() As Boolean
         On Error GoTo PROC_ERR
-        Dim strStubQuery As String = ""
-        Dim strConvertQuery As String = ""
+        Dim strList As String = ""
+        Dim strWhere As String = ""
         Dim strRestoreFolder As String = ActiveRep.DatabaseFile
 
 #Region "Build Ration Database"
-        strConvertQuery = ""
+        strWhere = ""
 
         If Me.rbBackupRationSelect.Checked Then
             If Me.selBackupRation.Count > 0 Then
-                strStubQuery = ""
+                strList = ""
                 For Each foo As iKeyValue In Me.selBackupRation
-                    strStubQuery &= IIf(strStubQuery.Length > 0, ",", "") & foo.Key
+                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
                 Next
-                strConvertQuery = " WHERE RationID IN (" & strStubQuery & ")"
+                strWhere = " WHERE RationID IN (" & strList & ")"
             End If
         End If
 
-        If Me.rbBackupRationAll.Checked Or strConvertQuery.Length > 0 Then
+        If Me.rbBackupRationAll.Checked Or strWhere.Length > 0 Then
             ' RatCatalogs is not deleted here, although the backup exports it.
-            ActiveRep.Database.Execute("DELETE FROM RatRations" & strConvertQuery)
-            ActiveRep.Database.Execute("DELETE FROM RatTotals" & strConvertQuery)
+            ActiveRep.Database.Execute("DELETE FROM RatRations" & strWhere)
+            ActiveRep.Database.Execute("DELETE FROM RatTotals" & strWhere)
 
             ' Matching entries are removed from the database archive itself, so those stored feed
             ' files are gone once it is saved.
@@ -304,21 +304,21 @@ PROC_ERR:
 #End Region
 
 #Region "Build Mix Database"
-        strConvertQuery = ""
+        strWhere = ""
 
         If Me.rbBackupMixSelect.Checked Then
             If Me.selBackupMix.Count > 0 Then
-                strStubQuery = ""
+                strList = ""
                 For Each foo As iKeyValue In Me.selBackupMix
-                    strStubQuery &= IIf(strStubQuery.Length > 0, ",", "") & foo.Key
+                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
                 Next
-                strConvertQuery = " WHERE MixID IN (" & strStubQuery & ")"
+                strWhere = " WHERE MixID IN (" & strList & ")"
             End If
         End If
 
-        If Me.rbBackupMixAll.Checked Or strConvertQuery.Length > 0 Then
-            ActiveRep.Database.Execute("DELETE FROM MixMixes" & strConvertQuery)
-            ActiveRep.Database.Execute("DELETE FROM MixTotals" & strConvertQuery)
+        If Me.rbBackupMixAll.Checked Or strWhere.Length > 0 Then
+            ActiveRep.Database.Execute("DELETE FROM MixMixes" & strWhere)
+            ActiveRep.Database.Execute("DELETE FROM MixTotals" & strWhere)
 
             Using z As ZipFile = New ZipFile(strRestoreFolder)
                 z.Password = DB_CustomZip._ZipPwd
@@ -334,75 +334,75 @@ PROC_ERR:
 #End Region
 
 #Region "Build Feed Database"
-        strConvertQuery = ""
+        strWhere = ""
 
         If Me.rbBackupFeedSelect.Checked Then
             If Me.selBackupFeed.Count > 0 Then
-                strStubQuery = ""
+                strList = ""
                 For Each foo As iKeyValue In Me.selBackupFeed
-                    strStubQuery &= IIf(strStubQuery.Length > 0, ",", "") & foo.Key
+                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
                 Next
-                strConvertQuery = " WHERE FeedID IN (" & strStubQuery & ")"
+                strWhere = " WHERE FeedID IN (" & strList & ")"
             End If
         End If
 
-        If Me.rbBackupFeedAll.Checked Or strConvertQuery.Length > 0 Then
+        If Me.rbBackupFeedAll.Checked Or strWhere.Length > 0 Then
             ' Feeds have no stored files in the archive, so only the table rows are deleted.
-            ActiveRep.Database.Execute("DELETE FROM SetFeeds" & strConvertQuery)
+            ActiveRep.Database.Execute("DELETE FROM SetFeeds" & strWhere)
         End If
 #End Region
 
 #Region "Build Sample Database"
-        strConvertQuery = ""
+        strWhere = ""
 
         If Me.rbBackupSampleSelect.Checked Then
             If Me.selBackupSample.Count > 0 Then
-                strStubQuery = ""
+                strList = ""
                 For Each foo As iKeyValue In Me.selBackupSample
-                    strStubQuery &= IIf(strStubQuery.Length > 0, ",", "") & foo.Key
+                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
                 Next
-                strConvertQuery = " WHERE FeedID IN (" & strStubQuery & ")"
+                strWhere = " WHERE FeedID IN (" & strList & ")"
             End If
         End If
 
-        If Me.rbBackupSampleAll.Checked Or strConvertQuery.Length > 0 Then
-            ActiveRep.Database.Execute("DELETE FROM SetSamples" & strConvertQuery)
+        If Me.rbBackupSampleAll.Checked Or strWhere.Length > 0 Then
+            ActiveRep.Database.Execute("DELETE FROM SetSamples" & strWhere)
         End If
 #End Region
 
 #Region "Build Client Database"
-        strConvertQuery = ""
+        strWhere = ""
 
         If Me.rbBackupClientSelect.Checked Then
             If Me.selBackupClient.Count > 0 Then
-                strStubQuery = ""
+                strList = ""
                 For Each foo As iKeyValue In Me.selBackupClient
-                    strStubQuery &= IIf(strStubQuery.Length > 0, ",", "") & foo.Key
+                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
                 Next
-                strConvertQuery = " WHERE ClientID IN (" & strStubQuery & ")"
+                strWhere = " WHERE ClientID IN (" & strList & ")"
             End If
         End If
 
-        If Me.rbBackupClientAll.Checked Or strConvertQuery.Length > 0 Then
-            ActiveRep.Database.Execute("DELETE FROM SetClients" & strConvertQuery)
+        If Me.rbBackupClientAll.Checked Or strWhere.Length > 0 Then
+            ActiveRep.Database.Execute("DELETE FROM SetClients" & strWhere)
         End If
 #End Region
 
 #Region "Build Mill Database"
-        strConvertQuery = ""
+        strWhere = ""
 
         If Me.rbBackupMillSelect.Checked Then
             If Me.selBackupMill.Count > 0 Then
-                strStubQuery = ""
+                strList = ""
                 For Each foo As iKeyValue In Me.selBackupMill
-                    strStubQuery &= IIf(strStubQuery.Length > 0, ",", "") & foo.Key
+                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
                 Next
-                strConvertQuery = " WHERE MillID IN (" & strStubQuery & ")"
+                strWhere = " WHERE MillID IN (" & strList & ")"
             End If
         End If
 
-        If Me.rbBackupMillAll.Checked Or strConvertQuery.Length > 0 Then
-            ActiveRep.Database.Execute("DELETE FROM SetMills" & strConvertQuery)
+        If Me.rbBackupMillAll.Checked Or strWhere.Length > 0 Then
+            ActiveRep.Database.Execute("DELETE FROM SetMills" & strWhere)
         End If
 #End Region
 
