@@ -18,14 +18,14 @@ Partial Friend Class frmDatabaseManage
         On Error GoTo PROC_ERR
         ' This is the path of the database archive file, not a folder. Stored feed files are read
         ' from its entries.
-        Dim strRestoreFolder As String = ActiveRep.DatabaseFile
+        Dim strDatabaseFile As String = ActiveRep.DatabaseFile
         Dim strDataFolder As String = LocalRep.DataFolder & "\database\data\"
 
 #Region "Variables"
         Dim tData As DataView
         ' This gathers every staged file path across all sections. A table file is added only when
         ' its extract reports success, so the backup holds only files that were written.
-        Dim tqRatData As List(Of String) = New List(Of String)
+        Dim sFileList As List(Of String) = New List(Of String)
         Dim strList As String = ""
         Dim strWhere As String = ""
 #End Region
@@ -70,26 +70,26 @@ Partial Friend Class frmDatabaseManage
 
             tData = ActiveRep.Database.DataView("SELECT * FROM RatCatalogs" & strCatalogQuery)
             If ActiveRep.Database.ExtactToFile(tData, strDataFolder & "RatCatalogs") Then
-                tqRatData.Add(strDataFolder & "RatCatalogs")
+                sFileList.Add(strDataFolder & "RatCatalogs")
             End If
             tData.Dispose()
 
             tData = ActiveRep.Database.DataView("SELECT * FROM RatRations" & strWhere)
             If ActiveRep.Database.ExtactToFile(tData, strDataFolder & "RatRations") Then
-                tqRatData.Add(strDataFolder & "RatRations")
+                sFileList.Add(strDataFolder & "RatRations")
             End If
             tData.Dispose()
 
             tData = ActiveRep.Database.DataView("SELECT * FROM RatTotals" & strWhere)
             If ActiveRep.Database.ExtactToFile(tData, strDataFolder & "RatTotals") Then
-                tqRatData.Add(strDataFolder & "RatTotals")
+                sFileList.Add(strDataFolder & "RatTotals")
             End If
             tData.Dispose()
 
             ' The database archive is opened here only to read entries. The password and
             ' encryption must match the ones the archive was written with, or extraction throws
             ' and control goes to PROC_ERR.
-            Using z As ZipFile = New ZipFile(strRestoreFolder)
+            Using z As ZipFile = New ZipFile(strDatabaseFile)
                 z.Password = DB_CustomZip._ZipPwd
                 z.Encryption = DB_CustomZip._ZipEnc
                 For Each ze As ZipEntry In z.Entries
@@ -98,7 +98,7 @@ Partial Friend Class frmDatabaseManage
                     ' removed). For example, entry "RatFeeds_12" matches a selection keyed "12".
                     If Me.rbBackupRationAll.Checked And ze.FileName.StartsWith("RatFeeds_") Or selBackupRation.Contains(ze.FileName.Replace("RatFeeds_", "")) Then
                         ze.Extract(strDataFolder)
-                        tqRatData.Add(strDataFolder & ze.FileName)
+                        sFileList.Add(strDataFolder & ze.FileName)
                     End If
                 Next
             End Using
@@ -123,24 +123,24 @@ Partial Friend Class frmDatabaseManage
         If Me.rbBackupMixAll.Checked Or strWhere.Length > 0 Then
             tData = ActiveRep.Database.DataView("SELECT * FROM MixMixes" & strWhere)
             If ActiveRep.Database.ExtactToFile(tData, strDataFolder & "MixMixes") Then
-                tqRatData.Add(strDataFolder & "MixMixes")
+                sFileList.Add(strDataFolder & "MixMixes")
             End If
             tData.Dispose()
 
             tData = ActiveRep.Database.DataView("SELECT * FROM MixTotals" & strWhere)
             If ActiveRep.Database.ExtactToFile(tData, strDataFolder & "MixTotals") Then
-                tqRatData.Add(strDataFolder & "MixTotals")
+                sFileList.Add(strDataFolder & "MixTotals")
             End If
             tData.Dispose()
 
-            Using z As ZipFile = New ZipFile(strRestoreFolder)
+            Using z As ZipFile = New ZipFile(strDatabaseFile)
                 z.Password = DB_CustomZip._ZipPwd
                 z.Encryption = DB_CustomZip._ZipEnc
                 For Each ze As ZipEntry In z.Entries
                     ' Same matching rule as the ration feeds, using the "MixFeeds_" prefix.
                     If Me.rbBackupMixAll.Checked And ze.FileName.StartsWith("MixFeeds_") Or Me.selBackupMix.Contains(ze.FileName.Replace("MixFeeds_", "")) Then
                         ze.Extract(strDataFolder)
-                        tqRatData.Add(strDataFolder & ze.FileName)
+                        sFileList.Add(strDataFolder & ze.FileName)
                     End If
                 Next
             End Using
@@ -163,7 +163,7 @@ Partial Friend Class frmDatabaseManage
         If Me.rbBackupFeedAll.Checked Or strWhere.Length > 0 Then
             tData = ActiveRep.Database.DataView("SELECT * FROM SetFeeds" & strWhere)
             If ActiveRep.Database.ExtactToFile(tData, strDataFolder & "SetFeeds") Then
-                tqRatData.Add(strDataFolder & "SetFeeds")
+                sFileList.Add(strDataFolder & "SetFeeds")
             End If
             tData.Dispose()
         End If
@@ -186,7 +186,7 @@ Partial Friend Class frmDatabaseManage
         If Me.rbBackupSampleAll.Checked Or strWhere.Length > 0 Then
             tData = ActiveRep.Database.DataView("SELECT * FROM SetSamples" & strWhere)
             If ActiveRep.Database.ExtactToFile(tData, strDataFolder & "SetSamples") Then
-                tqRatData.Add(strDataFolder & "SetSamples")
+                sFileList.Add(strDataFolder & "SetSamples")
             End If
             tData.Dispose()
         End If
@@ -208,7 +208,7 @@ Partial Friend Class frmDatabaseManage
         If Me.rbBackupClientAll.Checked Or strWhere.Length > 0 Then
             tData = ActiveRep.Database.DataView("SELECT * FROM SetClients" & strWhere)
             If ActiveRep.Database.ExtactToFile(tData, strDataFolder & "SetClients") Then
-                tqRatData.Add(strDataFolder & "SetClients")
+                sFileList.Add(strDataFolder & "SetClients")
             End If
             tData.Dispose()
         End If
@@ -230,7 +230,7 @@ Partial Friend Class frmDatabaseManage
         If Me.rbBackupMillAll.Checked Or strWhere.Length > 0 Then
             tData = ActiveRep.Database.DataView("SELECT * FROM SetMills" & strWhere)
             If ActiveRep.Database.ExtactToFile(tData, strDataFolder & "SetMills") Then
-                tqRatData.Add(strDataFolder & "SetMills")
+                sFileList.Add(strDataFolder & "SetMills")
             End If
             tData.Dispose()
         End If
@@ -238,8 +238,8 @@ Partial Friend Class frmDatabaseManage
 
         ' Staged files are deleted only after compression succeeds. If it fails they stay in the
         ' data folder, and execution runs on into PROC_ERR, which logs and returns False.
-        If ActiveRep.Database.CompressFiles(Me.txtBackupFile.Text, tqRatData, False, True) Then
-            ActiveRep.Database.DeleteFiles(tqRatData)
+        If ActiveRep.Database.CompressFiles(Me.txtBackupFile.Text, sFileList, False, True) Then
+            ActiveRep.Database.DeleteFiles(sFileList)
             Return True
         End If
 
@@ -262,7 +262,7 @@ PROC_ERR:
         On Error GoTo PROC_ERR
         Dim strList As String = ""
         Dim strWhere As String = ""
-        Dim strRestoreFolder As String = ActiveRep.DatabaseFile
+        Dim strDatabaseFile As String = ActiveRep.DatabaseFile
 
 #Region "Build Ration Database"
         strWhere = ""
@@ -284,7 +284,7 @@ PROC_ERR:
 
             ' Matching entries are removed from the database archive itself, so those stored feed
             ' files are gone once it is saved.
-            Using z As ZipFile = New ZipFile(strRestoreFolder)
+            Using z As ZipFile = New ZipFile(strDatabaseFile)
                 z.Password = DB_CustomZip._ZipPwd
                 z.Encryption = DB_CustomZip._ZipEnc
 
@@ -320,7 +320,7 @@ PROC_ERR:
             ActiveRep.Database.Execute("DELETE FROM MixMixes" & strWhere)
             ActiveRep.Database.Execute("DELETE FROM MixTotals" & strWhere)
 
-            Using z As ZipFile = New ZipFile(strRestoreFolder)
+            Using z As ZipFile = New ZipFile(strDatabaseFile)
                 z.Password = DB_CustomZip._ZipPwd
                 z.Encryption = DB_CustomZip._ZipEnc
                 For Each ze As ZipEntry In z.Entries.ToList
