@@ -39,11 +39,11 @@ Partial Friend Class frmDatabaseManage
         If Me.rbBackupRationSelect.Checked Then
             If Me.selBackupRation.Count > 0 Then
                 strList = ""
-                For Each foo As iKeyValue In Me.selBackupRation
+                For Each kvp As iKeyValue In Me.selBackupRation
                     ' Keys are joined without quotes. Keys 3, 7 and 12 give "3,7,12", which
                     ' becomes " WHERE RationID IN (3,7,12)", so each key must already be a valid
                     ' SQL literal for the ID column.
-                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
+                    strList &= IIf(strList.Length > 0, ",", "") & kvp.Key
                 Next
                 strWhere = " WHERE RationID IN (" & strList & ")"
             End If
@@ -61,8 +61,8 @@ Partial Friend Class frmDatabaseManage
                 If Not tCatalog.Contains(tR("CatalogID")) Then tCatalog.Add(tR("CatalogID"))
             Next
 
-            For Each foo As String In tCatalog
-                strCatalogData &= IIf(strCatalogData.Length > 0, ",", "") & foo
+            For Each strItem As String In tCatalog
+                strCatalogData &= IIf(strCatalogData.Length > 0, ",", "") & strItem
             Next
             ' The catalog IDs are joined the same way as the ration keys, so catalogs 1 and 4 give
             ' " WHERE CatalogID IN (1,4)". With no rations there is no list, and every catalog is taken.
@@ -113,8 +113,8 @@ Partial Friend Class frmDatabaseManage
         If Me.rbBackupMixSelect.Checked Then
             If Me.selBackupMix.Count > 0 Then
                 strList = ""
-                For Each foo As iKeyValue In Me.selBackupMix
-                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
+                For Each kvp As iKeyValue In Me.selBackupMix
+                    strList &= IIf(strList.Length > 0, ",", "") & kvp.Key
                 Next
                 strWhere = " WHERE MixID IN (" & strList & ")"
             End If
@@ -153,8 +153,8 @@ Partial Friend Class frmDatabaseManage
         If Me.rbBackupFeedSelect.Checked Then
             If Me.selBackupFeed.Count > 0 Then
                 strList = ""
-                For Each foo As iKeyValue In Me.selBackupFeed
-                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
+                For Each kvp As iKeyValue In Me.selBackupFeed
+                    strList &= IIf(strList.Length > 0, ",", "") & kvp.Key
                 Next
                 strWhere = " WHERE FeedID IN (" & strList & ")"
             End If
@@ -175,8 +175,8 @@ Partial Friend Class frmDatabaseManage
         If Me.rbBackupSampleSelect.Checked Then
             If Me.selBackupSample.Count > 0 Then
                 strList = ""
-                For Each foo As iKeyValue In Me.selBackupSample
-                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
+                For Each kvp As iKeyValue In Me.selBackupSample
+                    strList &= IIf(strList.Length > 0, ",", "") & kvp.Key
                 Next
                 ' Samples are filtered by FeedID, so the sample selection's keys are feed IDs.
                 strWhere = " WHERE FeedID IN (" & strList & ")"
@@ -198,8 +198,8 @@ Partial Friend Class frmDatabaseManage
         If Me.rbBackupClientSelect.Checked Then
             If Me.selBackupClient.Count > 0 Then
                 strList = ""
-                For Each foo As iKeyValue In Me.selBackupClient
-                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
+                For Each kvp As iKeyValue In Me.selBackupClient
+                    strList &= IIf(strList.Length > 0, ",", "") & kvp.Key
                 Next
                 strWhere = " WHERE ClientID IN (" & strList & ")"
             End If
@@ -220,8 +220,8 @@ Partial Friend Class frmDatabaseManage
         If Me.rbBackupMillSelect.Checked Then
             If Me.selBackupMill.Count > 0 Then
                 strList = ""
-                For Each foo As iKeyValue In Me.selBackupMill
-                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
+                For Each kvp As iKeyValue In Me.selBackupMill
+                    strList &= IIf(strList.Length > 0, ",", "") & kvp.Key
                 Next
                 strWhere = " WHERE MillID IN (" & strList & ")"
             End If
@@ -270,8 +270,8 @@ PROC_ERR:
         If Me.rbBackupRationSelect.Checked Then
             If Me.selBackupRation.Count > 0 Then
                 strList = ""
-                For Each foo As iKeyValue In Me.selBackupRation
-                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
+                For Each kvp As iKeyValue In Me.selBackupRation
+                    strList &= IIf(strList.Length > 0, ",", "") & kvp.Key
                 Next
                 strWhere = " WHERE RationID IN (" & strList & ")"
             End If
@@ -309,8 +309,8 @@ PROC_ERR:
         If Me.rbBackupMixSelect.Checked Then
             If Me.selBackupMix.Count > 0 Then
                 strList = ""
-                For Each foo As iKeyValue In Me.selBackupMix
-                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
+                For Each kvp As iKeyValue In Me.selBackupMix
+                    strList &= IIf(strList.Length > 0, ",", "") & kvp.Key
                 Next
                 strWhere = " WHERE MixID IN (" & strList & ")"
             End If
@@ -339,8 +339,8 @@ PROC_ERR:
         If Me.rbBackupFeedSelect.Checked Then
             If Me.selBackupFeed.Count > 0 Then
                 strList = ""
-                For Each foo As iKeyValue In Me.selBackupFeed
-                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
+                For Each kvp As iKeyValue In Me.selBackupFeed
+                    strList &= IIf(strList.Length > 0, ",", "") & kvp.Key
                 Next
                 strWhere = " WHERE FeedID IN (" & strList & ")"
             End If
@@ -358,8 +358,8 @@ PROC_ERR:
         If Me.rbBackupSampleSelect.Checked Then
             If Me.selBackupSample.Count > 0 Then
                 strList = ""
-                For Each foo As iKeyValue In Me.selBackupSample
-                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
+                For Each kvp As iKeyValue In Me.selBackupSample
+                    strList &= IIf(strList.Length > 0, ",", "") & kvp.Key
                 Next
                 strWhere = " WHERE FeedID IN (" & strList & ")"
             End If
@@ -376,8 +376,8 @@ PROC_ERR:
         If Me.rbBackupClientSelect.Checked Then
             If Me.selBackupClient.Count > 0 Then
                 strList = ""
-                For Each foo As iKeyValue In Me.selBackupClient
-                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
+                For Each kvp As iKeyValue In Me.selBackupClient
+                    strList &= IIf(strList.Length > 0, ",", "") & kvp.Key
                 Next
                 strWhere = " WHERE ClientID IN (" & strList & ")"
             End If
@@ -394,8 +394,8 @@ PROC_ERR:
         If Me.rbBackupMillSelect.Checked Then
             If Me.selBackupMill.Count > 0 Then
                 strList = ""
-                For Each foo As iKeyValue In Me.selBackupMill
-                    strList &= IIf(strList.Length > 0, ",", "") & foo.Key
+                For Each kvp As iKeyValue In Me.selBackupMill
+                    strList &= IIf(strList.Length > 0, ",", "") & kvp.Key
                 Next
                 strWhere = " WHERE MillID IN (" & strList & ")"
             End If
