@@ -225,10 +225,10 @@ ErrHandler:
         'Loads items from Database Backup and populates the Ration Datagrid
         On Error GoTo ErrHandler
         Dim grw As DataRowView
-        Dim strSRFilter As String
+        Dim strCatalogs As String
         Dim colCat As Collection
-        Dim strCat As String
-        Dim catSR As String
+        Dim strSQL As String
+        Dim strFilter As String
         Dim strRatCat, strRatCatClient, strRatCatMill As String
         Dim iCatID As Integer = 0
         ' An index of 0 ("All") or -1 (nothing selected) leaves iCatID at 0, which applies the
@@ -262,60 +262,60 @@ ErrHandler:
         strRatCatMill = MillObj.Mills.List(True)
 
         colCat = New Collection
-        strSRFilter = ""
+        strCatalogs = ""
         For Each grw In BackupRep.DataView("SELECT CatalogID,CatalogName FROM RatCatalogs")
             ' Collection keys must be unique. A repeated CatalogID raises an error, which jumps to
             ' ErrHandler and leaves the ration grid unloaded.
             colCat.Add(grw("CatalogName"), "CatID_" & grw("CatalogID"))
             ' Builds a comma list of the backup's catalog ids, for example "3,7,12". It stays
             ' empty when RatCatalogs has no rows.
-            strSRFilter = strSRFilter & IIf(strSRFilter.Length > 0, ",", "") & grw("CatalogID")
+            strCatalogs = strCatalogs & IIf(strCatalogs.Length > 0, ",", "") & grw("CatalogID")
         Next
         ' The selected index is used directly as RationType, so the Ration and Formulation items
         ' added in LoadRestoreTypes must stay at indexes 0 and 1. Checked and CatalogName are
         ' placeholder columns filled in the loop below.
-        strCat = "SELECT 0 AS Checked, '' AS CatalogName, * FROM RatRations WHERE RationType = " & CStr(ddRestoreRationType.SelectedIndex)
+        strSQL = "SELECT 0 AS Checked, '' AS CatalogName, * FROM RatRations WHERE RationType = " & CStr(ddRestoreRationType.SelectedIndex)
 
         If iCatID > 0 Then
             'Filter on Catalog ID
-            strCat = strCat & " AND CatalogID=" & iCatID.ToString()
+            strSQL = strSQL & " AND CatalogID=" & iCatID.ToString()
         Else
             'Normal Catalog Filter
-            catSR = ""
+            strFilter = ""
             ' Builds " AND (CatalogID NOT IN (<backup ids>) OR CatalogID IN (<current list>))".
             ' Example: backup catalogs 3,7 and current list 1,3 give " AND (CatalogID NOT IN (3,7)
             ' OR  CatalogID IN (1,3))". The result keeps rations whose catalog is not in the
             ' backup's catalog table, plus those in the current catalog list.
-            If strSRFilter.Length > 0 Then catSR = catSR & " AND (CatalogID NOT IN (" & strSRFilter & ")"
+            If strCatalogs.Length > 0 Then strFilter = strFilter & " AND (CatalogID NOT IN (" & strCatalogs & ")"
             If strRatCat.Length > 0 Then
-                If catSR.Length > 0 Then catSR = catSR & " OR " Else catSR = catSR & " AND ("
-                catSR = catSR & " CatalogID IN (" & strRatCat & ")"
+                If strFilter.Length > 0 Then strFilter = strFilter & " OR " Else strFilter = strFilter & " AND ("
+                strFilter = strFilter & " CatalogID IN (" & strRatCat & ")"
             End If
             ' Closes the bracket opened by whichever clause above opened it. Both clauses open one
             ' and only the first opens it when both run, so exactly one bracket is open here.
-            If strSRFilter.Length > 0 Or strRatCat.Length > 0 Then catSR = catSR & ")"
+            If strCatalogs.Length > 0 Or strRatCat.Length > 0 Then strFilter = strFilter & ")"
 
-            strCat = strCat & catSR
+            strSQL = strSQL & strFilter
         End If
 
         If strCatalogClient.Length > 0 Then
-            strCat = strCat & " AND ClientRef='" & strCatalogClient.Replace("'", "''") & "'"
+            strSQL = strSQL & " AND ClientRef='" & strCatalogClient.Replace("'", "''") & "'"
         Else
             If strRatCatClient.Length > 0 Then
                 ' Records with no client, an empty client or the literal 'All' are always kept,
                 ' together with those whose ClientRef is in the current client list.
-                strCat = strCat & " AND (ClientRef IS NULL OR ClientRef='' OR ClientRef='All' OR ClientRef IN (" & strRatCatClient & "))"
+                strSQL = strSQL & " AND (ClientRef IS NULL OR ClientRef='' OR ClientRef='All' OR ClientRef IN (" & strRatCatClient & "))"
             End If
         End If
         If strCatalogMill.Length > 0 Then
-            strCat = strCat & " AND MillRef='" & strCatalogMill.Replace("'", "''") & "'"
+            strSQL = strSQL & " AND MillRef='" & strCatalogMill.Replace("'", "''") & "'"
         Else
             If strRatCatMill.Length > 0 Then
-                strCat = strCat & " AND (MillRef IS NULL OR MillRef='' OR MillRef='All' OR MillRef IN (" & strRatCatMill & "))"
+                strSQL = strSQL & " AND (MillRef IS NULL OR MillRef='' OR MillRef='All' OR MillRef IN (" & strRatCatMill & "))"
             End If
         End If
-        strCat = strCat & " ORDER BY RationDate DESC"
-        dbRestoreRation = BackupRep.DataView(strCat)
+        strSQL = strSQL & " ORDER BY RationDate DESC"
+        dbRestoreRation = BackupRep.DataView(strSQL)
         For Each grw In dbRestoreRation
             ' Rations whose catalog is not in the backup's RatCatalogs keep an empty CatalogName.
             If colCat.Contains("CatID_" & grw("CatalogID")) Then
