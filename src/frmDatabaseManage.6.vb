@@ -237,22 +237,22 @@ ErrHandler:
             iCatID = CInt(ddRestoreRationCatalog.SelectedValue)
         End If
         'Setup Client Filter
-        Dim strCatalogClient = ""
+        Dim strUseClient = ""
         If ddRestoreRationClient.SelectedIndex > 0 And Not ddRestoreRationClient.SelectedValue Is Nothing Then
             ' SelectedValue can come back as the DataRowView itself rather than the ClientRef
             ' value. In that case column 0, which is ClientRef, is read instead.
             If TypeOf ddRestoreRationClient.SelectedValue Is System.Data.DataRowView Then
-                strCatalogClient = CStr(CType(ddRestoreRationClient.SelectedValue, System.Data.DataRowView)(0))
+                strUseClient = CStr(CType(ddRestoreRationClient.SelectedValue, System.Data.DataRowView)(0))
             Else
-                strCatalogClient = ddRestoreRationClient.SelectedValue.ToString()
+                strUseClient = ddRestoreRationClient.SelectedValue.ToString()
             End If
         End If
-        Dim strCatalogMill = ""
+        Dim strUseMill = ""
         If ddRestoreRationMill.SelectedIndex > 0 And Not ddRestoreRationMill.SelectedValue Is Nothing Then
             If TypeOf ddRestoreRationMill.SelectedValue Is System.Data.DataRowView Then
-                strCatalogMill = CStr(CType(ddRestoreRationMill.SelectedValue, System.Data.DataRowView)(0))
+                strUseMill = CStr(CType(ddRestoreRationMill.SelectedValue, System.Data.DataRowView)(0))
             Else
-                strCatalogMill = ddRestoreRationMill.SelectedValue.ToString()
+                strUseMill = ddRestoreRationMill.SelectedValue.ToString()
             End If
         End If
 
@@ -298,8 +298,8 @@ ErrHandler:
             strSQL = strSQL & strFilter
         End If
 
-        If strCatalogClient.Length > 0 Then
-            strSQL = strSQL & " AND ClientRef='" & strCatalogClient.Replace("'", "''") & "'"
+        If strUseClient.Length > 0 Then
+            strSQL = strSQL & " AND ClientRef='" & strUseClient.Replace("'", "''") & "'"
         Else
             If strRatCatClient.Length > 0 Then
                 ' Records with no client, an empty client or the literal 'All' are always kept,
@@ -307,8 +307,8 @@ ErrHandler:
                 strSQL = strSQL & " AND (ClientRef IS NULL OR ClientRef='' OR ClientRef='All' OR ClientRef IN (" & strRatCatClient & "))"
             End If
         End If
-        If strCatalogMill.Length > 0 Then
-            strSQL = strSQL & " AND MillRef='" & strCatalogMill.Replace("'", "''") & "'"
+        If strUseMill.Length > 0 Then
+            strSQL = strSQL & " AND MillRef='" & strUseMill.Replace("'", "''") & "'"
         Else
             If strRatCatMill.Length > 0 Then
                 strSQL = strSQL & " AND (MillRef IS NULL OR MillRef='' OR MillRef='All' OR MillRef IN (" & strRatCatMill & "))"
@@ -363,12 +363,12 @@ ErrHandler:
                 strMixClient = ddRestoreMixClient.SelectedValue.ToString()
             End If
         End If
-        Dim strCatalogMill = ""
+        Dim strUseMill = ""
         If ddRestoreMixMill.SelectedIndex > 0 And Not ddRestoreMixMill.SelectedValue Is Nothing Then
             If TypeOf ddRestoreMixMill.SelectedValue Is System.Data.DataRowView Then
-                strCatalogMill = CStr(CType(ddRestoreMixMill.SelectedValue, System.Data.DataRowView)(0))
+                strUseMill = CStr(CType(ddRestoreMixMill.SelectedValue, System.Data.DataRowView)(0))
             Else
-                strCatalogMill = ddRestoreMixMill.SelectedValue.ToString()
+                strUseMill = ddRestoreMixMill.SelectedValue.ToString()
             End If
         End If
 
@@ -396,8 +396,8 @@ ErrHandler:
                 strFilter = strFilter & " AND (ClientRef IS NULL OR ClientRef='' OR ClientRef='All' OR ClientRef IN (" & strMixClientList & "))"
             End If
         End If
-        If strCatalogMill.Length > 0 Then
-            strFilter = strFilter & " AND MillRef='" & strCatalogMill.Replace("'", "''") & "'"
+        If strUseMill.Length > 0 Then
+            strFilter = strFilter & " AND MillRef='" & strUseMill.Replace("'", "''") & "'"
         Else
             If strMixMill.Length > 0 Then
                 strFilter = strFilter & " AND (MillRef IS NULL OR MillRef='' OR MillRef='All' OR MillRef IN (" & strMixMill & "))"
@@ -446,12 +446,12 @@ ErrHandler:
                 strFeedsClient = ddRestoreFeedClient.SelectedValue.ToString()
             End If
         End If
-        Dim strCatalogMill = ""
+        Dim strUseMill = ""
         If ddRestoreFeedMill.SelectedIndex > 0 And Not ddRestoreFeedMill.SelectedValue Is Nothing Then
             If TypeOf ddRestoreFeedMill.SelectedValue Is System.Data.DataRowView Then
-                strCatalogMill = CStr(CType(ddRestoreFeedMill.SelectedValue, System.Data.DataRowView)(0))
+                strUseMill = CStr(CType(ddRestoreFeedMill.SelectedValue, System.Data.DataRowView)(0))
             Else
-                strCatalogMill = ddRestoreFeedMill.SelectedValue.ToString()
+                strUseMill = ddRestoreFeedMill.SelectedValue.ToString()
             End If
         End If
 
@@ -478,8 +478,8 @@ ErrHandler:
                 strFilter = strFilter & " AND (ClientRef IS NULL OR ClientRef='' OR ClientRef='All' OR ClientRef IN (" & strFeedsClientList & "))"
             End If
         End If
-        If strCatalogMill.Length > 0 Then
-            strFilter = strFilter & " AND MillRef='" & strCatalogMill.Replace("'", "''") & "'"
+        If strUseMill.Length > 0 Then
+            strFilter = strFilter & " AND MillRef='" & strUseMill.Replace("'", "''") & "'"
         Else
             If strFeedsMill.Length > 0 Then
                 strFilter = strFilter & " AND (MillRef IS NULL OR MillRef='' OR MillRef='All' OR MillRef IN (" & strFeedsMill & "))"
