@@ -3,17 +3,17 @@ Partial Friend Class iDifRec
         Get
             ' Declared As Object, so members are bound late: a misspelled member or a row without
             ' Precision fails only at run time, not at compile time.
-            Dim xTotRows As Object = _TotRec("MPDif")
+            Dim fld As Object = _TotRec("MPDif")
             If _PropertyName = ePropertyName.DispValue Then
                 ' Decimal Math.Round uses banker's rounding: at precision 2, 2.345 gives 2.34 and
                 ' 2.355 gives 2.36. Precision must be 0 to 28, or this throws
                 ' ArgumentOutOfRangeException.
-                Return Math.Round(CDec(xTotRows.DispValue), xTotRows.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
                 ' Balance and data values come back unrounded, converted to Decimal at run time.
-                Return xTotRows.BalnValue
+                Return fld.BalnValue
             Else
-                Return xTotRows.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -34,13 +34,13 @@ Partial Friend Class iDifRec
     ''' </summary>
     Public Property NaDif() As Decimal
         Get
-            Dim xTotRows As Object = _TotRec("NaDif")
+            Dim fld As Object = _TotRec("NaDif")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(xTotRows.DispValue), xTotRows.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return xTotRows.BalnValue
+                Return fld.BalnValue
             Else
-                Return xTotRows.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -55,13 +55,13 @@ Partial Friend Class iDifRec
     End Property
     Public Property NDFDif() As Decimal
         Get
-            Dim xTotRows As Object = _TotRec("NDFDif")
+            Dim fld As Object = _TotRec("NDFDif")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(xTotRows.DispValue), xTotRows.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return xTotRows.BalnValue
+                Return fld.BalnValue
             Else
-                Return xTotRows.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -76,13 +76,13 @@ Partial Friend Class iDifRec
     End Property
     Public Property NDFEffDif() As Decimal
         Get
-            Dim xTotRows As Object = _TotRec("NDFEffDif")
+            Dim fld As Object = _TotRec("NDFEffDif")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(xTotRows.DispValue), xTotRows.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return xTotRows.BalnValue
+                Return fld.BalnValue
             Else
-                Return xTotRows.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -97,13 +97,13 @@ Partial Friend Class iDifRec
     End Property
     Public Property NegDif() As Decimal
         Get
-            Dim xTotRows As Object = _TotRec("NegDif")
+            Dim fld As Object = _TotRec("NegDif")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(xTotRows.DispValue), xTotRows.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return xTotRows.BalnValue
+                Return fld.BalnValue
             Else
-                Return xTotRows.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -118,13 +118,13 @@ Partial Friend Class iDifRec
     End Property
     Public Property NelDif() As Decimal
         Get
-            Dim xTotRows As Object = _TotRec("NelDif")
+            Dim fld As Object = _TotRec("NelDif")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(xTotRows.DispValue), xTotRows.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return xTotRows.BalnValue
+                Return fld.BalnValue
             Else
-                Return xTotRows.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -139,13 +139,13 @@ Partial Friend Class iDifRec
     End Property
     Public Property NemDif() As Decimal
         Get
-            Dim xTotRows As Object = _TotRec("NemDif")
+            Dim fld As Object = _TotRec("NemDif")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(xTotRows.DispValue), xTotRows.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return xTotRows.BalnValue
+                Return fld.BalnValue
             Else
-                Return xTotRows.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -160,13 +160,13 @@ Partial Friend Class iDifRec
     End Property
     Public Property NFCDif() As Decimal
         Get
-            Dim xTotRows As Object = _TotRec("NFCDif")
+            Dim fld As Object = _TotRec("NFCDif")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(xTotRows.DispValue), xTotRows.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return xTotRows.BalnValue
+                Return fld.BalnValue
             Else
-                Return xTotRows.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)

@@ -6,21 +6,21 @@ Partial Friend Class iDifRec
   ''' </summary>
   Public Property Custom02Dif() As Decimal
     Get
-      ' cVar is typed Object, so DispValue, BalnValue, DataValue and Precision are resolved at run
+      ' fld is typed Object, so DispValue, BalnValue, DataValue and Precision are resolved at run
       ' time. A misspelled member, or a value that will not convert to Decimal, fails only when
       ' the property is used.
-      Dim cVar As Object = _TotRec("Custom02Dif")
+      Dim fld As Object = _TotRec("Custom02Dif")
       If _PropertyName = ePropertyName.DispValue Then
         ' Math.Round on a Decimal rounds midpoints to even, so at Precision 2 a DispValue of 2.345
         ' reads as 2.34 and 2.355 reads as 2.36. Precision must be between 0 and 28, or the call
         ' throws.
-        Return Math.Round(CDec(cVar.DispValue), cVar.Precision)
+        Return Math.Round(CDec(fld.DispValue), fld.Precision)
       ElseIf _PropertyName = ePropertyName.BalnValue Then
-        Return cVar.BalnValue
+        Return fld.BalnValue
       Else
         ' Every mode other than DispValue and BalnValue reads the data figure, so this branch is
         ' also the fallback.
-        Return cVar.DataValue
+        Return fld.DataValue
       End If
     End Get
     Set(ByVal Value As Decimal)
@@ -39,13 +39,13 @@ Partial Friend Class iDifRec
 
   Public Property Custom03Dif() As Decimal
     Get
-      Dim cVar As Object = _TotRec("Custom03Dif")
+      Dim fld As Object = _TotRec("Custom03Dif")
       If _PropertyName = ePropertyName.DispValue Then
-        Return Math.Round(CDec(cVar.DispValue), cVar.Precision)
+        Return Math.Round(CDec(fld.DispValue), fld.Precision)
       ElseIf _PropertyName = ePropertyName.BalnValue Then
-        Return cVar.BalnValue
+        Return fld.BalnValue
       Else
-        Return cVar.DataValue
+        Return fld.DataValue
       End If
     End Get
     Set(ByVal Value As Decimal)
@@ -61,13 +61,13 @@ Partial Friend Class iDifRec
 
   Public Property Custom04Dif() As Decimal
     Get
-      Dim cVar As Object = _TotRec("Custom04Dif")
+      Dim fld As Object = _TotRec("Custom04Dif")
       If _PropertyName = ePropertyName.DispValue Then
-        Return Math.Round(CDec(cVar.DispValue), cVar.Precision)
+        Return Math.Round(CDec(fld.DispValue), fld.Precision)
       ElseIf _PropertyName = ePropertyName.BalnValue Then
-        Return cVar.BalnValue
+        Return fld.BalnValue
       Else
-        Return cVar.DataValue
+        Return fld.DataValue
       End If
     End Get
     Set(ByVal Value As Decimal)
@@ -83,13 +83,13 @@ Partial Friend Class iDifRec
 
   Public Property Custom05Dif() As Decimal
     Get
-      Dim cVar As Object = _TotRec("Custom05Dif")
+      Dim fld As Object = _TotRec("Custom05Dif")
       If _PropertyName = ePropertyName.DispValue Then
-        Return Math.Round(CDec(cVar.DispValue), cVar.Precision)
+        Return Math.Round(CDec(fld.DispValue), fld.Precision)
       ElseIf _PropertyName = ePropertyName.BalnValue Then
-        Return cVar.BalnValue
+        Return fld.BalnValue
       Else
-        Return cVar.DataValue
+        Return fld.DataValue
       End If
     End Get
     Set(ByVal Value As Decimal)
@@ -105,13 +105,13 @@ Partial Friend Class iDifRec
 
   Public Property Custom06Dif() As Decimal
     Get
-      Dim cVar As Object = _TotRec("Custom06Dif")
+      Dim fld As Object = _TotRec("Custom06Dif")
       If _PropertyName = ePropertyName.DispValue Then
-        Return Math.Round(CDec(cVar.DispValue), cVar.Precision)
+        Return Math.Round(CDec(fld.DispValue), fld.Precision)
       ElseIf _PropertyName = ePropertyName.BalnValue Then
-        Return cVar.BalnValue
+        Return fld.BalnValue
       Else
-        Return cVar.DataValue
+        Return fld.DataValue
       End If
     End Get
     Set(ByVal Value As Decimal)
@@ -127,13 +127,13 @@ Partial Friend Class iDifRec
 
   Public Property Custom07Dif() As Decimal
     Get
-      Dim cVar As Object = _TotRec("Custom07Dif")
+      Dim fld As Object = _TotRec("Custom07Dif")
       If _PropertyName = ePropertyName.DispValue Then
-        Return Math.Round(CDec(cVar.DispValue), cVar.Precision)
+        Return Math.Round(CDec(fld.DispValue), fld.Precision)
       ElseIf _PropertyName = ePropertyName.BalnValue Then
-        Return cVar.BalnValue
+        Return fld.BalnValue
       Else
-        Return cVar.DataValue
+        Return fld.DataValue
       End If
     End Get
     Set(ByVal Value As Decimal)
@@ -149,13 +149,13 @@ Partial Friend Class iDifRec
 
   Public Property Custom08Dif() As Decimal
     Get
-      Dim cVar As Object = _TotRec("Custom08Dif")
+      Dim fld As Object = _TotRec("Custom08Dif")
       If _PropertyName = ePropertyName.DispValue Then
-        Return Math.Round(CDec(cVar.DispValue), cVar.Precision)
+        Return Math.Round(CDec(fld.DispValue), fld.Precision)
       ElseIf _PropertyName = ePropertyName.BalnValue Then
-        Return cVar.BalnValue
+        Return fld.BalnValue
       Else
-        Return cVar.DataValue
+        Return fld.DataValue
       End If
     End Get
     Set(ByVal Value As Decimal)
@@ -171,13 +171,13 @@ Partial Friend Class iDifRec
 
   Public Property Custom09Dif() As Decimal
     Get
-      Dim cVar As Object = _TotRec("Custom09Dif")
+      Dim fld As Object = _TotRec("Custom09Dif")
       If _PropertyName = ePropertyName.DispValue Then
-        Return Math.Round(CDec(cVar.DispValue), cVar.Precision)
+        Return Math.Round(CDec(fld.DispValue), fld.Precision)
       ElseIf _PropertyName = ePropertyName.BalnValue Then
-        Return cVar.BalnValue
+        Return fld.BalnValue
       Else
-        Return cVar.DataValue
+        Return fld.DataValue
       End If
     End Get
     Set(ByVal Value As Decimal)

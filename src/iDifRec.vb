@@ -27,19 +27,19 @@ Friend Partial Class iDifRec
         Get
             ' The key string must match an entry in the record exactly, so renaming a property
             ' without renaming its key breaks the lookup.
-            Dim iMaster = _TotRec("ADFDif")
+            Dim fld = _TotRec("ADFDif")
             If _PropertyName = ePropertyName.DispValue Then
                 ' Only display mode rounds, and only on read; the stored DispValue stays
                 ' unrounded. Decimal Math.Round rounds a midpoint to even by default, so with
                 ' Precision 2 a value of 2.345 reads as 2.34, not 2.35. A Precision outside 0 to
                 ' 28 makes Math.Round throw.
-                Return Math.Round(CDec(iMaster.DispValue), iMaster.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return iMaster.BalnValue
+                Return fld.BalnValue
             Else
                 ' Any mode other than DispValue or BalnValue falls through to DataValue, including
                 ' the field default.
-                Return iMaster.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -59,13 +59,13 @@ Friend Partial Class iDifRec
     ''' </summary>
     Public Property AftMax() As Decimal
         Get
-            Dim iMaster = _TotRec("AftMax")
+            Dim fld = _TotRec("AftMax")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(iMaster.DispValue), iMaster.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return iMaster.BalnValue
+                Return fld.BalnValue
             Else
-                Return iMaster.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -80,13 +80,13 @@ Friend Partial Class iDifRec
     End Property
     Public Property ArgDif() As Decimal
         Get
-            Dim iMaster = _TotRec("ArgDif")
+            Dim fld = _TotRec("ArgDif")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(iMaster.DispValue), iMaster.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return iMaster.BalnValue
+                Return fld.BalnValue
             Else
-                Return iMaster.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -101,13 +101,13 @@ Friend Partial Class iDifRec
     End Property
     Public Property CaDif() As Decimal
         Get
-            Dim iMaster = _TotRec("CaDif")
+            Dim fld = _TotRec("CaDif")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(iMaster.DispValue), iMaster.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return iMaster.BalnValue
+                Return fld.BalnValue
             Else
-                Return iMaster.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -122,13 +122,13 @@ Friend Partial Class iDifRec
     End Property
     Public Property ClDif() As Decimal
         Get
-            Dim iMaster = _TotRec("ClDif")
+            Dim fld = _TotRec("ClDif")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(iMaster.DispValue), iMaster.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return iMaster.BalnValue
+                Return fld.BalnValue
             Else
-                Return iMaster.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -143,13 +143,13 @@ Friend Partial Class iDifRec
     End Property
     Public Property CoDif() As Decimal
         Get
-            Dim iMaster = _TotRec("CoDif")
+            Dim fld = _TotRec("CoDif")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(iMaster.DispValue), iMaster.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return iMaster.BalnValue
+                Return fld.BalnValue
             Else
-                Return iMaster.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -164,13 +164,13 @@ Friend Partial Class iDifRec
     End Property
     Public Property CPDif() As Decimal
         Get
-            Dim iMaster = _TotRec("CPDif")
+            Dim fld = _TotRec("CPDif")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(iMaster.DispValue), iMaster.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return iMaster.BalnValue
+                Return fld.BalnValue
             Else
-                Return iMaster.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -185,13 +185,13 @@ Friend Partial Class iDifRec
     End Property
     Public Property CuDif() As Decimal
         Get
-            Dim iMaster = _TotRec("CuDif")
+            Dim fld = _TotRec("CuDif")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(iMaster.DispValue), iMaster.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return iMaster.BalnValue
+                Return fld.BalnValue
             Else
-                Return iMaster.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
