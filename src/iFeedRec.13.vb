@@ -8,16 +8,16 @@ Partial Friend Class iFeedRec
         Get
             ' Declared as Object so that DispValue, Precision, BalnValue and DataValue are
             ' resolved by late binding, which needs Option Strict Off.
-            Dim frec As Object = _FeedRec("NFCAmt")
+            Dim fld As Object = _FeedRec("NFCAmt")
             If _PropertyName = ePropertyName.DispValue Then
                 ' Math.Round on a Decimal rounds half to even, so 2.345 at precision 2 gives 2.34
                 ' and 2.355 gives 2.36. A Precision outside 0 to 28 throws.
-                Return Math.Round(CDec(frec.DispValue), frec.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
                 ' Balancing and data values come back unrounded.
-                Return frec.BalnValue
+                Return fld.BalnValue
             Else
-                Return frec.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -39,13 +39,13 @@ Partial Friend Class iFeedRec
     ''' </summary>
     Public Property NFCPct() As Decimal
         Get
-            Dim frec As Object = _FeedRec("NFCPct")
+            Dim fld As Object = _FeedRec("NFCPct")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(frec.DispValue), frec.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return frec.BalnValue
+                Return fld.BalnValue
             Else
-                Return frec.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -62,13 +62,13 @@ Partial Friend Class iFeedRec
 
     Public Property NFCDigPct() As Decimal
         Get
-            Dim frec As Object = _FeedRec("NFCDigPct")
+            Dim fld As Object = _FeedRec("NFCDigPct")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(frec.DispValue), frec.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return frec.BalnValue
+                Return fld.BalnValue
             Else
-                Return frec.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -85,13 +85,13 @@ Partial Friend Class iFeedRec
 
     Public Property NiacinRat() As Decimal
         Get
-            Dim frec As Object = _FeedRec("NiacinRat")
+            Dim fld As Object = _FeedRec("NiacinRat")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(frec.DispValue), frec.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return frec.BalnValue
+                Return fld.BalnValue
             Else
-                Return frec.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -108,13 +108,13 @@ Partial Friend Class iFeedRec
 
     Public Property OchRat() As Decimal
         Get
-            Dim frec As Object = _FeedRec("OchRat")
+            Dim fld As Object = _FeedRec("OchRat")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(frec.DispValue), frec.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return frec.BalnValue
+                Return fld.BalnValue
             Else
-                Return frec.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -131,13 +131,13 @@ Partial Friend Class iFeedRec
 
     Public Property OmegaPct() As Decimal
         Get
-            Dim frec As Object = _FeedRec("OmegaPct")
+            Dim fld As Object = _FeedRec("OmegaPct")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(frec.DispValue), frec.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return frec.BalnValue
+                Return fld.BalnValue
             Else
-                Return frec.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -154,13 +154,13 @@ Partial Friend Class iFeedRec
 
     Public Property PrFact() As Decimal
         Get
-            Dim frec As Object = _FeedRec("PrFact")
+            Dim fld As Object = _FeedRec("PrFact")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(frec.DispValue), frec.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return frec.BalnValue
+                Return fld.BalnValue
             Else
-                Return frec.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -177,13 +177,13 @@ Partial Friend Class iFeedRec
 
     Public Property PheF1() As Decimal
         Get
-            Dim frec As Object = _FeedRec("PheF1")
+            Dim fld As Object = _FeedRec("PheF1")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(frec.DispValue), frec.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return frec.BalnValue
+                Return fld.BalnValue
             Else
-                Return frec.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)

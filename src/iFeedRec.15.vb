@@ -14,24 +14,24 @@ Partial Class iFeedRec
     '0 RDPAmt
     Public Property RDPAmt() As Decimal
         Get
-            ' Data is late bound under Option Strict Off. DispValue, BalnValue, DataValue and
+            ' fld is late bound under Option Strict Off. DispValue, BalnValue, DataValue and
             ' Precision are resolved at run time, so a misspelt member or wrong key fails only
             ' when this line runs.
-            Dim Data As Object = _FeedRec.Item("RDPAmt")
+            Dim fld As Object = _FeedRec.Item("RDPAmt")
             Select Case _PropertyName
                 Case ePropertyName.DispValue
                     ' Math.Round on a Decimal rounds half to even. At Precision 2, a stored
                     ' 2.345 reads as 2.34 and 2.355 reads as 2.36. Precision must lie between
                     ' 0 and 28 or Round throws.
-                    Return System.Math.Round(CDec(Data.DispValue), Data.Precision)
+                    Return System.Math.Round(CDec(fld.DispValue), fld.Precision)
                 Case ePropertyName.BalnValue
                     ' The balanced value is returned as stored. Only the display value is
                     ' rounded.
-                    Return Data.BalnValue
+                    Return fld.BalnValue
                 ' Any _PropertyName other than DispValue or BalnValue, including the enum's
                 ' default, falls through to the stored DataValue.
                 Case Else
-                    Return Data.DataValue
+                    Return fld.DataValue
             End Select
         End Get
         Set(ByVal Value As Decimal)
@@ -56,14 +56,14 @@ Partial Class iFeedRec
             ' Each property from here on repeats the RDPAmt pattern with its own item key. The
             ' key in the getter and in all three setter branches must stay identical, or reads
             ' and writes reach different items.
-            Dim Data As Object = _FeedRec.Item("RUPPct")
+            Dim fld As Object = _FeedRec.Item("RUPPct")
             Select Case _PropertyName
                 Case ePropertyName.DispValue
-                    Return System.Math.Round(CDec(Data.DispValue), Data.Precision)
+                    Return System.Math.Round(CDec(fld.DispValue), fld.Precision)
                 Case ePropertyName.BalnValue
-                    Return Data.BalnValue
+                    Return fld.BalnValue
                 Case Else
-                    Return Data.DataValue
+                    Return fld.DataValue
             End Select
         End Get
         Set(ByVal Value As Decimal)
@@ -81,14 +81,14 @@ Partial Class iFeedRec
     '2 RUPDigPct
     Public Property RUPDigPct() As Decimal
         Get
-            Dim Data As Object = _FeedRec.Item("RUPDigPct")
+            Dim fld As Object = _FeedRec.Item("RUPDigPct")
             Select Case _PropertyName
                 Case ePropertyName.DispValue
-                    Return System.Math.Round(CDec(Data.DispValue), Data.Precision)
+                    Return System.Math.Round(CDec(fld.DispValue), fld.Precision)
                 Case ePropertyName.BalnValue
-                    Return Data.BalnValue
+                    Return fld.BalnValue
                 Case Else
-                    Return Data.DataValue
+                    Return fld.DataValue
             End Select
         End Get
         Set(ByVal Value As Decimal)
@@ -106,14 +106,14 @@ Partial Class iFeedRec
     '3 SPct
     Public Property SPct() As Decimal
         Get
-            Dim Data As Object = _FeedRec.Item("SPct")
+            Dim fld As Object = _FeedRec.Item("SPct")
             Select Case _PropertyName
                 Case ePropertyName.DispValue
-                    Return System.Math.Round(CDec(Data.DispValue), Data.Precision)
+                    Return System.Math.Round(CDec(fld.DispValue), fld.Precision)
                 Case ePropertyName.BalnValue
-                    Return Data.BalnValue
+                    Return fld.BalnValue
                 Case Else
-                    Return Data.DataValue
+                    Return fld.DataValue
             End Select
         End Get
         Set(ByVal Value As Decimal)
@@ -131,14 +131,14 @@ Partial Class iFeedRec
     '4 SeRat
     Public Property SeRat() As Decimal
         Get
-            Dim Data As Object = _FeedRec.Item("SeRat")
+            Dim fld As Object = _FeedRec.Item("SeRat")
             Select Case _PropertyName
                 Case ePropertyName.DispValue
-                    Return System.Math.Round(CDec(Data.DispValue), Data.Precision)
+                    Return System.Math.Round(CDec(fld.DispValue), fld.Precision)
                 Case ePropertyName.BalnValue
-                    Return Data.BalnValue
+                    Return fld.BalnValue
                 Case Else
-                    Return Data.DataValue
+                    Return fld.DataValue
             End Select
         End Get
         Set(ByVal Value As Decimal)
@@ -156,14 +156,14 @@ Partial Class iFeedRec
     '5 SIPPct
     Public Property SIPPct() As Decimal
         Get
-            Dim Data As Object = _FeedRec.Item("SIPPct")
+            Dim fld As Object = _FeedRec.Item("SIPPct")
             Select Case _PropertyName
                 Case ePropertyName.DispValue
-                    Return System.Math.Round(CDec(Data.DispValue), Data.Precision)
+                    Return System.Math.Round(CDec(fld.DispValue), fld.Precision)
                 Case ePropertyName.BalnValue
-                    Return Data.BalnValue
+                    Return fld.BalnValue
                 Case Else
-                    Return Data.DataValue
+                    Return fld.DataValue
             End Select
         End Get
         Set(ByVal Value As Decimal)
@@ -181,14 +181,14 @@ Partial Class iFeedRec
     '6 SolNDPct
     Public Property SolNDPct() As Decimal
         Get
-            Dim Data As Object = _FeedRec.Item("SolNDPct")
+            Dim fld As Object = _FeedRec.Item("SolNDPct")
             Select Case _PropertyName
                 Case ePropertyName.DispValue
-                    Return System.Math.Round(CDec(Data.DispValue), Data.Precision)
+                    Return System.Math.Round(CDec(fld.DispValue), fld.Precision)
                 Case ePropertyName.BalnValue
-                    Return Data.BalnValue
+                    Return fld.BalnValue
                 Case Else
-                    Return Data.DataValue
+                    Return fld.DataValue
             End Select
         End Get
         Set(ByVal Value As Decimal)
@@ -206,14 +206,14 @@ Partial Class iFeedRec
     '7 StarchAmt
     Public Property StarchAmt() As Decimal
         Get
-            Dim Data As Object = _FeedRec.Item("StarchAmt")
+            Dim fld As Object = _FeedRec.Item("StarchAmt")
             Select Case _PropertyName
                 Case ePropertyName.DispValue
-                    Return System.Math.Round(CDec(Data.DispValue), Data.Precision)
+                    Return System.Math.Round(CDec(fld.DispValue), fld.Precision)
                 Case ePropertyName.BalnValue
-                    Return Data.BalnValue
+                    Return fld.BalnValue
                 Case Else
-                    Return Data.DataValue
+                    Return fld.DataValue
             End Select
         End Get
         Set(ByVal Value As Decimal)
