@@ -26,19 +26,19 @@ Partial Friend Class iConRec
     End Property
 
     ''' <summary>
-    ''' Each figure below follows the same pattern, keyed by the property's own name. Because iVal
+    ''' Each figure below follows the same pattern, keyed by the property's own name. Because fld
     ''' is Object, the members are resolved at run time, so a missing key or member fails only when
     ''' the property is used.
     ''' </summary>
     Public Property AcetateCon As Decimal
         Get
-            Dim iVal As Object = _TotRec("AcetateCon")
+            Dim fld As Object = _TotRec("AcetateCon")
             ' Math.Round on Decimal rounds half to even. For example, 2.345 at precision 2 gives
             ' 2.34, and 2.355 gives 2.36. Precision must lie between 0 and 28.
-            If _PropertyName = ePropertyName.DispValue Then Return Math.Round(CDec(iVal.DispValue), iVal.Precision)
-            If _PropertyName = ePropertyName.BalnValue Then Return iVal.BalnValue
+            If _PropertyName = ePropertyName.DispValue Then Return Math.Round(CDec(fld.DispValue), fld.Precision)
+            If _PropertyName = ePropertyName.BalnValue Then Return fld.BalnValue
             ' Any view other than display or balanced falls through to the stored value.
-            Return iVal.DataValue
+            Return fld.DataValue
         End Get
         Set(value As Decimal)
             ' Values written in display view are stored as given and not rounded. Rounding happens
@@ -58,10 +58,10 @@ Partial Friend Class iConRec
     ''' </summary>
     Public Property ADFCon As Decimal
         Get
-            Dim iVal As Object = _TotRec("ADFCon")
-            If _PropertyName = ePropertyName.DispValue Then Return Math.Round(CDec(iVal.DispValue), iVal.Precision)
-            If _PropertyName = ePropertyName.BalnValue Then Return iVal.BalnValue
-            Return iVal.DataValue
+            Dim fld As Object = _TotRec("ADFCon")
+            If _PropertyName = ePropertyName.DispValue Then Return Math.Round(CDec(fld.DispValue), fld.Precision)
+            If _PropertyName = ePropertyName.BalnValue Then Return fld.BalnValue
+            Return fld.DataValue
         End Get
         Set(value As Decimal)
             If _PropertyName = ePropertyName.DispValue Then
@@ -76,10 +76,10 @@ Partial Friend Class iConRec
 
     Public Property ADICPCon As Decimal
         Get
-            Dim iVal As Object = _TotRec("ADICPCon")
-            If _PropertyName = ePropertyName.DispValue Then Return Math.Round(CDec(iVal.DispValue), iVal.Precision)
-            If _PropertyName = ePropertyName.BalnValue Then Return iVal.BalnValue
-            Return iVal.DataValue
+            Dim fld As Object = _TotRec("ADICPCon")
+            If _PropertyName = ePropertyName.DispValue Then Return Math.Round(CDec(fld.DispValue), fld.Precision)
+            If _PropertyName = ePropertyName.BalnValue Then Return fld.BalnValue
+            Return fld.DataValue
         End Get
         Set(value As Decimal)
             If _PropertyName = ePropertyName.DispValue Then
@@ -94,10 +94,10 @@ Partial Friend Class iConRec
 
     Public Property AftCon As Decimal
         Get
-            Dim iVal As Object = _TotRec("AftCon")
-            If _PropertyName = ePropertyName.DispValue Then Return Math.Round(CDec(iVal.DispValue), iVal.Precision)
-            If _PropertyName = ePropertyName.BalnValue Then Return iVal.BalnValue
-            Return iVal.DataValue
+            Dim fld As Object = _TotRec("AftCon")
+            If _PropertyName = ePropertyName.DispValue Then Return Math.Round(CDec(fld.DispValue), fld.Precision)
+            If _PropertyName = ePropertyName.BalnValue Then Return fld.BalnValue
+            Return fld.DataValue
         End Get
         Set(value As Decimal)
             If _PropertyName = ePropertyName.DispValue Then
@@ -112,10 +112,10 @@ Partial Friend Class iConRec
 
     Public Property ArgCon As Decimal
         Get
-            Dim iVal As Object = _TotRec("ArgCon")
-            If _PropertyName = ePropertyName.DispValue Then Return Math.Round(CDec(iVal.DispValue), iVal.Precision)
-            If _PropertyName = ePropertyName.BalnValue Then Return iVal.BalnValue
-            Return iVal.DataValue
+            Dim fld As Object = _TotRec("ArgCon")
+            If _PropertyName = ePropertyName.DispValue Then Return Math.Round(CDec(fld.DispValue), fld.Precision)
+            If _PropertyName = ePropertyName.BalnValue Then Return fld.BalnValue
+            Return fld.DataValue
         End Get
         Set(value As Decimal)
             If _PropertyName = ePropertyName.DispValue Then
@@ -130,10 +130,10 @@ Partial Friend Class iConRec
 
     Public Property AshCon As Decimal
         Get
-            Dim iVal As Object = _TotRec("AshCon")
-            If _PropertyName = ePropertyName.DispValue Then Return Math.Round(CDec(iVal.DispValue), iVal.Precision)
-            If _PropertyName = ePropertyName.BalnValue Then Return iVal.BalnValue
-            Return iVal.DataValue
+            Dim fld As Object = _TotRec("AshCon")
+            If _PropertyName = ePropertyName.DispValue Then Return Math.Round(CDec(fld.DispValue), fld.Precision)
+            If _PropertyName = ePropertyName.BalnValue Then Return fld.BalnValue
+            Return fld.DataValue
         End Get
         Set(value As Decimal)
             If _PropertyName = ePropertyName.DispValue Then
@@ -148,10 +148,10 @@ Partial Friend Class iConRec
 
     Public Property BiotinCon As Decimal
         Get
-            Dim iVal As Object = _TotRec("BiotinCon")
-            If _PropertyName = ePropertyName.DispValue Then Return Math.Round(CDec(iVal.DispValue), iVal.Precision)
-            If _PropertyName = ePropertyName.BalnValue Then Return iVal.BalnValue
-            Return iVal.DataValue
+            Dim fld As Object = _TotRec("BiotinCon")
+            If _PropertyName = ePropertyName.DispValue Then Return Math.Round(CDec(fld.DispValue), fld.Precision)
+            If _PropertyName = ePropertyName.BalnValue Then Return fld.BalnValue
+            Return fld.DataValue
         End Get
         Set(value As Decimal)
             If _PropertyName = ePropertyName.DispValue Then
@@ -166,10 +166,10 @@ Partial Friend Class iConRec
 
     Public Property ButyrateCon As Decimal
         Get
-            Dim iVal As Object = _TotRec("ButyrateCon")
-            If _PropertyName = ePropertyName.DispValue Then Return Math.Round(CDec(iVal.DispValue), iVal.Precision)
-            If _PropertyName = ePropertyName.BalnValue Then Return iVal.BalnValue
-            Return iVal.DataValue
+            Dim fld As Object = _TotRec("ButyrateCon")
+            If _PropertyName = ePropertyName.DispValue Then Return Math.Round(CDec(fld.DispValue), fld.Precision)
+            If _PropertyName = ePropertyName.BalnValue Then Return fld.BalnValue
+            Return fld.DataValue
         End Get
         Set(value As Decimal)
             If _PropertyName = ePropertyName.DispValue Then

@@ -9,18 +9,18 @@ Partial Class iTotRec
 
             ' Declared As Object, so DispValue, BalnValue, DataValue and Precision are bound late.
             ' A misspelled member fails only when this line runs.
-            Dim sdv As Object = _TotRec("NaTot")
+            Dim fld As Object = _TotRec("NaTot")
             If _PropertyName = ePropertyName.DispValue Then
                 ' Only the displayed value is rounded, and Math.Round uses banker's rounding by
                 ' default. With Precision 2, 2.345 gives 2.34 and 2.355 gives 2.36. A Precision
                 ' outside 0 to 28 throws.
-                Return Math.Round(CDec(sdv.DispValue), sdv.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
                 ' Balanced and raw values come back unrounded and are converted to Decimal on
                 ' return.
-                Return sdv.BalnValue
+                Return fld.BalnValue
             Else
-                Return sdv.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
@@ -39,13 +39,13 @@ Partial Class iTotRec
     Public Property NDFTot() As Decimal
         Get
 
-            Dim sdv As Object = _TotRec("NDFTot")
+            Dim fld As Object = _TotRec("NDFTot")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(sdv.DispValue), sdv.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return sdv.BalnValue
+                Return fld.BalnValue
             Else
-                Return sdv.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
@@ -62,13 +62,13 @@ Partial Class iTotRec
     Public Property NDFDigTot() As Decimal
         Get
 
-            Dim sdv As Object = _TotRec("NDFDigTot")
+            Dim fld As Object = _TotRec("NDFDigTot")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(sdv.DispValue), sdv.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return sdv.BalnValue
+                Return fld.BalnValue
             Else
-                Return sdv.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
@@ -85,13 +85,13 @@ Partial Class iTotRec
     Public Property NDFEffTot() As Decimal
         Get
 
-            Dim sdv As Object = _TotRec("NDFEffTot")
+            Dim fld As Object = _TotRec("NDFEffTot")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(sdv.DispValue), sdv.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return sdv.BalnValue
+                Return fld.BalnValue
             Else
-                Return sdv.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
@@ -108,13 +108,13 @@ Partial Class iTotRec
     Public Property NDFForTot() As Decimal
         Get
 
-            Dim sdv As Object = _TotRec("NDFForTot")
+            Dim fld As Object = _TotRec("NDFForTot")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(sdv.DispValue), sdv.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return sdv.BalnValue
+                Return fld.BalnValue
             Else
-                Return sdv.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
@@ -131,13 +131,13 @@ Partial Class iTotRec
     Public Property NDF00to01Tot() As Decimal
         Get
 
-            Dim sdv As Object = _TotRec("NDF00to01Tot")
+            Dim fld As Object = _TotRec("NDF00to01Tot")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(sdv.DispValue), sdv.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return sdv.BalnValue
+                Return fld.BalnValue
             Else
-                Return sdv.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
@@ -154,13 +154,13 @@ Partial Class iTotRec
     Public Property NDF01to08Tot() As Decimal
         Get
 
-            Dim sdv As Object = _TotRec("NDF01to08Tot")
+            Dim fld As Object = _TotRec("NDF01to08Tot")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(sdv.DispValue), sdv.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return sdv.BalnValue
+                Return fld.BalnValue
             Else
-                Return sdv.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
@@ -177,13 +177,13 @@ Partial Class iTotRec
     Public Property NDF08to19Tot() As Decimal
         Get
 
-            Dim sdv As Object = _TotRec("NDF08to19Tot")
+            Dim fld As Object = _TotRec("NDF08to19Tot")
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(sdv.DispValue), sdv.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return sdv.BalnValue
+                Return fld.BalnValue
             Else
-                Return sdv.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
