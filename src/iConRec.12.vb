@@ -5,19 +5,19 @@ Partial Class iConRec
     ''' </summary>
     Public Property Custom03Con() As Decimal
         Get
-            ' Rec is declared As Object, so its members are resolved at run time. This needs
+            ' fld is declared As Object, so its members are resolved at run time. This needs
             ' Option Strict Off, and a misspelled member fails only when the line runs.
-            Dim Rec As Object = _TotRec("Custom03Con")
+            Dim fld As Object = _TotRec("Custom03Con")
             If _PropertyName = ePropertyName.DispValue Then
                 ' Math.Round on a Decimal rounds halves to even. With Precision 2, 2.345 gives
                 ' 2.34 and 2.355 gives 2.36. Precision must be 0 to 28, or the call throws.
-                Return System.Math.Round(CDec(Rec.DispValue), Rec.Precision)
+                Return System.Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
                 ' The balanced and data values are returned unrounded and converted to Decimal at
                 ' run time.
-                Return Rec.BalnValue
+                Return fld.BalnValue
             Else
-                Return Rec.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -34,13 +34,13 @@ Partial Class iConRec
     End Property
     Public Property Custom04Con() As Decimal
         Get
-            Dim Rec As Object = _TotRec("Custom04Con")
+            Dim fld As Object = _TotRec("Custom04Con")
             If _PropertyName = ePropertyName.DispValue Then
-                Return System.Math.Round(CDec(Rec.DispValue), Rec.Precision)
+                Return System.Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return Rec.BalnValue
+                Return fld.BalnValue
             Else
-                Return Rec.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -55,13 +55,13 @@ Partial Class iConRec
     End Property
     Public Property Custom05Con() As Decimal
         Get
-            Dim Rec As Object = _TotRec("Custom05Con")
+            Dim fld As Object = _TotRec("Custom05Con")
             If _PropertyName = ePropertyName.DispValue Then
-                Return System.Math.Round(CDec(Rec.DispValue), Rec.Precision)
+                Return System.Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return Rec.BalnValue
+                Return fld.BalnValue
             Else
-                Return Rec.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -76,13 +76,13 @@ Partial Class iConRec
     End Property
     Public Property Custom06Con() As Decimal
         Get
-            Dim Rec As Object = _TotRec("Custom06Con")
+            Dim fld As Object = _TotRec("Custom06Con")
             If _PropertyName = ePropertyName.DispValue Then
-                Return System.Math.Round(CDec(Rec.DispValue), Rec.Precision)
+                Return System.Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return Rec.BalnValue
+                Return fld.BalnValue
             Else
-                Return Rec.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -97,13 +97,13 @@ Partial Class iConRec
     End Property
     Public Property Custom07Con() As Decimal
         Get
-            Dim Rec As Object = _TotRec("Custom07Con")
+            Dim fld As Object = _TotRec("Custom07Con")
             If _PropertyName = ePropertyName.DispValue Then
-                Return System.Math.Round(CDec(Rec.DispValue), Rec.Precision)
+                Return System.Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return Rec.BalnValue
+                Return fld.BalnValue
             Else
-                Return Rec.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -118,13 +118,13 @@ Partial Class iConRec
     End Property
     Public Property Custom08Con() As Decimal
         Get
-            Dim Rec As Object = _TotRec("Custom08Con")
+            Dim fld As Object = _TotRec("Custom08Con")
             If _PropertyName = ePropertyName.DispValue Then
-                Return System.Math.Round(CDec(Rec.DispValue), Rec.Precision)
+                Return System.Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return Rec.BalnValue
+                Return fld.BalnValue
             Else
-                Return Rec.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -139,13 +139,13 @@ Partial Class iConRec
     End Property
     Public Property Custom09Con() As Decimal
         Get
-            Dim Rec As Object = _TotRec("Custom09Con")
+            Dim fld As Object = _TotRec("Custom09Con")
             If _PropertyName = ePropertyName.DispValue Then
-                Return System.Math.Round(CDec(Rec.DispValue), Rec.Precision)
+                Return System.Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return Rec.BalnValue
+                Return fld.BalnValue
             Else
-                Return Rec.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)
@@ -160,13 +160,13 @@ Partial Class iConRec
     End Property
     Public Property Custom10Con() As Decimal
         Get
-            Dim Rec As Object = _TotRec("Custom10Con")
+            Dim fld As Object = _TotRec("Custom10Con")
             If _PropertyName = ePropertyName.DispValue Then
-                Return System.Math.Round(CDec(Rec.DispValue), Rec.Precision)
+                Return System.Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return Rec.BalnValue
+                Return fld.BalnValue
             Else
-                Return Rec.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal Value As Decimal)

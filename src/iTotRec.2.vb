@@ -15,17 +15,17 @@ Partial Class iTotRec
         Get
             ' Declared As Object, so DispValue, BalnValue, DataValue and Precision are resolved at
             ' run time. A wrong member name fails only when this line runs.
-            Dim Value As Object = _TotRec("ButyrateTot")
+            Dim fld As Object = _TotRec("ButyrateTot")
 
             If _PropertyName = ePropertyName.DispValue Then
                 ' Math.Round on a Decimal rounds halves to even. With Precision 2, 2.345 gives
                 ' 2.34 and 2.355 gives 2.36. A Precision outside 0 to 28 throws.
-                Return Math.Round(CDec(Value.DispValue), Value.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
                 ' Balance and data values are returned as stored, without rounding.
-                Return Value.BalnValue
+                Return fld.BalnValue
             Else
-                Return Value.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
@@ -45,14 +45,14 @@ Partial Class iTotRec
     ''' </summary>
     Public Property C120Tot() As Decimal
         Get
-            Dim Value As Object = _TotRec("C120Tot")
+            Dim fld As Object = _TotRec("C120Tot")
 
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(Value.DispValue), Value.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return Value.BalnValue
+                Return fld.BalnValue
             Else
-                Return Value.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
@@ -67,14 +67,14 @@ Partial Class iTotRec
     End Property
     Public Property C140Tot() As Decimal
         Get
-            Dim Value As Object = _TotRec("C140Tot")
+            Dim fld As Object = _TotRec("C140Tot")
 
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(Value.DispValue), Value.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return Value.BalnValue
+                Return fld.BalnValue
             Else
-                Return Value.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
@@ -89,14 +89,14 @@ Partial Class iTotRec
     End Property
     Public Property C160Tot() As Decimal
         Get
-            Dim Value As Object = _TotRec("C160Tot")
+            Dim fld As Object = _TotRec("C160Tot")
 
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(Value.DispValue), Value.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return Value.BalnValue
+                Return fld.BalnValue
             Else
-                Return Value.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
@@ -111,14 +111,14 @@ Partial Class iTotRec
     End Property
     Public Property C161Tot() As Decimal
         Get
-            Dim Value As Object = _TotRec("C161Tot")
+            Dim fld As Object = _TotRec("C161Tot")
 
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(Value.DispValue), Value.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return Value.BalnValue
+                Return fld.BalnValue
             Else
-                Return Value.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
@@ -133,14 +133,14 @@ Partial Class iTotRec
     End Property
     Public Property C180Tot() As Decimal
         Get
-            Dim Value As Object = _TotRec("C180Tot")
+            Dim fld As Object = _TotRec("C180Tot")
 
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(Value.DispValue), Value.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return Value.BalnValue
+                Return fld.BalnValue
             Else
-                Return Value.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
@@ -155,14 +155,14 @@ Partial Class iTotRec
     End Property
     Public Property C181Tot() As Decimal
         Get
-            Dim Value As Object = _TotRec("C181Tot")
+            Dim fld As Object = _TotRec("C181Tot")
 
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(Value.DispValue), Value.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return Value.BalnValue
+                Return fld.BalnValue
             Else
-                Return Value.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
@@ -177,14 +177,14 @@ Partial Class iTotRec
     End Property
     Public Property C182Tot() As Decimal
         Get
-            Dim Value As Object = _TotRec("C182Tot")
+            Dim fld As Object = _TotRec("C182Tot")
 
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(Value.DispValue), Value.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return Value.BalnValue
+                Return fld.BalnValue
             Else
-                Return Value.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)

@@ -3,23 +3,23 @@ Partial Friend Class iTotRec
 
     Public Property C183Tot() As Decimal
         Get
-            ' Because value is an Object, DispValue, BalnValue, DataValue and Precision are
+            ' Because fld is an Object, DispValue, BalnValue, DataValue and Precision are
             ' resolved only at run time. The compiler will not catch a misspelled key or member.
-            Dim value As Object = _TotRec("C183Tot")
+            Dim fld As Object = _TotRec("C183Tot")
 
             If _PropertyName = ePropertyName.DispValue Then
                 ' Math.Round on a Decimal uses banker's rounding, so with Precision 2, 2.345
                 ' becomes 2.34 and 2.355 becomes 2.36. A Precision outside 0 to 28 throws
                 ' ArgumentOutOfRangeException.
-                Return Math.Round(CDec(value.DispValue), value.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
 
             ElseIf _PropertyName = ePropertyName.BalnValue Then
                 ' Balance and data values come back unrounded and are converted to Decimal at run
                 ' time.
-                Return value.BalnValue
+                Return fld.BalnValue
 
             Else
-                Return value.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
@@ -43,16 +43,16 @@ Partial Friend Class iTotRec
     ''' </summary>
     Public Property CaTot() As Decimal
         Get
-            Dim value As Object = _TotRec("CaTot")
+            Dim fld As Object = _TotRec("CaTot")
 
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(value.DispValue), value.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
 
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return value.BalnValue
+                Return fld.BalnValue
 
             Else
-                Return value.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
@@ -70,16 +70,16 @@ Partial Friend Class iTotRec
 
     Public Property CaroteneTot() As Decimal
         Get
-            Dim value As Object = _TotRec("CaroteneTot")
+            Dim fld As Object = _TotRec("CaroteneTot")
 
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(value.DispValue), value.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
 
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return value.BalnValue
+                Return fld.BalnValue
 
             Else
-                Return value.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
@@ -97,16 +97,16 @@ Partial Friend Class iTotRec
 
     Public Property CholineTot() As Decimal
         Get
-            Dim value As Object = _TotRec("CholineTot")
+            Dim fld As Object = _TotRec("CholineTot")
 
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(value.DispValue), value.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
 
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return value.BalnValue
+                Return fld.BalnValue
 
             Else
-                Return value.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
@@ -124,16 +124,16 @@ Partial Friend Class iTotRec
 
     Public Property ClTot() As Decimal
         Get
-            Dim value As Object = _TotRec("ClTot")
+            Dim fld As Object = _TotRec("ClTot")
 
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(value.DispValue), value.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
 
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return value.BalnValue
+                Return fld.BalnValue
 
             Else
-                Return value.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
@@ -151,16 +151,16 @@ Partial Friend Class iTotRec
 
     Public Property CoTot() As Decimal
         Get
-            Dim value As Object = _TotRec("CoTot")
+            Dim fld As Object = _TotRec("CoTot")
 
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(value.DispValue), value.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
 
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return value.BalnValue
+                Return fld.BalnValue
 
             Else
-                Return value.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
@@ -178,16 +178,16 @@ Partial Friend Class iTotRec
 
     Public Property CostMargin() As Decimal
         Get
-            Dim value As Object = _TotRec("CostMargin")
+            Dim fld As Object = _TotRec("CostMargin")
 
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(value.DispValue), value.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
 
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return value.BalnValue
+                Return fld.BalnValue
 
             Else
-                Return value.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
@@ -205,16 +205,16 @@ Partial Friend Class iTotRec
 
     Public Property CostMilk() As Decimal
         Get
-            Dim value As Object = _TotRec("CostMilk")
+            Dim fld As Object = _TotRec("CostMilk")
 
             If _PropertyName = ePropertyName.DispValue Then
-                Return Math.Round(CDec(value.DispValue), value.Precision)
+                Return Math.Round(CDec(fld.DispValue), fld.Precision)
 
             ElseIf _PropertyName = ePropertyName.BalnValue Then
-                Return value.BalnValue
+                Return fld.BalnValue
 
             Else
-                Return value.DataValue
+                Return fld.DataValue
             End If
         End Get
         Set(ByVal value As Decimal)
