@@ -18,11 +18,11 @@ Partial Friend Class frmMixReport
             val = CStr(clb.SelectedValue)
         End If
 
-        Dim c_N As Boolean = clb.CheckedItems.Contains(clb.SelectedItem)
+        Dim blnChecked As Boolean = clb.CheckedItems.Contains(clb.SelectedItem)
 
         ' Caps the Mix options at ten. A check that would exceed the cap is undone in the list and
         ' the option stays disabled.
-        If c_N And _ReportOpts.Count(ReportDefinitions.iReportSource.Mix) >= 10 Then
+        If blnChecked And _ReportOpts.Count(ReportDefinitions.iReportSource.Mix) >= 10 Then
             MsgBox(Translate("Error.OptionLimit", "", False), MsgBoxStyle.Information, Translate("Title.Invalid", "", False))
             clb.SetItemChecked(clb.SelectedIndex, False)
             _ReportOpts.Item(val).Enabled = False
@@ -34,10 +34,10 @@ Partial Friend Class frmMixReport
         If val Is Nothing Then
             ' No item is picked when MixCustom_Cust calls this only to rebind the list.
         ElseIf _ReportOpts(val) Then
-            _ReportOpts.Item(val).Enabled = c_N
+            _ReportOpts.Item(val).Enabled = blnChecked
         Else
             Dim fld As iFieldDef = TorroVik.Layout.TabFields(val, eFieldSource.All)
-            _ReportOpts.Add(ReportDefinitions.iReportSource.Mix, val, fld.FieldTrans, c_N)
+            _ReportOpts.Add(ReportDefinitions.iReportSource.Mix, val, fld.FieldTrans, blnChecked)
         End If
 
         ' Rebinding rebuilds the list from the current Mix options. Check states are not part of
@@ -80,18 +80,18 @@ Catch_Clause:
             val = CStr(lb.SelectedValue)
         End If
 
-        Dim c_N As Boolean = lb.CheckedItems.Contains(lb.SelectedItem)
+        Dim blnChecked As Boolean = lb.CheckedItems.Contains(lb.SelectedItem)
 
-        If c_N And _ReportOpts.Count(ReportDefinitions.iReportSource.Mix) >= 10 Then
+        If blnChecked And _ReportOpts.Count(ReportDefinitions.iReportSource.Mix) >= 10 Then
             MsgBox(Translate("Error.OptionLimit", "", False), MsgBoxStyle.Information, Translate("Title.Invalid", "", False))
             lb.SetItemChecked(lb.SelectedIndex, False)
             _ReportOpts.Item(val).Enabled = False
         Else
             If _ReportOpts(val) Then
-                _ReportOpts.Item(val).Enabled = c_N
+                _ReportOpts.Item(val).Enabled = blnChecked
             Else
                 Dim fld As iFieldDef = TorroVik.Layout.TabFields(val, eFieldSource.All)
-                _ReportOpts.Add(ReportDefinitions.iReportSource.Mix, val, fld.FieldTrans, c_N)
+                _ReportOpts.Add(ReportDefinitions.iReportSource.Mix, val, fld.FieldTrans, blnChecked)
             End If
 
             If _IsLoading = False Then
@@ -173,23 +173,23 @@ Catch_Clause:
         Me.Cursor = Cursors.WaitCursor
 
         ' Saving from the built-in report proposes a new name instead of the built-in one.
-        Dim ok As String = IIf(_ReportSel.ReportName = "Custom Mix Report", "My Custom Mix", _ReportSel.ReportName)
-        ok = InputBox(Translate("Message.EnterReportName", "Enter a name for your new report", False), Translate("Title.Save", "Save", False), ok)
+        Dim rptName As String = IIf(_ReportSel.ReportName = "Custom Mix Report", "My Custom Mix", _ReportSel.ReportName)
+        rptName = InputBox(Translate("Message.EnterReportName", "Enter a name for your new report", False), Translate("Title.Save", "Save", False), rptName)
         ' InputBox returns an empty string on Cancel, so nothing is saved. Longer names are cut to
         ' 100 characters.
-        If ok.Length = 0 Then
+        If rptName.Length = 0 Then
             GoTo CleanUp
-        ElseIf ok.Length > 100 Then
-            ok = ok.Substring(0, 100)
+        ElseIf rptName.Length > 100 Then
+            rptName = rptName.Substring(0, 100)
         End If
 
         ' Disabled options are written too, so loading the layout later overrides every stored
         ' option.
         For Each opt As ReportDefinitions.iReportOpt In _ReportOpts.List(ReportDefinitions.iReportSource.Mix, False)
-            PutSetting(ok, _ReportSel.StandardName, opt.OptName, IIf(opt.Enabled, "True", "False"))
+            PutSetting(rptName, _ReportSel.StandardName, opt.OptName, IIf(opt.Enabled, "True", "False"))
         Next
-        PutSetting(ok, _ReportSel.StandardName, "cbxDisclaimer", CType(panOptions.Controls.Find("cbxDisclaimer", True)(0), CheckBox).Checked.ToString)
-        PutSetting(ok, _ReportSel.StandardName, "cbxConAsFed", CType(panOptions.Controls.Find("cbxConAsFed", True)(0), CheckBox).Checked.ToString)
+        PutSetting(rptName, _ReportSel.StandardName, "cbxDisclaimer", CType(panOptions.Controls.Find("cbxDisclaimer", True)(0), CheckBox).Checked.ToString)
+        PutSetting(rptName, _ReportSel.StandardName, "cbxConAsFed", CType(panOptions.Controls.Find("cbxConAsFed", True)(0), CheckBox).Checked.ToString)
 
 CleanUp:
         Me.Cursor = Cursors.Default
