@@ -111,8 +111,8 @@ Partial Friend Class frmMixReport
 
 
         'Run Report
-        Dim fods As New frmReport(_ReportSel.ReportFile, _ReportSel.ReportTrans, Params, DataSources)
-        fods.ShowDialog(mdiMain)
+        Dim frmRep As New frmReport(_ReportSel.ReportFile, _ReportSel.ReportTrans, Params, DataSources)
+        frmRep.ShowDialog(mdiMain)
 
         ' Runs the dry-matter pass again once the report dialog has closed, so an as-fed run
         ' leaves the mix in the same basis as an unchecked run.

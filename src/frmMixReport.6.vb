@@ -179,10 +179,10 @@ Partial Friend Class frmMixReport
         ReportParams.Add(New ReportParameter("RationID", CStr(intMixID)))
 
         ' -- Run the report
-        Dim frmA As New frmReport(_ReportSel.ReportFile, _ReportSel.ReportTrans, ReportParams, DataSources)
+        Dim frmRep As New frmReport(_ReportSel.ReportFile, _ReportSel.ReportTrans, ReportParams, DataSources)
         ' ShowDialog blocks, so the restore and disposal below wait until the user closes the
         ' report.
-        frmA.ShowDialog(mdiMain)
+        frmRep.ShowDialog(mdiMain)
 
         ' After the dialog closes, an as-fed run builds a CalcInt with DMConcentration, the same
         ' form the dry-matter branch built before the report.
@@ -283,15 +283,15 @@ errProc:
             AddHandler .MouseUp, AddressOf MixCustom_Sel
         End With
 
-        Dim lblTwo As New Label
-        With lblTwo
+        Dim lblSelected As New Label
+        With lblSelected
             .Top = 40
             .Left = ((panOptions.ClientSize.Width - 30) / 2) + 20
             .Width = (panOptions.ClientSize.Width - 30) / 2
             .Height = 20
             .Text = Translation.Translate("Message.SelectedOptions", "Selected options")
             .TextAlign = ContentAlignment.MiddleCenter
-            panOptions.Controls.Add(lblTwo)
+            panOptions.Controls.Add(lblSelected)
         End With
 
         Dim lbOptions As New CheckedListBox
