@@ -220,7 +220,7 @@ Partial Class frmMixReport
 
     Dim lngLineCnt As Integer
     ' The target rows per column is half the line count, rounded up. For example, 7 lines gives 4.
-    lngLineCnt = Math.Round(CType(strData.Count / 2, Double), 0, MidpointRounding.AwayFromZero)
+    lngLineCnt = Math.Round(strData.Count / 2, 0, MidpointRounding.AwayFromZero)
 
     Dim lngIdx As Integer = 0
     Dim lngCol As Integer = 1
