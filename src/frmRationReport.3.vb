@@ -134,14 +134,14 @@ ErrorHandler:
 
                 dr("FeedFlag") = bDisplay
 
-                Dim lonO As Integer = 0
+                Dim intOrder As Integer = 0
                 Dim vList As TextboxList = Me.panOptions.Controls.Find("clbOrd", True)(0)
                 ' The order textbox is looked up as "txt" plus the FeedID. If a feed has no such
                 ' box, or its text is not a whole number, the lookup or the CInt throws, the
                 ' handler logs the error and no report is shown.
                 Dim txtBox As TextBox = vList.Controls.Find("txt" & o.Item("FeedID").DataValue, True)(0)
-                lonO = CInt(txtBox.Text)
-                dr("FeedOrder") = lonO
+                intOrder = CInt(txtBox.Text)
+                dr("FeedOrder") = intOrder
 
                 dr("FeedName") = o.Item("FeedName").DispValue ' name
                 dr("AsFedAmt") = o.Item("AsFedAmt").DispValue

@@ -267,7 +267,7 @@ Err_Handler:
         Dim la_Tit As Label
         Dim txta_Opt As TextBox
         Dim dd_Mix As ComboBox
-        Dim cbx_Lact As CheckBox
+        Dim cbx_Opt As CheckBox
         la_Tit = New Label
         la_Tit.Text = Translation.Translate("Message.SelectMixOptions", _
                                             "Specify the desired mix configuration for the report", False)
@@ -352,9 +352,9 @@ Err_Handler:
             Me.panOptions.Controls.Add(txta_Opt)
         End With
 
-        cbx_Lact = New CheckBox
-        cbx_Lact.Name = "cbxDisclaimer"
-        With cbx_Lact
+        cbx_Opt = New CheckBox
+        cbx_Opt.Name = "cbxDisclaimer"
+        With cbx_Opt
             ' The two check boxes are placed 50 and 25 pixels above the panel's bottom edge, so
             ' they follow the panel height.
             .Top = Me.panOptions.ClientSize.Height - 50
@@ -363,12 +363,12 @@ Err_Handler:
             .Width = CInt((Me.panOptions.ClientSize.Width - 20) / 2)
             .Text = Translation.Translate("Title.IncludeDisclaimer", "Include disclaimer on report", False)
             AddHandler .CheckedChanged, AddressOf OptionChanged
-            Me.panOptions.Controls.Add(cbx_Lact)
+            Me.panOptions.Controls.Add(cbx_Opt)
         End With
 
-        cbx_Lact = New CheckBox
-        cbx_Lact.Name = "cbxConAsFed"
-        With cbx_Lact
+        cbx_Opt = New CheckBox
+        cbx_Opt.Name = "cbxConAsFed"
+        With cbx_Opt
             .Top = Me.panOptions.ClientSize.Height - 25
             .Left = 10
             .Height = 20
@@ -376,7 +376,7 @@ Err_Handler:
             .Text = Translation.Translate("Title.ConAsFed", _
                                           "Report concentrations on AsFed basis", False)
             AddHandler .CheckedChanged, AddressOf OptionChanged
-            Me.panOptions.Controls.Add(cbx_Lact)
+            Me.panOptions.Controls.Add(cbx_Opt)
         End With
 
         Cursor = Cursors.Default
