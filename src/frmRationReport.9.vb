@@ -10,7 +10,7 @@ Partial Friend Class frmRationReport
 
         _IsLoading = True
 
-        Dim rhs As Collection = _RatInt(eFieldSource.Tot)
+        Dim CustomHeaders As Collection = _RatInt(eFieldSource.Tot)
         Dim ahf As iAnalysisField
         Dim tle As iTabLayout
         Dim FieldTrans As String, FieldUOM As String, UOMType As eUOMType
@@ -43,11 +43,11 @@ Partial Friend Class frmRationReport
                 FieldUOM = tle.TotField.UOMName
 
                 ' Custom fields take their caption and unit from the ration's custom headers
-                ' rather than the layout. rhs may be Nothing, and then the layout text is kept.
-                If tle.TotField.FieldName.StartsWith("Custom") And rhs Is Nothing = False Then
-                    If rhs.Contains(tle.TotField.FieldName) Then
-                        FieldTrans = CType(rhs.Item(tle.TotField.FieldName), iCustomHeader).FieldName
-                        FieldUOM = CType(rhs.Item(tle.TotField.FieldName), iCustomHeader).FeedUOM
+                ' rather than the layout. CustomHeaders may be Nothing, and then the layout text is kept.
+                If tle.TotField.FieldName.StartsWith("Custom") And CustomHeaders Is Nothing = False Then
+                    If CustomHeaders.Contains(tle.TotField.FieldName) Then
+                        FieldTrans = CType(CustomHeaders.Item(tle.TotField.FieldName), iCustomHeader).FieldName
+                        FieldUOM = CType(CustomHeaders.Item(tle.TotField.FieldName), iCustomHeader).FeedUOM
                     End If
                 End If
 
