@@ -138,14 +138,14 @@ ErrorHandler:
 
         On Error GoTo ErrorHandler
 
-        Dim LangID As Integer = 0
+        Dim TransID As Integer = 0
         Dim LangText As String = ""
         Dim EngText As String = ""
         Dim LoginID As String
         Dim RepositoryType As String
         Dim LicenseType As String
         Dim ExpireDate As String
-        Dim LoadText As String
+        Dim sSQL As String
 
         If orgText Is Nothing Then orgText = ""
         If orgRef Is Nothing Then orgRef = ""
@@ -162,9 +162,9 @@ ErrorHandler:
             'See if we can find this reference
             Dim TransView As DataView
             'Try and find the exact text string first
-            LoadText = "SELECT * FROM AppTranslations WHERE TransRef='" & orgRef.ToString.Replace("'", "''") & "'"
-            If Repository.LanguageName.ToString.Length > 0 Then LoadText &= " AND Trans" & Repository.LanguageName & " IS NOT NULL"
-            TransView = CurRep.Database.DataView(LoadText)
+            sSQL = "SELECT * FROM AppTranslations WHERE TransRef='" & orgRef.ToString.Replace("'", "''") & "'"
+            If Repository.LanguageName.ToString.Length > 0 Then sSQL &= " AND Trans" & Repository.LanguageName & " IS NOT NULL"
+            TransView = CurRep.Database.DataView(sSQL)
 
             If TransView IsNot Nothing Then
                 'If we cannot find the exact start we look for both approaches (trans or eng values)
@@ -172,25 +172,25 @@ ErrorHandler:
                     ' The second pass also matches text that is already in the current language,
                     ' so a form that has already been translated still resolves when it is
                     ' translated again.
-                    LoadText = "SELECT * FROM AppTranslations WHERE (TransRef='" & orgRef.ToString.Replace("'", "''") & "' OR TransEnglish='" & orgText.Replace("'", "''") & "'"
-                    If Repository.LanguageName.ToString.Length > 0 Then LoadText &= " OR Trans" & Repository.LanguageName & "='" & orgText.Replace("'", "''") & "'"
-                    LoadText &= ")"
-                    If Repository.LanguageName.ToString.Length > 0 Then LoadText &= " AND Trans" & Repository.LanguageName & " IS NOT NULL"
-                    TransView = CurRep.Database.DataView(LoadText)
+                    sSQL = "SELECT * FROM AppTranslations WHERE (TransRef='" & orgRef.ToString.Replace("'", "''") & "' OR TransEnglish='" & orgText.Replace("'", "''") & "'"
+                    If Repository.LanguageName.ToString.Length > 0 Then sSQL &= " OR Trans" & Repository.LanguageName & "='" & orgText.Replace("'", "''") & "'"
+                    sSQL &= ")"
+                    If Repository.LanguageName.ToString.Length > 0 Then sSQL &= " AND Trans" & Repository.LanguageName & " IS NOT NULL"
+                    TransView = CurRep.Database.DataView(sSQL)
                 End If
                 ' The last pass matches any reference ending in "." plus this one, e.g. "Save"
                 ' matches "Menu.File.Save". It is skipped when the reference holds "%", which LIKE
                 ' would read as a wildcard.
                 If TransView.Count = 0 And Not orgRef.Contains("%") Then
                     'Lets try and match just the last parent
-                    LoadText = "SELECT * FROM AppTranslations WHERE TransRef LIKE '%." & orgRef.ToString.Replace("'", "''") & "'"
-                    If Repository.LanguageName.ToString.Length > 0 Then LoadText &= " AND Trans" & Repository.LanguageName & " IS NOT NULL"
-                    TransView = CurRep.Database.DataView(LoadText)
+                    sSQL = "SELECT * FROM AppTranslations WHERE TransRef LIKE '%." & orgRef.ToString.Replace("'", "''") & "'"
+                    If Repository.LanguageName.ToString.Length > 0 Then sSQL &= " AND Trans" & Repository.LanguageName & " IS NOT NULL"
+                    TransView = CurRep.Database.DataView(sSQL)
                 End If
                 ' The first row wins. No ORDER BY is given, so several matches resolve in database
                 ' order.
                 If TransView.Count > 0 Then
-                    LangID = TransView(0).Item("TransID")
+                    TransID = TransView(0).Item("TransID")
                     EngText = TransView(0).Item("TransEnglish").ToString
                     LangText = TransView(0).Item("Trans" & Repository.LanguageName).ToString
                 End If
@@ -211,7 +211,7 @@ ErrorHandler:
                     ' up.
                     If Not TransCount < TransMax Then PromptUser = False
                     If Repository.LanguageName.ToString.ToLower = "english" Then PromptUser = False
-                    ' Prompt only when a row was found, so EngText is set and LangID names the row
+                    ' Prompt only when a row was found, so EngText is set and TransID names the row
                     ' to edit.
                     If orgText.ToString.Trim.Length = 0 Or EngText.ToString.Trim.Length = 0 Then PromptUser = False
 
@@ -223,7 +223,7 @@ ErrorHandler:
 
                     If PromptUser Then
 
-                        Dim NewTranslate As New frmTranslation(LangID)
+                        Dim NewTranslate As New frmTranslation(TransID)
 
                         NewTranslate.ShowDialog()
                         NewTranslate.Dispose()
