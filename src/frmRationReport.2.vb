@@ -166,12 +166,12 @@ ErrHandler:
 
         With rReportTable
 
-            Dim FeedRef As FeedRec
-            For Each FeedRef In _RatInt._FeedInt.Feeds
+            Dim feed As FeedRec
+            For Each feed In _RatInt._FeedInt.Feeds
                 ' Only available feeds are listed. Normally a feed is shown only when its MixRef
                 ' is empty; with unmixed chosen, every feed whose FeedMixed is False is shown
                 ' instead.
-                If FeedRef.IsAvailable And (((Not blnUnmixed) And (FeedRef.Item("MixRef").DataValue.ToString.Length = 0)) Or (blnUnmixed And (FeedRef.Item("FeedMixed").DataValue = False))) Then
+                If feed.IsAvailable And (((Not blnUnmixed) And (feed.Item("MixRef").DataValue.ToString.Length = 0)) Or (blnUnmixed And (feed.Item("FeedMixed").DataValue = False))) Then
                     rReportRow = .Rows.Add
                     For Each rField In _RatInt._RatRec.Fields
                         If Not .Columns.Contains(rField.FieldName) Then .Columns.Add(rField.FieldName, rField.SystemType)
@@ -184,7 +184,7 @@ ErrHandler:
                     rReportRow("ClientName") = strClientName
                     rReportRow("MillName") = strMillName
                     rReportRow("RationHeader") = strRatHdr
-                    For Each rField In FeedRef.Fields
+                    For Each rField In feed.Fields
                         If Not .Columns.Contains(rField.FieldName) Then .Columns.Add(rField.FieldName, rField.SystemType)
                         rReportRow.Item(rField.FieldName) = rField.DispValue
                     Next

@@ -17,7 +17,7 @@ Partial Friend Class frmRationReport
     Dim txtSize As TextBox
     Dim txtPrec As TextBox
     Dim cbxDisclaimer As CheckBox
-    Dim cbxAsAsFed As CheckBox
+    Dim cbxConAsFed As CheckBox
     Dim val As String = ""
 
     ' SelectedValue can be a whole DataRowView instead of a key. In that case the FeedRef column
@@ -42,8 +42,8 @@ Partial Friend Class frmRationReport
     ' RationCustom_Opt gives the controls.
     PutSetting(_ReportSel.ReportName, _ReportSel.StandardName, "cbxDisclaimer", cbxDisclaimer.Checked.ToString)
 
-    cbxAsAsFed = CType(panOptions.Controls.Find("cbxConAsFed", True)(0), CheckBox)
-    PutSetting(_ReportSel.ReportName, _ReportSel.StandardName, "cbxConAsFed", cbxAsAsFed.Checked.ToString)
+    cbxConAsFed = CType(panOptions.Controls.Find("cbxConAsFed", True)(0), CheckBox)
+    PutSetting(_ReportSel.ReportName, _ReportSel.StandardName, "cbxConAsFed", cbxConAsFed.Checked.ToString)
 
     Cursor = Cursors.Default
     Exit Sub
