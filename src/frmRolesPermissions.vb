@@ -113,10 +113,10 @@ ErrorHandler:
     End Sub
 
     ''' <summary>
-    ''' Despite its name, this handles CellValueChanged, so it also runs when Refresh fills cells in
+    ''' This handles CellValueChanged, so it also runs when Refresh fills cells in
     ''' code, not only on user edits.
     ''' </summary>
-    Private Sub gvAppData_CellBeginEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gvAppData.CellValueChanged
+    Private Sub gvAppData_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles gvAppData.CellValueChanged
         HasChanged = True
     End Sub
 
