@@ -211,8 +211,8 @@ ErrorHandler:
         If gvAppData.RowCount > 0 Then
             ' Nothing opens for a ref that is not found in MillObj.Mills.
             If MillObj.Mills.Item(CStr(Me.gvAppData.CurrentRow.Cells("MillRef").Value)) IsNot Nothing Then
-                Dim tempO As New frmMillsUsers(CStr(Me.gvAppData.CurrentRow.Cells("MillRef").Value))
-                tempO.ShowDialog(Me)
+                Dim frm As New frmMillsUsers(CStr(Me.gvAppData.CurrentRow.Cells("MillRef").Value))
+                frm.ShowDialog(Me)
             End If
         End If
 
