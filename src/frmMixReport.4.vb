@@ -42,15 +42,15 @@ Partial Friend Class frmMixReport
         Dim NutCon2 As String
         Dim TotStr2 As String
         Dim iShowTab As Integer
-        Dim Reporting As List(Of ReportDataSource)
-        Dim Report As List(Of ReportParameter)
+        Dim ReportSources As List(Of ReportDataSource)
+        Dim ReportParams As List(Of ReportParameter)
         Dim MixID As Integer
         Dim TotField As Object
         Dim ConField As Object
         Dim saveorder As List(Of String)
         Dim sname As String
         Dim listcount As Integer
-        Dim boldlist As Integer
+        Dim listcolumn As Integer
         Dim maxlistcountperpage As Integer
         Dim psaveorder As List(Of String)
         Dim FooterComment As String
@@ -86,8 +86,8 @@ Partial Friend Class frmMixReport
         RationID = _MixInt._MixRec("FeedRef").DataValue
         ReportTitle = _MixInt._MixRec("FeedName").DataValue
         Cursor = Cursors.WaitCursor
-        Report = New List(Of ReportParameter)
-        Reporting = New List(Of ReportDataSource)
+        ReportParams = New List(Of ReportParameter)
+        ReportSources = New List(Of ReportDataSource)
 
         tblMix = New DataTable
         NutRec = New DataTable
@@ -250,21 +250,21 @@ Partial Friend Class frmMixReport
         ' lines gives 5.
         maxlistcountperpage = CInt(System.Math.Round(psaveorder.Count / 2, 0, MidpointRounding.AwayFromZero))
         listcount = 0
-        boldlist = 1 '1.9.4
+        listcolumn = 1 '1.9.4
 
         For Each s As String In psaveorder
             ' Switches to the second column only once, and only at a line with an empty total
             ' (every group header, and any nutrient without a total), after at least max-1
             ' lines. Whatever remains goes into column 2 even if it is longer.
-            If listcount >= maxlistcountperpage - 1 And s.Split("|")(3).Length = 0 And boldlist < 2 Then
+            If listcount >= maxlistcountperpage - 1 And s.Split("|")(3).Length = 0 And listcolumn < 2 Then
                 'End of page
                 listcount = 0
-                boldlist = boldlist + 1
+                listcolumn = listcolumn + 1
             End If
             listcount = listcount + 1
             ' Column 1 appends rows. Column 2 fills the same rows from the top and appends
             ' only when it runs past column 1.
-            If boldlist = 1 Or NutRec.Rows.Count < listcount Then
+            If listcolumn = 1 Or NutRec.Rows.Count < listcount Then
                 drNewNut = NutRec.Rows.Add
             Else
                 drNewNut = NutRec.Rows(listcount - 1)
@@ -273,50 +273,50 @@ Partial Friend Class frmMixReport
             ' column.
             drNewNut("RationID") = s.Split("|")(0)
             drNewNut("MixID") = s.Split("|")(0)
-            drNewNut("NutName" & boldlist.ToString()) = s.Split("|")(2)
-            drNewNut("NutTot" & boldlist.ToString()) = s.Split("|")(3)
-            drNewNut("NutCon" & boldlist.ToString()) = s.Split("|")(4)
+            drNewNut("NutName" & listcolumn.ToString()) = s.Split("|")(2)
+            drNewNut("NutTot" & listcolumn.ToString()) = s.Split("|")(3)
+            drNewNut("NutCon" & listcolumn.ToString()) = s.Split("|")(4)
         Next
 
-        Reporting.Add(New ReportDataSource("Ration", tblMix))
-        Reporting.Add(New ReportDataSource("Ration_Totals", NutRec))
+        ReportSources.Add(New ReportDataSource("Ration", tblMix))
+        ReportSources.Add(New ReportDataSource("Ration_Totals", NutRec))
 
-        Report.Clear()
-        Report.Add(New ReportParameter("FontSize", Repository.FontSize, True))  'Cutomized message
-        Report.Add(New ReportParameter("ReportTitle", _ReportSel.ReportTrans, True))  'Cutomized message
-        Report.Add(New ReportParameter("ReportFooter", FooterComment, True))   'Cutomized message
+        ReportParams.Clear()
+        ReportParams.Add(New ReportParameter("FontSize", Repository.FontSize, True))  'Cutomized message
+        ReportParams.Add(New ReportParameter("ReportTitle", _ReportSel.ReportTrans, True))  'Cutomized message
+        ReportParams.Add(New ReportParameter("ReportFooter", FooterComment, True))   'Cutomized message
         'Add in the disclaimer
         cbxDisclaimer = CType(panOptions.Controls.Find("cbxDisclaimer", True)(0), CheckBox)
         ' An unchecked box sends an empty disclaimer, not the stored text.
         Disclaimer = IIf(cbxDisclaimer.Checked, _Disclaimer, "")
-        Report.Add(New ReportParameter("ReportDisclaimer", Disclaimer, True))   'Cutomized message
-        Report.Add(New ReportParameter("RationID", MixID, True))   'Cutomized message
-        Report.Add(New ReportParameter("Phone", Translation.Translate("Label.Phone", "Phone", False), True))
-        Report.Add(New ReportParameter("Client", Translation.Translate("Label.Client", "Client", False), True))
-        Report.Add(New ReportParameter("PreparedBy", Translation.Translate("Label.PreparedBy", "Prepared By", False), True))
-        Report.Add(New ReportParameter("PreparedFor", Translation.Translate("Label.PreparedFor", "Prepared For", False), True))
-        Report.Add(New ReportParameter("Catalog", Translation.Translate("Label.Catalog", "Catalog", False), True))
-        Report.Add(New ReportParameter("Ration", Translation.Translate("Label.MixName", "Mix Name", False), True))
-        Report.Add(New ReportParameter("Mix", Translation.Translate("Label.Mix", "Mix", False), True))
-        Report.Add(New ReportParameter("Units", Translation.Translate("Label.Units", "Units", False), True))
-        Report.Add(New ReportParameter("FeedName", Translation.Translate("Title.FeedName", "Feed Name", False), True))
-        Report.Add(New ReportParameter("AsFed", Translation.Translate("Title.AsFed", "AsFed", False), True))
-        Report.Add(New ReportParameter("Acc", Translation.Translate("Title.Acc", "Acc", False), True))
-        Report.Add(New ReportParameter("PctAsFed", Translation.Translate("Title.PctAsFed", "% AsFed", False), True))
-        Report.Add(New ReportParameter("DM", Translation.Translate("Title.DM", "DM", False), True))
-        Report.Add(New ReportParameter("Totals", Translation.Translate("Label.Totals", "Totals", False), True))
-        Report.Add(New ReportParameter("Size", txtSize.Text, True))
-        Report.Add(New ReportParameter("Precision", txtPrecision.Text, True))
-        Report.Add(New ReportParameter("lblCostAmt", "Cost per " & _MixInt._UOMInt.AmountUOM & " (AsFed)", True))
+        ReportParams.Add(New ReportParameter("ReportDisclaimer", Disclaimer, True))   'Cutomized message
+        ReportParams.Add(New ReportParameter("RationID", MixID, True))   'Cutomized message
+        ReportParams.Add(New ReportParameter("Phone", Translation.Translate("Label.Phone", "Phone", False), True))
+        ReportParams.Add(New ReportParameter("Client", Translation.Translate("Label.Client", "Client", False), True))
+        ReportParams.Add(New ReportParameter("PreparedBy", Translation.Translate("Label.PreparedBy", "Prepared By", False), True))
+        ReportParams.Add(New ReportParameter("PreparedFor", Translation.Translate("Label.PreparedFor", "Prepared For", False), True))
+        ReportParams.Add(New ReportParameter("Catalog", Translation.Translate("Label.Catalog", "Catalog", False), True))
+        ReportParams.Add(New ReportParameter("Ration", Translation.Translate("Label.MixName", "Mix Name", False), True))
+        ReportParams.Add(New ReportParameter("Mix", Translation.Translate("Label.Mix", "Mix", False), True))
+        ReportParams.Add(New ReportParameter("Units", Translation.Translate("Label.Units", "Units", False), True))
+        ReportParams.Add(New ReportParameter("FeedName", Translation.Translate("Title.FeedName", "Feed Name", False), True))
+        ReportParams.Add(New ReportParameter("AsFed", Translation.Translate("Title.AsFed", "AsFed", False), True))
+        ReportParams.Add(New ReportParameter("Acc", Translation.Translate("Title.Acc", "Acc", False), True))
+        ReportParams.Add(New ReportParameter("PctAsFed", Translation.Translate("Title.PctAsFed", "% AsFed", False), True))
+        ReportParams.Add(New ReportParameter("DM", Translation.Translate("Title.DM", "DM", False), True))
+        ReportParams.Add(New ReportParameter("Totals", Translation.Translate("Label.Totals", "Totals", False), True))
+        ReportParams.Add(New ReportParameter("Size", txtSize.Text, True))
+        ReportParams.Add(New ReportParameter("Precision", txtPrecision.Text, True))
+        ReportParams.Add(New ReportParameter("lblCostAmt", "Cost per " & _MixInt._UOMInt.AmountUOM & " (AsFed)", True))
         ' Cost is converted from its stored unit to the amount unit, keeping the cost field's
         ' precision. The bulk figure below does the same.
-        Report.Add(New ReportParameter("amtCostAmt", ConvertUOMValue(_MixInt._MixRec("CostAmt").DataValue, _MixInt._UOMInt.AmountUOM, _MixInt._MixRec("CostUOM").DataValue, _MixInt._MixRec("CostAmt").Precision), True))
-        Report.Add(New ReportParameter("lblCostBulk", "Cost per " & _MixInt._UOMInt.BulkUOM & " (AsFed)", True))
-        Report.Add(New ReportParameter("amtCostBulk", ConvertUOMValue(_MixInt._MixRec("CostAmt").DataValue, _MixInt._UOMInt.BulkUOM, _MixInt._MixRec("CostUOM").DataValue, _MixInt._MixRec("CostAmt").Precision), True))
-        Report.Add(New ReportParameter("RationTotals", Translation.Translate("Title.MixTotals", "Mix Totals", False), True))
-        Report.Add(New ReportParameter("Total", Translation.Translate("Title.Total", "Total", False), True))
-        Report.Add(New ReportParameter("Con", Translation.Translate("Title.Con", "Con", False), True))
-        rptMix = New frmReport(_ReportSel.ReportFile, _ReportSel.ReportTrans, Report, Reporting)
+        ReportParams.Add(New ReportParameter("amtCostAmt", ConvertUOMValue(_MixInt._MixRec("CostAmt").DataValue, _MixInt._UOMInt.AmountUOM, _MixInt._MixRec("CostUOM").DataValue, _MixInt._MixRec("CostAmt").Precision), True))
+        ReportParams.Add(New ReportParameter("lblCostBulk", "Cost per " & _MixInt._UOMInt.BulkUOM & " (AsFed)", True))
+        ReportParams.Add(New ReportParameter("amtCostBulk", ConvertUOMValue(_MixInt._MixRec("CostAmt").DataValue, _MixInt._UOMInt.BulkUOM, _MixInt._MixRec("CostUOM").DataValue, _MixInt._MixRec("CostAmt").Precision), True))
+        ReportParams.Add(New ReportParameter("RationTotals", Translation.Translate("Title.MixTotals", "Mix Totals", False), True))
+        ReportParams.Add(New ReportParameter("Total", Translation.Translate("Title.Total", "Total", False), True))
+        ReportParams.Add(New ReportParameter("Con", Translation.Translate("Title.Con", "Con", False), True))
+        rptMix = New frmReport(_ReportSel.ReportFile, _ReportSel.ReportTrans, ReportParams, ReportSources)
         ' Modal. The rest of this method runs only after the viewer closes.
         rptMix.ShowDialog(mdiMain)
         ' Builds the calculation again with DMConcentration after the viewer closes, the
