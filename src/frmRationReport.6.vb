@@ -98,35 +98,35 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         Me.Cursor = Cursors.WaitCursor
-        Dim oddOptions As CheckedListBox = DirectCast(panOptions.Controls.Find("clbOptions", True)(0), CheckedListBox)
+        Dim oclbOptions As CheckedListBox = DirectCast(panOptions.Controls.Find("clbOptions", True)(0), CheckedListBox)
         Dim bChecked As Boolean
         Dim oOptions As CheckedListBox = DirectCast(panOptions.Controls.Find("lbOptions", True)(0), CheckedListBox)
-        Dim sTabName As String = ""
+        Dim sFieldName As String = ""
 
-        If TypeOf (oddOptions.SelectedValue) Is DataRowView Then
-            sTabName = CStr(oddOptions.SelectedValue.Item("FieldName"))
+        If TypeOf (oclbOptions.SelectedValue) Is DataRowView Then
+            sFieldName = CStr(oclbOptions.SelectedValue.Item("FieldName"))
         Else
-            sTabName = CStr(oddOptions.SelectedValue)
+            sFieldName = CStr(oclbOptions.SelectedValue)
         End If
-        bChecked = oddOptions.CheckedItems.Contains(oddOptions.SelectedItem)
+        bChecked = oclbOptions.CheckedItems.Contains(oclbOptions.SelectedItem)
         ' At most ten ration options may be enabled. A check past the limit is undone in both the
         ' list and _ReportOpts, and OptionChanged is not raised.
         If bChecked And _ReportOpts.Count(ReportDefinitions.iReportSource.Ration) >= 10 Then
             MsgBox(Translation.Translate("Error.OptionLimit", "", False), MsgBoxStyle.Information, Translation.Translate("Title.Invalid", "", False))
-            oddOptions.SetItemChecked(oddOptions.SelectedIndex, False)
-            _ReportOpts.Item(sTabName).Enabled = False
+            oclbOptions.SetItemChecked(oclbOptions.SelectedIndex, False)
+            _ReportOpts.Item(sFieldName).Enabled = False
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
 
         ' The default member is used as a test for whether the option exists. A new option takes
         ' its label from TabFields.
-        If sTabName Is Nothing Then
+        If sFieldName Is Nothing Then
             ' No item is picked when RationCustom_Cust calls this only to rebind the list.
-        ElseIf _ReportOpts(sTabName) Then
-            _ReportOpts.Item(sTabName).Enabled = bChecked
+        ElseIf _ReportOpts(sFieldName) Then
+            _ReportOpts.Item(sFieldName).Enabled = bChecked
         Else
-            _ReportOpts.Add(ReportDefinitions.iReportSource.Ration, sTabName, TorroVik.Layout.TabFields(sTabName, eFieldSource.All).FieldTrans, bChecked)
+            _ReportOpts.Add(ReportDefinitions.iReportSource.Ration, sFieldName, TorroVik.Layout.TabFields(sFieldName, eFieldSource.All).FieldTrans, bChecked)
         End If
         ' Rebinding lbOptions rebuilds its items without their check marks, so the loop below
         ' applies them again from Enabled.
@@ -162,25 +162,25 @@ ErrorHandler:
         Dim bChecked As Boolean
 
         Dim oOptions As CheckedListBox = DirectCast(panOptions.Controls.Find("lbOptions", True)(0), CheckedListBox)
-        Dim sTabName As String = ""
+        Dim sFieldName As String = ""
         If TypeOf (oOptions.SelectedValue) Is DataRowView Then
-            sTabName = CStr(oOptions.SelectedValue.Item("OptName"))
+            sFieldName = CStr(oOptions.SelectedValue.Item("OptName"))
         Else
-            sTabName = CStr(oOptions.SelectedValue)
+            sFieldName = CStr(oOptions.SelectedValue)
         End If
 
         bChecked = oOptions.CheckedItems.Contains(oOptions.SelectedItem)
         If bChecked And _ReportOpts.Count(ReportDefinitions.iReportSource.Ration) >= 10 Then
             MsgBox(Translation.Translate("Error.OptionLimit", "", False), MsgBoxStyle.Information, Translation.Translate("Title.Invalid", "", False))
             oOptions.SetItemChecked(oOptions.SelectedIndex, False)
-            _ReportOpts.Item(sTabName).Enabled = False
+            _ReportOpts.Item(sFieldName).Enabled = False
             Me.Cursor = Cursors.Default
             Exit Sub
         End If
-        If _ReportOpts(sTabName) Then
-            _ReportOpts.Item(sTabName).Enabled = bChecked
+        If _ReportOpts(sFieldName) Then
+            _ReportOpts.Item(sFieldName).Enabled = bChecked
         Else
-            _ReportOpts.Add(ReportDefinitions.iReportSource.Ration, sTabName, TorroVik.Layout.TabFields(sTabName, eFieldSource.All).FieldTrans, bChecked)
+            _ReportOpts.Add(ReportDefinitions.iReportSource.Ration, sFieldName, TorroVik.Layout.TabFields(sFieldName, eFieldSource.All).FieldTrans, bChecked)
         End If
 
         If Not _IsLoading Then OptionChanged()
