@@ -22,7 +22,7 @@ Partial Friend Class frmRation
     ''' Errors are logged and swallowed, so a failure here still returns a form, possibly without
     ''' its interfaces set.
     ''' </summary>
-    Friend Sub New(Optional ByVal iCalalogID As Integer = -1,
+    Friend Sub New(Optional ByVal iCatalogID As Integer = -1,
                    Optional ByVal iRationID As Integer = -1,
                    Optional ByVal iRationType As eRationType = eRationType.Ration)
 
@@ -32,7 +32,7 @@ Partial Friend Class frmRation
 
         ' Add any initialization after the InitializeComponent() call.
 
-        _CatalogID = iCalalogID
+        _CatalogID = iCatalogID
         _RationType = iRationType
         _FormInt = New FormInt(Me)
 
@@ -151,7 +151,7 @@ ErrHandler:
         ' before Calculate runs.
         If TypeOf (GridView.Rows(RowIndex).DataBoundItem) Is iFeedRec Then
             Dim oFeedRec As iFeedRec = CType(GridView.Rows(RowIndex).DataBoundItem, iFeedRec)
-            oOldValue = CType(oFeedRec._FeedRec(GridView.Columns(ColIndex).DataPropertyName), Object)
+            oOldValue = oFeedRec._FeedRec(GridView.Columns(ColIndex).DataPropertyName)
         End If
         Calculate(GridView.Rows(RowIndex).DataBoundItem, oOldValue)
 
