@@ -26,10 +26,10 @@ Partial Friend Class frmRation
     Dim IsDataError As Boolean
     Dim MyField As String
 
-    Dim TotalVal As Decimal
-    Dim PartTotVal As Decimal
-    Dim RangeLo As String
-    Dim RangeHi As String
+    Dim ReqVal As Decimal
+    Dim TotVal As Decimal
+    Dim ReqFieldName As String
+    Dim TotFieldName As String
 
     IsDataError = False
 
@@ -96,20 +96,18 @@ Partial Friend Class frmRation
           If (CType(GridView.Columns(ColIndex).Tag, iTabLayout).ReqField IsNot Nothing) And (CType(GridView.Columns(ColIndex).Tag, iTabLayout).TotField IsNot Nothing) Then
 
             MyField = GridView.Columns(ColIndex).Tag.FeedField.FieldName
-            RangeLo = GridView.Columns(ColIndex).Tag.ReqField.FieldName
-            RangeHi = GridView.Columns(ColIndex).Tag.TotField.FieldName
+            ReqFieldName = GridView.Columns(ColIndex).Tag.ReqField.FieldName
+            TotFieldName = GridView.Columns(ColIndex).Tag.TotField.FieldName
 
-            ' RangeLo holds the requirement field name and RangeHi the total field name, so
-            ' TotalVal is the requirement and PartTotVal is the total being checked.
-            If (TypeOf (_RatInt._TotRec(RangeLo)) Is iFieldNum) And (TypeOf (_RatInt._TotRec(RangeHi)) Is iFieldNum) Then
-              TotalVal = CType(_RatInt._TotRec(RangeLo), iFieldNum).DataValue
-              PartTotVal = CType(_RatInt._TotRec(RangeHi), iFieldNum).DataValue
+            If (TypeOf (_RatInt._TotRec(ReqFieldName)) Is iFieldNum) And (TypeOf (_RatInt._TotRec(TotFieldName)) Is iFieldNum) Then
+              ReqVal = CType(_RatInt._TotRec(ReqFieldName), iFieldNum).DataValue
+              TotVal = CType(_RatInt._TotRec(TotFieldName), iFieldNum).DataValue
 
               ' Out of range means the total lies outside the requirement plus or minus
               ' OutOfRangePct percent. With a requirement of 20 and OutOfRangePct 10, the band is
               ' 18 to 22, so a total of 17.5 or 22.5 is coloured. A requirement of 0 makes the
               ' band 0 to 0.
-              If Convert.ToDouble(PartTotVal) < Convert.ToDouble(TotalVal) * ((100 - _TabInt.OutOfRangePct) / 100) Or Convert.ToDouble(PartTotVal) > Convert.ToDouble(TotalVal) * ((100 + _TabInt.OutOfRangePct) / 100) Then
+              If Convert.ToDouble(TotVal) < Convert.ToDouble(ReqVal) * ((100 - _TabInt.OutOfRangePct) / 100) Or Convert.ToDouble(TotVal) > Convert.ToDouble(ReqVal) * ((100 + _TabInt.OutOfRangePct) / 100) Then
                 ' The total cell is found by the name TotGrid.Name & "_" & feed field name, so
                 ' total grid columns must be named that way.
                 If _TabInt.TotGrid.Rows(0).Cells(_TabInt.TotGrid.Name & "_" & MyField).Style.BackColor = Color.Empty Then _TabInt.TotGrid.Rows(0).Cells(_TabInt.TotGrid.Name & "_" & MyField).Style.BackColor = _TabInt.OutOfRangeColor
