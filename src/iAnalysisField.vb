@@ -100,12 +100,12 @@ Friend Class iAnalysisField : Inherits iAnalysisTab
         UOMType = AnalysisField.UOMType
         Recommended = AnalysisField.Recommended
     End Sub
-    Friend Sub New(ByVal iTabName As String, ByVal iAnalysisField As String, _
+    Friend Sub New(ByVal iTabName As String, ByVal iAnalysisName As String, _
         ByVal iAnalysisType As eFieldType, ByVal iPrecision As Integer, _
         ByVal iUOMName As String, Optional ByVal iRecommendedValue As String = "", _
         Optional ByVal AnalysisNameForTranslation As String = "")
         MyBase.New(iTabName)
-        AnalysisName = iAnalysisField
+        AnalysisName = iAnalysisName
         ' When a description is given, it is both the translation key and the fallback text
         ' instead of AnalysisName. Rewording a description in the field table therefore
         ' changes its translation key.
