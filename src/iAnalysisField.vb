@@ -291,7 +291,6 @@ eRoutine:       LogError("iAnalysisField.DataValue.Set Line " & Err.Erl, Err.Num
             ' back to UOMName, so _FieldValue always stays in the field's own unit.
             Dim tDispValue As Decimal = ConvertUOMValue(value, UOMs.ConvertUOM(UOMName, _
                 _UOMInt.AmountUOM, _UOMInt.EnergyUOM, _UOMInt.BulkUOM), UOMName, 15)
-            Dim tvarChanged As Boolean = IIf(_FieldValue <> tDispValue, True, False)
             _FieldValue = tDispValue
         End Set
     End Property
