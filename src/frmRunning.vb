@@ -6,10 +6,7 @@ Friend Class frmRunning
     ' form level variables for initialization data
     '
     Private DispMsg As String = ""
-    ''' <summary>
-    ''' This holds whether Cancel is shown, not a cancel request.
-    ''' </summary>
-    Private Cancel As Boolean = False
+    Private CancelEnabled As Boolean = False
 
     Friend Event HaltProcess()
 
@@ -28,7 +25,7 @@ Friend Class frmRunning
         ' Keep the message to display and whether cancel is allowed
         '
         Me.DispMsg = DisplayMsg
-        Me.Cancel = EnableCancel
+        Me.CancelEnabled = EnableCancel
 
         Exit Sub
 
@@ -42,7 +39,7 @@ ErrorHandler:
         On Error GoTo ErrorHandler
 
         Call TranslateForm(Me)
-        If (Me.Cancel) Then
+        If (Me.CancelEnabled) Then
             Me.lblMessage.Text = Me.DispMsg
         Else
             Me.Height = 100
@@ -50,8 +47,8 @@ ErrorHandler:
             Me.panDirectory.Height = Me.ClientSize.Height - 24
             Me.lblMessage.Text = Me.DispMsg
         End If
-        Me.butPause.Visible = Me.Cancel
-        Me.butCancel.Visible = Me.Cancel
+        Me.butPause.Visible = Me.CancelEnabled
+        Me.butCancel.Visible = Me.CancelEnabled
         ' Pending messages are processed so the message paints before the caller's work starts.
         Application.DoEvents()
         Exit Sub
