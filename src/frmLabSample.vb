@@ -330,24 +330,24 @@ ErrHandler:
             Me.gvFeed.Columns.Add(nameColumn0)
         End If
 
-        Dim ReadByColumn0 As DataGridViewTextBoxColumn
+        Dim typeColumn0 As DataGridViewTextBoxColumn
         If Not Me.gvFeed.Columns.Contains(Me.gvFeed.Name & "_FeedType") Then
-            ReadByColumn0 = New DataGridViewTextBoxColumn
+            typeColumn0 = New DataGridViewTextBoxColumn
         Else
-            ReadByColumn0 = DirectCast(Me.gvFeed.Columns(Me.gvFeed.Name & "_FeedType"), DataGridViewTextBoxColumn)
+            typeColumn0 = DirectCast(Me.gvFeed.Columns(Me.gvFeed.Name & "_FeedType"), DataGridViewTextBoxColumn)
         End If
-        ReadByColumn0.Name = Me.gvFeed.Name & "_FeedType"
-        ReadByColumn0.HeaderText = Translation.Translate("Title.Type", "Type", False)
-        ReadByColumn0.Tag = "FeedType"
-        ReadByColumn0.DataPropertyName = "FeedType"
-        ReadByColumn0.ReadOnly = True
-        ReadByColumn0.Visible = True
-        ReadByColumn0.Frozen = True
-        ReadByColumn0.SortMode = DataGridViewColumnSortMode.NotSortable
-        ReadByColumn0.MaxInputLength = 50
-        ReadByColumn0.Width = 100
+        typeColumn0.Name = Me.gvFeed.Name & "_FeedType"
+        typeColumn0.HeaderText = Translation.Translate("Title.Type", "Type", False)
+        typeColumn0.Tag = "FeedType"
+        typeColumn0.DataPropertyName = "FeedType"
+        typeColumn0.ReadOnly = True
+        typeColumn0.Visible = True
+        typeColumn0.Frozen = True
+        typeColumn0.SortMode = DataGridViewColumnSortMode.NotSortable
+        typeColumn0.MaxInputLength = 50
+        typeColumn0.Width = 100
         If Not Me.gvFeed.Columns.Contains(Me.gvFeed.Name & "_FeedType") Then
-            Me.gvFeed.Columns.Add(ReadByColumn0)
+            Me.gvFeed.Columns.Add(typeColumn0)
         End If
 
         Dim chkBoxColumn As DataGridViewCheckBoxColumn
@@ -389,24 +389,24 @@ ErrHandler:
             Me.gvSamples.Columns.Add(nameColumn)
         End If
 
-        Dim ReadByColumn As DataGridViewTextBoxColumn
+        Dim dateColumn As DataGridViewTextBoxColumn
         If Not Me.gvSamples.Columns.Contains(Me.gvSamples.Name & "_LogDate") Then
-            ReadByColumn = New DataGridViewTextBoxColumn
+            dateColumn = New DataGridViewTextBoxColumn
         Else
-            ReadByColumn = DirectCast(Me.gvSamples.Columns(Me.gvSamples.Name & "_LogDate"), DataGridViewTextBoxColumn)
+            dateColumn = DirectCast(Me.gvSamples.Columns(Me.gvSamples.Name & "_LogDate"), DataGridViewTextBoxColumn)
         End If
-        ReadByColumn.Name = Me.gvSamples.Name & "_LogDate"
-        ReadByColumn.HeaderText = Translation.Translate("Title.Date", "Date", False)
-        ReadByColumn.Tag = "LogDate"
-        ReadByColumn.DataPropertyName = "LogDate"
-        ReadByColumn.ReadOnly = True
-        ReadByColumn.Visible = True
-        ReadByColumn.Frozen = True
-        ReadByColumn.SortMode = DataGridViewColumnSortMode.NotSortable
-        ReadByColumn.MaxInputLength = 50
-        ReadByColumn.Width = 100
+        dateColumn.Name = Me.gvSamples.Name & "_LogDate"
+        dateColumn.HeaderText = Translation.Translate("Title.Date", "Date", False)
+        dateColumn.Tag = "LogDate"
+        dateColumn.DataPropertyName = "LogDate"
+        dateColumn.ReadOnly = True
+        dateColumn.Visible = True
+        dateColumn.Frozen = True
+        dateColumn.SortMode = DataGridViewColumnSortMode.NotSortable
+        dateColumn.MaxInputLength = 50
+        dateColumn.Width = 100
         If Not Me.gvSamples.Columns.Contains(Me.gvSamples.Name & "_LogDate") Then
-            Me.gvSamples.Columns.Add(ReadByColumn)
+            Me.gvSamples.Columns.Add(dateColumn)
         End If
 
         For Each fd As iFieldDef In TorroVik.Layout.TabFields.List(eFieldSource.Feed)
