@@ -444,22 +444,22 @@ ErrorHandler:
     Private Sub mnuRecordAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRecordAdd.Click
         On Error GoTo ErrorHandler
 
-        Dim TestRow As DataRowView
+        Dim FeedRow As DataRowView
         Me.Cursor = Cursors.WaitCursor
 
         ' A new row starts with FeedID 0, which the uniqueness check treats like a blank ID.
-        TestRow = dbBind.DataView.AddNew()
-        TestRow("FeedID") = 0
-        Dim TestUOM As New UOMInt(Nothing, Nothing, Nothing)
-        Dim TestFeed As New iFeedRec(New FeedRec(TestRow, TestUOM, -1, -1, "-1"), ePropertyName.DispValue)
+        FeedRow = dbBind.DataView.AddNew()
+        FeedRow("FeedID") = 0
+        Dim FeedUOM As New UOMInt(Nothing, Nothing, Nothing)
+        Dim iFeed As New iFeedRec(New FeedRec(FeedRow, FeedUOM, -1, -1, "-1"), ePropertyName.DispValue)
 
-        dlgFeed = New frmFeed(SelFeedSource, TestFeed, TestUOM)
+        dlgFeed = New frmFeed(SelFeedSource, iFeed, FeedUOM)
         dlgFeed.ShowDialog(Me)
         ' Save always leaves a FeedRef, so a new row without one was never saved and is dropped.
-        If TestFeed.FeedRef.Length = 0 Then
-            TestRow.Delete()
+        If iFeed.FeedRef.Length = 0 Then
+            FeedRow.Delete()
         Else
-            TestFeed._FeedRec.Update(-1, -1)
+            iFeed._FeedRec.Update(-1, -1)
         End If
 
         Me.Cursor = Cursors.Default
@@ -477,17 +477,17 @@ ErrorHandler:
 
         If gvAppData.RowCount > 0 Then
             If gvAppData.CurrentRow IsNot Nothing Then
-                Dim TestFeed As iFeedRec
-                Dim TestUOM As New UOMInt(Nothing, Nothing, Nothing)
+                Dim iFeed As iFeedRec
+                Dim FeedUOM As New UOMInt(Nothing, Nothing, Nothing)
 
-                Dim TestRow As DataRowView
-                TestRow = gvAppData.CurrentRow.DataBoundItem
+                Dim FeedRow As DataRowView
+                FeedRow = gvAppData.CurrentRow.DataBoundItem
 
-                TestFeed = New iFeedRec(New FeedRec(TestRow, TestUOM, -1, -1, "-1"), ePropertyName.DispValue)
+                iFeed = New iFeedRec(New FeedRec(FeedRow, FeedUOM, -1, -1, "-1"), ePropertyName.DispValue)
 
-                dlgFeed = New frmFeed(SelFeedSource, TestFeed, TestUOM)
+                dlgFeed = New frmFeed(SelFeedSource, iFeed, FeedUOM)
                 dlgFeed.ShowDialog(Me)
-                TestFeed._FeedRec.Update(-1, -1)
+                iFeed._FeedRec.Update(-1, -1)
                 ' Rebinding shows the values the dialog wrote back to the row.
                 gvAppData.DataSource = dbBind.DataView()
             End If
@@ -726,12 +726,11 @@ ErrorHandler:
         FeedSourceList.Clear()
         ddFeedSource.Items.Clear()
 
-        Dim TestSources As FeedSourceDefs = Feed.FeedSources
-        For Each TestSource As iFeedSource In TestSources
-            If Authorization.Permissions.Item("SetFeeds." & TestSource.SourceName).IsEnabled Then
-                FeedSourceList.Add(TestSource.SourceName)
-                I = ddFeedSource.Items.Add(TestSource.SourceTrans)
-                If TestSource.SourceName = SelFeedSource Then
+        For Each iSource As iFeedSource In Feed.FeedSources
+            If Authorization.Permissions.Item("SetFeeds." & iSource.SourceName).IsEnabled Then
+                FeedSourceList.Add(iSource.SourceName)
+                I = ddFeedSource.Items.Add(iSource.SourceTrans)
+                If iSource.SourceName = SelFeedSource Then
                     ' Setting SelectedIndex here raises SelectedIndexChanged, which reloads
                     ' clients and refreshes.
                     ddFeedSource.SelectedIndex = I
