@@ -106,8 +106,6 @@ ErrorHandler:
         'Commit Grid Changes
         gvAppData.CommitEdit(DataGridViewDataErrorContexts.Commit)
 
-        Dim ErrorDesc As String = ""
-
         'Save the Data
         For Each TheRow As DataGridViewRow In gvAppData.Rows
             IsEnabled = CBool(TheRow.Cells("IsEnabled").Value)
