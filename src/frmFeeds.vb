@@ -526,7 +526,6 @@ ErrorHandler:
 
             Dim SelClients As String = ""
             Dim sqlText As String
-            Dim sqlWhere As String = ""
 
             ' This deletes straight from SetSamples, not through dbBind and Save. It covers every
             ' sample of the current source, or only the selected client's samples when one is
@@ -583,7 +582,6 @@ ErrorHandler:
                     For Each dc1 As DataColumn In dvList.Table.Columns
                         If tblBind.DataView.Table.Columns.Contains(dc1.ColumnName) Then
                             Dim Field1 As String = dc1.ColumnName
-                            Dim Value1 As String = dr2.Item(dc1.ColumnName).ToString
                             ' Copies keep every shared column except three: LogUser becomes the
                             ' current user, FeedSource becomes "User" and FeedRef takes the new
                             ' reference.
