@@ -272,7 +272,7 @@ Err_Handler:
         Dim nLabel1 As Integer = 0
         Dim nLabel2 As Integer = 0
         Dim nText1 As Integer = 0
-        Dim nLabelW As Integer = 0
+        Dim nText2 As Integer = 0
 
         ' Ration Header Panel
 
@@ -315,27 +315,27 @@ Err_Handler:
         nLabel1 = 0
         nText1 = 0
         nLabel2 = 0
-        nLabelW = 0
+        nText2 = 0
 
         If lblRequirement.Width > nLabel1 Then nLabel1 = lblRequirement.Width
         If lblCurrencySymbol.Width > nLabel1 Then nLabel1 = lblCurrencySymbol.Width
         If lblAmountUOM.Width > nLabel2 Then nLabel2 = lblAmountUOM.Width
         If lblEnergyUOM.Width > nLabel2 Then nLabel2 = lblEnergyUOM.Width
-        nLabelW = 70
+        nText2 = 70
         ' The unit drop-downs get a fixed 70 and the requirement column takes the rest. Example:
         ' panel 500 with labels of 90 and 80 gives 500-20-25-90-80-70 = 215; the unit labels start
         ' at 340 and the drop-downs at 420, ending 10 from the right edge.
-        nText1 = panOptions.Width - nVertGap * 2 - nHorzGap - nLabel1 - nLabel2 - nLabelW
+        nText1 = panOptions.Width - nVertGap * 2 - nHorzGap - nLabel1 - nLabel2 - nText2
         ddRequirement.Left = nVertGap + nLabel1
         ddRequirement.Width = nText1
         ddCurrencySymbol.Left = nVertGap + nLabel1
         ddCurrencySymbol.Width = nText1
         lblAmountUOM.Left = nVertGap + nLabel1 + nText1 + nHorzGap
         lblEnergyUOM.Left = nVertGap + nLabel1 + nText1 + nHorzGap
-        ddAmountUOM.Left = panOptions.Width - nLabelW - nVertGap
-        ddAmountUOM.Width = nLabelW
-        ddEnergyUOM.Left = panOptions.Width - nLabelW - nVertGap
-        ddEnergyUOM.Width = nLabelW
+        ddAmountUOM.Left = panOptions.Width - nText2 - nVertGap
+        ddAmountUOM.Width = nText2
+        ddEnergyUOM.Left = panOptions.Width - nText2 - nVertGap
+        ddEnergyUOM.Width = nText2
         txtMilkPrice.Left = nVertGap + lblMilkPrice.Width
         ' The price text box keeps its designed width; the trailing label follows 5 px after it.
         lblPricePer.Left = txtMilkPrice.Left + txtMilkPrice.Width + 5
@@ -344,7 +344,7 @@ Err_Handler:
         nLabel1 = 0
         nText1 = 0
         nLabel2 = 0
-        nLabelW = 0
+        nText2 = 0
 
         'Size the Breed
         ddBreedName.Width = panBreed.Width - nVertGap * 2 - lblBreedType.Width - ddBreedType.Width - 1
@@ -363,11 +363,11 @@ Err_Handler:
         If lblAgeAtFresh.Width > nLabel2 Then nLabel2 = lblAgeAtFresh.Width
         If lblAgeInMonths.Width > nLabel2 Then nLabel2 = lblAgeInMonths.Width
         ' Splits what is left after margins, gap and both label columns between the two text
-        ' columns, and nLabelW takes the remainder so the row fills the panel exactly. Example:
+        ' columns, and nText2 takes the remainder so the row fills the panel exactly. Example:
         ' width 402 with labels of 100 and 90 leaves 167; Math.Round(83.5) gives 84 by banker's
-        ' rounding and nLabelW gets 83.
+        ' rounding and nText2 gets 83.
         nText1 = Math.Round((panBreed.Width - nVertGap * 2 - nHorzGap - nLabel1 - nLabel2) / 2, 0)
-        nLabelW = panBreed.Width - nVertGap * 2 - nHorzGap - nLabel1 - nLabel2 - nText1
+        nText2 = panBreed.Width - nVertGap * 2 - nHorzGap - nLabel1 - nLabel2 - nText1
         ddLactationNo.Left = nVertGap + nLabel1
         ddLactationNo.Width = nText1
         txtBodyWeight.Left = nVertGap + nLabel1
@@ -384,15 +384,15 @@ Err_Handler:
         lblAgeAtFresh.Left = nVertGap + nLabel1 + nText1 + nHorzGap
         lblAgeInMonths.Left = nVertGap + nLabel1 + nText1 + nHorzGap
         txtBodyCondScore.Left = nVertGap + nLabel1 + nText1 + nHorzGap + nLabel2
-        txtBodyCondScore.Width = nLabelW
+        txtBodyCondScore.Width = nText2
         txtDaysInMilk.Left = nVertGap + nLabel1 + nText1 + nHorzGap + nLabel2
-        txtDaysInMilk.Width = nLabelW
+        txtDaysInMilk.Width = nText2
         txtDaysToCalf.Left = nVertGap + nLabel1 + nText1 + nHorzGap + nLabel2
-        txtDaysToCalf.Width = nLabelW
+        txtDaysToCalf.Width = nText2
         txtAgeAtFresh.Left = nVertGap + nLabel1 + nText1 + nHorzGap + nLabel2
-        txtAgeAtFresh.Width = nLabelW
+        txtAgeAtFresh.Width = nText2
         txtAgeInMonths.Left = nVertGap + nLabel1 + nText1 + nHorzGap + nLabel2
-        txtAgeInMonths.Width = nLabelW
+        txtAgeInMonths.Width = nText2
 
         Exit Sub
 Err_Handler:
