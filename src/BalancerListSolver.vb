@@ -20,7 +20,7 @@ Friend Class BalancerListSolver
 
         On Error GoTo ErrorHandler
 
-        Dim Colloid As Collection
+        Dim ShortConstraints As Collection
         Dim Constraint As iBalancerConst
         Dim Constraints As List(Of iBalancerConst)
         Dim Ref As String
@@ -29,16 +29,16 @@ Friend Class BalancerListSolver
         Dim SolverSuccess As Boolean
 
         '
-        ' Go through each constraint: if it's below the minimum, put it in the Colloid 
+        ' Go through each constraint: if it's below the minimum, put it in the ShortConstraints 
         '
-        Colloid = New Collection
+        ShortConstraints = New Collection
         For Each Constraint In Balancer.BalancerData.AllConstraints
             If (Constraint.ConstValue < Constraint.ConstMin) Then
                 ' The key strips "AmtTot", then "Tot", from the field name, so a field named
                 ' CaAmtTot or CaTot is keyed "Ca". The steps below depend on the keys "Ca" and
                 ' "P". A duplicate key raises an error, which ends the balance through the
                 ' handler.
-                Call Colloid.Add(Constraint, Constraint.ConstField.FieldName.Replace("AmtTot", "").Replace("Tot", ""), Nothing, Nothing)
+                Call ShortConstraints.Add(Constraint, Constraint.ConstField.FieldName.Replace("AmtTot", "").Replace("Tot", ""), Nothing, Nothing)
             End If
         Next
         '
@@ -56,14 +56,14 @@ Friend Class BalancerListSolver
             DidAdd = False
             Ref = ""
             Constraints = New List(Of iBalancerConst)
-            If (Colloid.Contains("Ca")) _
-            And (Colloid.Contains("P")) Then
+            If (ShortConstraints.Contains("Ca")) _
+            And (ShortConstraints.Contains("P")) Then
                 '
                 ' Add the CaPSrc
                 '
                 Constraints.Clear()
-                Constraints.Add(Colloid.Item("Ca"))
-                Constraints.Add(Colloid.Item("P"))
+                Constraints.Add(ShortConstraints.Item("Ca"))
+                Constraints.Add(ShortConstraints.Item("P"))
                 ' The query returns "" when no source is configured, and the length check then
                 ' skips AddFeed.
                 Ref = CStr(Repository.ActiveRep.Database.DataValue("SELECT FeedRef FROM SetBalnFeeds WHERE NutrientRef='CaPSrc' AND FeedRef IS NOT NULL AND FeedRef<>''", ""))
@@ -73,46 +73,46 @@ Friend Class BalancerListSolver
                 End If
                 ' A constraint that has reached its minimum is removed. If Ca stays listed here,
                 ' the CaSrc step below still runs in this same pass.
-                If (CType(Colloid.Item("Ca"), iBalancerConst).ConstValue >= CType(Colloid.Item("Ca"), iBalancerConst).ConstMin) Then
-                    Call Colloid.Remove("Ca")
+                If (CType(ShortConstraints.Item("Ca"), iBalancerConst).ConstValue >= CType(ShortConstraints.Item("Ca"), iBalancerConst).ConstMin) Then
+                    Call ShortConstraints.Remove("Ca")
                 End If
-                If (CType(Colloid.Item("P"), iBalancerConst).ConstValue >= CType(Colloid.Item("P"), iBalancerConst).ConstMin) Then
-                    Call Colloid.Remove("P")
+                If (CType(ShortConstraints.Item("P"), iBalancerConst).ConstValue >= CType(ShortConstraints.Item("P"), iBalancerConst).ConstMin) Then
+                    Call ShortConstraints.Remove("P")
                 End If
             End If
-            If (Colloid.Contains("Ca")) Then
+            If (ShortConstraints.Contains("Ca")) Then
                 '
                 ' Add a CaSrc
                 '
                 Constraints.Clear()
-                Constraints.Add(Colloid.Item("Ca"))
+                Constraints.Add(ShortConstraints.Item("Ca"))
                 Ref = CStr(Repository.ActiveRep.Database.DataValue("SELECT FeedRef FROM SetBalnFeeds WHERE NutrientRef='CaSrc' AND FeedRef IS NOT NULL AND FeedRef<>''", ""))
                 If ((Ref.Length > 0) And (Constraints.Count > 0)) _
                 AndAlso (AddFeed(Ref, Constraints)) Then
                     DidAdd = True
                 End If
-                If (CType(Colloid.Item("Ca"), iBalancerConst).ConstValue > CType(Colloid.Item("Ca"), iBalancerConst).ConstMin) Then
-                    Call Colloid.Remove("Ca")
+                If (CType(ShortConstraints.Item("Ca"), iBalancerConst).ConstValue > CType(ShortConstraints.Item("Ca"), iBalancerConst).ConstMin) Then
+                    Call ShortConstraints.Remove("Ca")
                 End If
             End If
-            If (Colloid.Contains("P")) Then
+            If (ShortConstraints.Contains("P")) Then
                 '
                 ' Add a PSrc
                 '
                 Constraints.Clear()
-                Constraints.Add(Colloid.Item("P"))
+                Constraints.Add(ShortConstraints.Item("P"))
                 Ref = CStr(Repository.ActiveRep.Database.DataValue("SELECT FeedRef FROM SetBalnFeeds WHERE NutrientRef='PSrc' AND FeedRef IS NOT NULL AND FeedRef<>''", ""))
                 If ((Ref.Length > 0) And (Constraints.Count > 0)) _
                 AndAlso (AddFeed(Ref, Constraints)) Then
                     DidAdd = True
                 End If
-                If (CType(Colloid.Item("P"), iBalancerConst).ConstValue > CType(Colloid.Item("P"), iBalancerConst).ConstMin) Then
-                    Call Colloid.Remove("P")
+                If (CType(ShortConstraints.Item("P"), iBalancerConst).ConstValue > CType(ShortConstraints.Item("P"), iBalancerConst).ConstMin) Then
+                    Call ShortConstraints.Remove("P")
                 End If
             End If
             ' The loop stops once a pass adds nothing, even if constraints are still below their
             ' minimums.
-            If (Colloid.Count = 0) _
+            If (ShortConstraints.Count = 0) _
             Or (Not DidAdd) Then
                 Done = True
             End If
