@@ -97,23 +97,23 @@ Friend Class BalancerListFinisher
         ' Only acts when at least one of the eight amino acids is short. Otherwise no feed is
         ' added to the ration.
         If LimitingDiff > 0 Then
-            Dim MStr As String = ""
-            MStr = Repository.ActiveRep.Database.DataValue("SELECT FeedRef FROM SetBalnFeeds WHERE NutrientRef='AASrc' AND FeedRef IS NOT NULL AND FeedRef<>''")
+            Dim AASrc As String = ""
+            AASrc = Repository.ActiveRep.Database.DataValue("SELECT FeedRef FROM SetBalnFeeds WHERE NutrientRef='AASrc' AND FeedRef IS NOT NULL AND FeedRef<>''")
 
             ' An empty FeedRef means no amino acid feed has been chosen, so the ration is left
             ' as it is.
-            If MStr.Length = 0 Then Exit Sub
+            If AASrc.Length = 0 Then Exit Sub
             ' The feed must be in the ration before _FeedInt.Feed can return it. AddFeed adds
             ' it only once.
-            AddFeed(FeedRef:=MStr)
-            Dim PFeed As FeedRec
-            PFeed = BalancerRation._FeedInt.Feed(MStr)
+            AddFeed(FeedRef:=AASrc)
+            Dim AAFeed As FeedRec
+            AAFeed = BalancerRation._FeedInt.Feed(AASrc)
             ' If the lookup finds no feed, the sub stops without a message.
-            If PFeed Is Nothing Then Exit Sub
+            If AAFeed Is Nothing Then Exit Sub
             'If the the Feed is NOT src for anything then let the user know and exit
             'ArgTot HisTot IleTot LeuTot PheTot ThrTot TrpTot ValTot
-            If PFeed("ArgPct").DataValue <= 0 And PFeed("HisPct").DataValue <= 0 And PFeed("IlePct").DataValue <= 0 And PFeed("LeuPct").DataValue <= 0 And
-                PFeed("PhePct").DataValue <= 0 And PFeed("ThrPct").DataValue <= 0 And PFeed("TrpPct").DataValue <= 0 And PFeed("ValPct").DataValue <= 0 Then
+            If AAFeed("ArgPct").DataValue <= 0 And AAFeed("HisPct").DataValue <= 0 And AAFeed("IlePct").DataValue <= 0 And AAFeed("LeuPct").DataValue <= 0 And
+                AAFeed("PhePct").DataValue <= 0 And AAFeed("ThrPct").DataValue <= 0 And AAFeed("TrpPct").DataValue <= 0 And AAFeed("ValPct").DataValue <= 0 Then
                 ' Reached only when the feed has none of the eight amino acids above zero. A
                 ' feed carrying any one of them passes this check and is stepped.
                 MsgBox(Translation.Translate("Error.BalancerNoSource", "The selected balancer feed is not a source of") & " " & _
@@ -124,19 +124,19 @@ Friend Class BalancerListFinisher
             ' When LimitAmt is not positive, this loop ends when every amino acid gap is
             ' closed or the feed has none of the amino acid that is most short.
             While LimitingDiff > 0
-                If PFeed("LimitAmt").DataValue <= 0 And PFeed(LimitingField.Substring(0, LimitingField.Length - 3) & "Pct").DataValue <= 0 Then Exit While
+                If AAFeed("LimitAmt").DataValue <= 0 And AAFeed(LimitingField.Substring(0, LimitingField.Length - 3) & "Pct").DataValue <= 0 Then Exit While
                 ' Stops before the next step would reach LimitAmt. Example: DMAmt 1.995 with
                 ' LimitAmt 2.00 gives 2.005 >= 2.00, so the loop ends below the limit. A
                 ' LimitAmt of zero or less means no cap.
-                If PFeed("DMAmt").DataValue + 0.01 >= PFeed("LimitAmt").DataValue And PFeed("LimitAmt").DataValue > 0 Then
+                If AAFeed("DMAmt").DataValue + 0.01 >= AAFeed("LimitAmt").DataValue And AAFeed("LimitAmt").DataValue > 0 Then
                     LimitsMet = True
                     Exit While
                 Else
                     ' The 0.01 step sets the resolution. The final amount can overshoot the
                     ' requirement by up to one step's worth of the nutrient.
-                    PFeed("DMAmt").DataValue = PFeed("DMAmt").DataValue + 0.01
+                    AAFeed("DMAmt").DataValue = AAFeed("DMAmt").DataValue + 0.01
                     'Recalculate the newly changed feed
-                    Dim I As New CalcInt(BalancerRation, PFeed, PFeed("DMAmt"), ePropertyName.DataValue, ePropertyName.DMConcentration)
+                    Dim I As New CalcInt(BalancerRation, AAFeed, AAFeed("DMAmt"), ePropertyName.DataValue, ePropertyName.DMConcentration)
 
                     'ArgTot HisTot IleTot LeuTot PheTot ThrTot TrpTot ValTot
                     LimitingDiff = 0
@@ -348,16 +348,16 @@ ErrorHandler:
                 LimitingAmt = (PReq - PTot)
             End If
 
-            Dim MStr As String = ""
-            MStr = Repository.ActiveRep.Database.DataValue("SELECT FeedRef FROM SetBalnFeeds WHERE NutrientRef='CaPSrc' AND FeedRef IS NOT NULL AND FeedRef<>''")
+            Dim CaPSrc As String = ""
+            CaPSrc = Repository.ActiveRep.Database.DataValue("SELECT FeedRef FROM SetBalnFeeds WHERE NutrientRef='CaPSrc' AND FeedRef IS NOT NULL AND FeedRef<>''")
 
-            If MStr.Length = 0 Then Exit Sub
-            AddFeed(FeedRef:=MStr)
-            Dim PFeed As FeedRec
-            PFeed = BalancerRation._FeedInt.Feed(MStr)
-            If PFeed Is Nothing Then Exit Sub
+            If CaPSrc.Length = 0 Then Exit Sub
+            AddFeed(FeedRef:=CaPSrc)
+            Dim CaPFeed As FeedRec
+            CaPFeed = BalancerRation._FeedInt.Feed(CaPSrc)
+            If CaPFeed Is Nothing Then Exit Sub
 
-            AddAmount(PFeed, ConstField, LimitingAmt)
+            AddAmount(CaPFeed, ConstField, LimitingAmt)
 
         End If
         Exit Sub
@@ -378,11 +378,11 @@ ErrorHandler:
 
             If CaSrc.Length = 0 Then Exit Sub
             AddFeed(FeedRef:=CaSrc)
-            Dim KFeed As FeedRec
-            KFeed = BalancerRation._FeedInt.Feed(CaSrc)
-            If KFeed Is Nothing Then Exit Sub
+            Dim CaFeed As FeedRec
+            CaFeed = BalancerRation._FeedInt.Feed(CaSrc)
+            If CaFeed Is Nothing Then Exit Sub
 
-            AddAmount(KFeed, "CaTot", CaReq - CaTot)
+            AddAmount(CaFeed, "CaTot", CaReq - CaTot)
 
         End If
         Exit Sub
@@ -651,31 +651,31 @@ ErrorHandler:
     Friend Sub AddAmount(ByRef FeedRec As FeedRec, ByRef ConstField As String, ByVal Amount As Decimal)
         On Error GoTo ErrorHandler
         Dim ReturnValue As Object
-        Dim LimitingCostAmt As Decimal
+        Dim TotBefore As Decimal
         Dim addAmt As Decimal
-        Dim ConstVal As Decimal = FeedRec("DMAmt").DataValue
+        Dim FormerDMAmt As Decimal = FeedRec("DMAmt").DataValue
         ' This is the total before the probe. A negative total counts as zero, the same way
         ' the callers compute their gaps.
-        LimitingCostAmt = IIf(BalancerRation._TotRec(ConstField).DataValue < 0, 0, BalancerRation._TotRec(ConstField).DataValue)
+        TotBefore = IIf(BalancerRation._TotRec(ConstField).DataValue < 0, 0, BalancerRation._TotRec(ConstField).DataValue)
         addAmt = 0
         ' The probe adds one unit of DM and recalculates. The rise in ConstField's total is
         ' then what one unit of this feed supplies.
         FeedRec("DMAmt").DataValue = FeedRec("DMAmt").DataValue + 1
         ReturnValue = New CalcInt(BalancerRation, FeedRec, FeedRec("DMAmt"), ePropertyName.DataValue, ePropertyName.DMConcentration)
 
-        addAmt = BalancerRation._TotRec(ConstField).DataValue - LimitingCostAmt
-        FeedRec("DMAmt").DataValue = ConstVal
+        addAmt = BalancerRation._TotRec(ConstField).DataValue - TotBefore
+        FeedRec("DMAmt").DataValue = FormerDMAmt
         ReturnValue = New CalcInt(BalancerRation, FeedRec, FeedRec("DMAmt"), ePropertyName.DataValue, ePropertyName.DMConcentration)
         ' A rise of zero or less means one more unit added none of the nutrient. The feed is
         ' then reported as no source instead of being divided by.
         If addAmt > 0 Then
             ' This assumes every unit of DM adds the same addAmt. Example: a gap of 30 and a
-            ' rise of 12 from the probe give AddMore = 2.5, so DMAmt ends at ConstVal + 2.5.
+            ' rise of 12 from the probe give AddMore = 2.5, so DMAmt ends at FormerDMAmt + 2.5.
             Dim AddMore As Decimal = Amount / addAmt
-            ' LimitAmt caps the final DMAmt, ConstVal plus AddMore, without removing DM already
+            ' LimitAmt caps the final DMAmt, FormerDMAmt plus AddMore, without removing DM already
             ' in the ration. A LimitAmt of zero or less leaves it uncapped.
-            If ConstVal + AddMore > FeedRec("LimitAmt").DataValue And FeedRec("LimitAmt").DataValue > 0 Then AddMore = Math.Max(0D, CDec(FeedRec("LimitAmt").DataValue) - ConstVal)
-            FeedRec("DMAmt").DataValue = ConstVal + AddMore
+            If FormerDMAmt + AddMore > FeedRec("LimitAmt").DataValue And FeedRec("LimitAmt").DataValue > 0 Then AddMore = Math.Max(0D, CDec(FeedRec("LimitAmt").DataValue) - FormerDMAmt)
+            FeedRec("DMAmt").DataValue = FormerDMAmt + AddMore
             ReturnValue = New CalcInt(BalancerRation, FeedRec, FeedRec("DMAmt"), ePropertyName.DataValue, ePropertyName.DMConcentration)
         Else
             ' The nutrient name is ConstField without its last three characters, so "CaTot"
