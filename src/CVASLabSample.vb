@@ -166,7 +166,7 @@ PROC_ERR:
                 Dim DataKey As String = ""
 
                 Dim Data() As String
-                Dim DM As Double = 0
+                Dim CP As Double = 0
                 Dim Starch As Double = 0
 
                 Data = FileRecord.Split(Chr(9))
@@ -231,11 +231,11 @@ PROC_ERR:
 
                             DataKey = "CPPct"
                             DataValue = Data(FieldNR).Trim.Replace(Chr(34), "")
-                            ' The crude protein value is held in DM and is used to express SIP and
-                            ' RDP as a percent of CP. If CP is missing, non-numeric or -1, DM
+                            ' The crude protein value is held in CP and is used to express SIP and
+                            ' RDP as a percent of CP. If CP is missing, non-numeric or -1, CP
                             ' stays 0 and those two fields are stored unscaled.
                             If IsNumeric(DataValue) And DataValue <> "-1" Then
-                                DM = CDbl(DataValue)
+                                CP = CDbl(DataValue)
                             End If
 
                         Case 31 '   - CuRat
@@ -342,10 +342,10 @@ PROC_ERR:
 
                             DataKey = "RDPPct"
                             DataValue = Data(FieldNR).Trim.Replace(Chr(34), "")
-                            If IsNumeric(DataValue) And DataValue <> "-1" And DM > 0 Then
+                            If IsNumeric(DataValue) And DataValue <> "-1" And CP > 0 Then
                                 ' Recalculated as a percent of CP. For example, RDP 12 with CP 20
                                 ' gives 60. The Double result is stored back in the string.
-                                DataValue = (DataValue / DM) * 100
+                                DataValue = (DataValue / CP) * 100
                             End If
 
                         Case 20 '   - SPct
@@ -358,8 +358,8 @@ PROC_ERR:
                             DataKey = "SIPPct"
                             DataValue = Data(FieldNR).Trim.Replace(Chr(34), "")
                             ' For example, SIP 8 with CP 20 gives 40.
-                            If IsNumeric(DataValue) And DataValue <> "-1" And DM > 0 Then
-                                DataValue = (DataValue / DM) * 100
+                            If IsNumeric(DataValue) And DataValue <> "-1" And CP > 0 Then
+                                DataValue = (DataValue / CP) * 100
                             End If
 
                         Case 35 '   - SolNDPct
