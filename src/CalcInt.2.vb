@@ -142,7 +142,7 @@ Partial Friend Class CalcInt
                 NDFRatio = IIf(.PrFact < 2, .PrFact, 1) * (0.75 * (.NDFPct - .NDICPPct - .LigninPct) * (1 - ((.LigninPct / (.NDFPct - .NDICPPct)) ^ 0.667)))
             End If
             'Calculate Non Fibrous Nutrients (Available CH2O.)
-            Dim NonFibratedNutePct As Decimal = 0.98 * (100 - (.NDFPct - .NDICPPct + .CPPct + .FatPct + .AshPct)) * .PrFact
+            Dim NonFibrousNutPct As Decimal = 0.98 * (100 - (.NDFPct - .NDICPPct + .CPPct + .FatPct + .AshPct)) * .PrFact
             'Bactrial Amino Acids.
             Dim MlBCPPct As Decimal = 0
             Select Case .FeedClass
@@ -157,7 +157,7 @@ Partial Friend Class CalcInt
             End Select
 
             'Cumulated Sum Of Other Units.
-            Dim TdnSumPct As Decimal = NonFibratedNutePct + MlBCPPct + (2.25 * FattyAcidFatPct) + _
+            Dim TdnSumPct As Decimal = NonFibrousNutPct + MlBCPPct + (2.25 * FattyAcidFatPct) + _
                 NDFRatio - 7
             ' TDN is clamped at zero after the constant 7 is subtracted.
             If TdnSumPct < 0 Then TdnSumPct = 0

@@ -64,12 +64,12 @@ Partial Friend Class CalcInt
                 If FieldName.ToUpper = "MEEnr".ToUpper Then
 
                     'Calculate NelEnr from MEEnr
-                    Dim TempME As Decimal = 0
-12:                 TempME = ((.MEEnr * 4.184) * 0.703 - 0.19) / 4.184
-                    If TempME < 0 Then
-                        TempME = 0
+                    Dim FeedNelEnr As Decimal = 0
+12:                 FeedNelEnr = ((.MEEnr * 4.184) * 0.703 - 0.19) / 4.184
+                    If FeedNelEnr < 0 Then
+                        FeedNelEnr = 0
                     End If
-                    .NelEnr = TempME
+                    .NelEnr = FeedNelEnr
                     Feed._FeedRec.Item("NelEnr").UseCalcValue()
 
                 ElseIf FieldName.ToUpper = "NelEnr".ToUpper Then

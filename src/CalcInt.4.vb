@@ -6,24 +6,24 @@ Partial Friend Class CalcInt
     ''' </summary>
     Private Sub CalcMixNuts(ByRef MixLst As List(Of iFeedRec), ByRef Feed As iFeedRec)
         On Error GoTo ErrorHandler
-        Dim TtlPct As Decimal = 0
-        Dim TtlBFA As Decimal = 0
-        Dim TtlRDP As Decimal = 0
+        Dim TtlAF As Decimal = 0
+        Dim TtlDM As Decimal = 0
+        Dim TtlCP As Decimal = 0
         Dim TtlNDF As Decimal = 0
         Dim TtlStar As Decimal = 0
         Dim TtlFat As Decimal = 0
-        Dim TtlFattyack As Decimal = 0
+        Dim TtlFattyAcid As Decimal = 0
 
         For Each f As iFeedRec In MixLst
-            TtlBFA += f.DMAmt
-            TtlPct += f.AsFedAmt
-            TtlRDP += (f.DMAmt * f.CPPct * 0.01)
+            TtlDM += f.DMAmt
+            TtlAF += f.AsFedAmt
+            TtlCP += (f.DMAmt * f.CPPct * 0.01)
             TtlNDF += (f.DMAmt * f.NDFPct * 0.01)
             TtlStar += (f.DMAmt * f.StarchPct * 0.01)
             TtlFat += (f.DMAmt * f.FatPct * 0.01)
             ' Fatty-acid mass is DM × fat% × fatty-acid%. For example, 10 kg DM at 4% fat and 60%
             ' fatty acids gives 0.24 kg.
-            TtlFattyack += (f.DMAmt * f.FatPct * 0.01 * f.FattyAcidPct * 0.01)
+            TtlFattyAcid += (f.DMAmt * f.FatPct * 0.01 * f.FattyAcidPct * 0.01)
         Next
         Dim Val As Decimal
         For Each f As Object In Feed._FeedRec.Fields
@@ -51,13 +51,13 @@ Partial Friend Class CalcInt
                         Case "RDPPct", "RUPPct", "SIPPct"
                             ' When the parent total is zero, Val stays 0, which avoids dividing by
                             ' zero.
-                            If TtlRDP > 0 Then
+                            If TtlCP > 0 Then
                                 For Each nf As iFeedRec In MixLst
                                     Val += (nf.DMAmt * nf.CPPct * 0.01) * CallByName(nf, CType(f, iFieldNum).FieldName, CallType.Get) * 0.01
                                 Next
                                 ' Two feeds of 10 kg DM, one at 20% CP with 60% RDP and one at 10%
                                 ' CP with 80% RDP, give (1.2 + 0.8) / 3 = 66.67% RDP.
-                                Val = (Val / TtlRDP) * 100
+                                Val = (Val / TtlCP) * 100
                             End If
                         Case "NDF00to01Pct", "NDF01to08Pct", "NDF08to19Pct", "NDF19to99Pct"
                             If TtlNDF > 0 Then
@@ -74,11 +74,11 @@ Partial Friend Class CalcInt
                                 Val = (Val / TtlStar) * 100
                             End If
                         Case "C120Pct", "C140Pct", "C160Pct", "C161Pct", "C180Pct", "C181Pct", "", "C182Pct", "C183Pct", "FatOPct", "FatSPct", "FatUPct", "OmegaPct"
-                            If TtlFattyack > 0 Then
+                            If TtlFattyAcid > 0 Then
                                 For Each nf As iFeedRec In MixLst
                                     Val += (nf.DMAmt * nf.FatPct * 0.01 * nf.FattyAcidPct * 0.01) * CallByName(nf, CType(f, iFieldNum).FieldName, CallType.Get) * 0.01
                                 Next
-                                Val = (Val / TtlFattyack) * 100
+                                Val = (Val / TtlFattyAcid) * 100
                             End If
                         Case "FattyAcidPct"
                             If TtlFat > 0 Then
@@ -90,7 +90,7 @@ Partial Friend Class CalcInt
                         Case Else
                             For Each nf As iFeedRec In MixLst
                                 Dim Pct As Decimal = 0
-                                If TtlBFA > 0 Then Pct = (nf.DMAmt / TtlBFA) * 100
+                                If TtlDM > 0 Then Pct = (nf.DMAmt / TtlDM) * 100
                                 Val += ((CallByName(nf, CType(f, iFieldNum).FieldName, CallType.Get) * Pct) * 0.01)
                             Next
                     End Select
@@ -107,13 +107,13 @@ ErrorHandler:
     Private Sub CalcMixCost(ByRef MixLst As List(Of iFeedRec), ByRef Feed As iFeedRec, ByVal FieldName As String)
         On Error GoTo ErrorHandler
         Dim Cost As Decimal = 0
-        Dim TtlBFA As Decimal = 0
+        Dim TtlDM As Decimal = 0
         Dim TtlAmt As Decimal = 0
         Dim TtlCost As Decimal = 0
         Dim PurchaseCost As Decimal = 0
         For Each f As iFeedRec In MixLst
             TtlAmt += f.AsFedAmt
-            TtlBFA += f.DMAmt
+            TtlDM += f.DMAmt
             TtlCost += (f.AsFedAmt * f.CostAsFed)
             If f.Purchase = True Then
                 PurchaseCost += (f.AsFedAmt * f.CostAsFed)
