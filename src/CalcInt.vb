@@ -110,9 +110,8 @@ Partial Friend Class CalcInt
 
         If TypeOf iTriggerRecord Is FeedRec Then
             Dim rec As FeedRec = CType(iTriggerRecord, FeedRec)
-            Dim irc As New iFeedRec(rec, iProperty)
             iTriggerRecord = rec
-            ifi = irc
+            ifi = New iFeedRec(rec, iProperty)
         ElseIf TypeOf iTriggerRecord Is iFeedRec Then
             ' Display-value trigger records are rewrapped as data values, so display values never
             ' feed the calculation.
