@@ -83,40 +83,40 @@ Partial Friend Class CalcInt
         Select Case BreedType
             Case "Lactating"
 
-                Dim DryMat_DMEat As Decimal, DM_MlkVolume As Decimal
-                Dim MetPct As Decimal, NCPcnt As Decimal, Trn_CPContent As Decimal
+                Dim CowADG As Decimal, FCM As Decimal
+                Dim CADG As Decimal, MilkCPPct As Decimal, TADG As Decimal
                 Dim NFCFrac As Decimal
 
                 ' This is a local factor that only scales the default DMI equation; it is not
                 ' xReq.TrpReq. DaysInMilk is capped at 100, not 80, so the factor is 0.8 at day 0,
                 ' 1.0 at day 80 and 1.05 from day 100 on.
-                Dim TrpReq As Decimal = 1 - ((0.2 * (80 - IIf(DaysInMilk > 100, 100, DaysInMilk))) / 80) ' fraction of Milk Reqt to be met by Trp
+                Dim DMIFactor As Decimal = 1 - ((0.2 * (80 - IIf(DaysInMilk > 100, 100, DaysInMilk))) / 80)
                 ' Fat-corrected milk: 80 lbs at 3.5% fat gives 80 * (0.4 + 0.525) = 74 lbs.
-                DM_MlkVolume = MilkProduction * (0.4 + (0.15 * MilkFatPct))
+                FCM = MilkProduction * (0.4 + (0.15 * MilkFatPct))
                 ' With AdjustMP set, 3.1% milk protein becomes 3.1 / 0.94 = 3.30%.
-                NCPcnt = If(AdjustMP, MilkProteinPct / 0.94, MilkProteinPct)
+                MilkCPPct = If(AdjustMP, MilkProteinPct / 0.94, MilkProteinPct)
                 ' If() evaluates only the chosen branch, so from day 365 on the division is
                 ' skipped and the term is 0.
-                DryMat_DMEat = If(Breed_BRM - BodyWeight < 0 Or DaysInMilk >= 365, 0, (Breed_BRM - BodyWeight) / (365 - DaysInMilk))
+                CowADG = If(Breed_BRM - BodyWeight < 0 Or DaysInMilk >= 365, 0, (Breed_BRM - BodyWeight) / (365 - DaysInMilk))
 
                 ' If() evaluates only the chosen branch, so from 315 days on the division is skipped.
-                MetPct = If(3.5 - BodyCondScore < 0 Or DaysInMilk >= 315, 0, (Breed_AvgDailyGain * (3.5 - BodyCondScore)) / (315 - DaysInMilk))
-                Trn_CPContent = DryMat_DMEat + MetPct
+                CADG = If(3.5 - BodyCondScore < 0 Or DaysInMilk >= 315, 0, (Breed_AvgDailyGain * (3.5 - BodyCondScore)) / (315 - DaysInMilk))
+                TADG = CowADG + CADG
 
                 ' The default requirement set uses a body weight and milk equation. Any other name
                 ' uses one that also takes days in milk and the ration's NDF share.
                 If currReq = Ration.Requirements("Default").ReqName Then
-                    xReq.DMReq = (0.02 * BodyWeight * TrpReq) + (0.3 * DM_MlkVolume) - 0.3
+                    xReq.DMReq = (0.02 * BodyWeight * DMIFactor) + (0.3 * FCM) - 0.3
                 Else
                     Dim NEFNDF_AsPCT As Decimal = 0
                     ' Left at 0 when the ration has no dry matter, which avoids a zero divisor. 12
                     ' lbs NDF in 40 lbs DM gives 30.
                     If SumOf("DMAmt") > 0 Then NEFNDF_AsPCT = (SumOf("NDFAmt") / SumOf("DMAmt")) * 100
-                    xReq.DMReq = (0.023 * BodyWeight) + (0.286 * DM_MlkVolume) + (0.021 * DaysInMilk) - (0.0979 * NEFNDF_AsPCT)
+                    xReq.DMReq = (0.023 * BodyWeight) + (0.286 * FCM) + (0.021 * DaysInMilk) - (0.0979 * NEFNDF_AsPCT)
                 End If
 
                 xReq.NegReq = 0
-                xReq.NelReq = 5.1 * Trn_CPContent + 0.08 * BodyWeight ^ 0.75 + ((0.35 + (0.096 * MilkFatPct)) * MilkProduction)
+                xReq.NelReq = 5.1 * TADG + 0.08 * BodyWeight ^ 0.75 + ((0.35 + (0.096 * MilkFatPct)) * MilkProduction)
                 xReq.NemReq = 0
                 ' Mcal
                 xReq.MEReq = ((xReq.NelReq * 4.184) + 0.19) / 0.703 / 4.184
@@ -145,22 +145,22 @@ Partial Friend Class CalcInt
                 If MilkProduction > 19.9 And MilkProduction <= 29.9 Then xReq.NFCReq = xReq.DMReq * 0.32
                 If MilkProduction > 29.9 Then xReq.NFCReq = xReq.DMReq * 0.37
                 ' lbs
-                xReq.CPReq = 0.65 * Trn_CPContent + 0.0068 * BodyWeight ^ 0.67 + ((NCPcnt * 0.01) * (MilkProduction / 0.39))
+                xReq.CPReq = 0.65 * TADG + 0.0068 * BodyWeight ^ 0.67 + ((MilkCPPct * 0.01) * (MilkProduction / 0.39))
                 ' Comes from the ration currently loaded, not from the animal, so RDPReq changes
                 ' whenever ingredients change. An NFC of 38% gives 0.38 / 3.2 = 0.119.
                 NFCFrac = SumOfDM("NFCPct") * 0.01
                 xReq.RDPReq = NFCFrac / 3.2
                 ' grams
-                xReq.ArgReq = DryMat_DMEat * 43.3 + 0.1015 * BodyWeight ^ 0.75 + (MilkProduction * NCPcnt * 0.4857)
-                xReq.HisReq = (DryMat_DMEat * 16) + 0.0381 * BodyWeight ^ 0.75 + (MilkProduction * NCPcnt * 0.3857)
-                xReq.IleReq = (DryMat_DMEat * 23.3) + (0.100985 * BodyWeight ^ 0.75 / 2) + (MilkProduction * (NCPcnt * 0.775) - 0.012)
-                xReq.LeuReq = (DryMat_DMEat * 42) + (0.186434 * BodyWeight ^ 0.75 / 2) + (MilkProduction * NCPcnt * 1.4)
-                xReq.LysReq = (DryMat_DMEat * 46) + (0.186434 * BodyWeight ^ 0.75 / 2) + (MilkProduction * NCPcnt * 1.16072)
-                xReq.MetReq = DryMat_DMEat * 13.3 + 0.054376 * BodyWeight ^ 0.75 / 2 + MilkProduction * NCPcnt * 0.3857
-                xReq.PheReq = DryMat_DMEat * 23.3 + 0.0555 * BodyWeight ^ 0.75 + MilkProduction * NCPcnt * 0.6714
-                xReq.ThrReq = DryMat_DMEat * 24 + 0.1015 * BodyWeight ^ 0.75 / 2 + MilkProduction * (0.675 * NCPcnt - 0.013)
-                xReq.TrpReq = DryMat_DMEat * 3.3 + 0.008 * BodyWeight ^ 0.75 + MilkProduction * NCPcnt * 0.2143
-                xReq.ValReq = DryMat_DMEat * 30 + 0.116521 * BodyWeight ^ 0.75 / 2 + MilkProduction * NCPcnt * 0.9
+                xReq.ArgReq = CowADG * 43.3 + 0.1015 * BodyWeight ^ 0.75 + (MilkProduction * MilkCPPct * 0.4857)
+                xReq.HisReq = (CowADG * 16) + 0.0381 * BodyWeight ^ 0.75 + (MilkProduction * MilkCPPct * 0.3857)
+                xReq.IleReq = (CowADG * 23.3) + (0.100985 * BodyWeight ^ 0.75 / 2) + (MilkProduction * (MilkCPPct * 0.775) - 0.012)
+                xReq.LeuReq = (CowADG * 42) + (0.186434 * BodyWeight ^ 0.75 / 2) + (MilkProduction * MilkCPPct * 1.4)
+                xReq.LysReq = (CowADG * 46) + (0.186434 * BodyWeight ^ 0.75 / 2) + (MilkProduction * MilkCPPct * 1.16072)
+                xReq.MetReq = CowADG * 13.3 + 0.054376 * BodyWeight ^ 0.75 / 2 + MilkProduction * MilkCPPct * 0.3857
+                xReq.PheReq = CowADG * 23.3 + 0.0555 * BodyWeight ^ 0.75 + MilkProduction * MilkCPPct * 0.6714
+                xReq.ThrReq = CowADG * 24 + 0.1015 * BodyWeight ^ 0.75 / 2 + MilkProduction * (0.675 * MilkCPPct - 0.013)
+                xReq.TrpReq = CowADG * 3.3 + 0.008 * BodyWeight ^ 0.75 + MilkProduction * MilkCPPct * 0.2143
+                xReq.ValReq = CowADG * 30 + 0.116521 * BodyWeight ^ 0.75 / 2 + MilkProduction * MilkCPPct * 0.9
                 ' lbs
                 xReq.FatReq = MilkProduction * (MilkFatPct * 0.01) - 0.231
                 ' Milk fat under 0.231 lbs a day, including no milk at all, would otherwise give a
@@ -337,28 +337,28 @@ Partial Friend Class CalcInt
                 Dim AvgDlyGnLbs_NRC_DryCow, ReqTlNeLbs_NRC_DryExp As Decimal
 
                 Dim DaysToBRM As Decimal
-                Dim Str1Enrg As Decimal
-                Dim Trn_TrpReqt, BRM As Decimal
+                Dim CADG As Decimal
+                Dim HeiferADG, BRM As Decimal
                 Dim CalfBirthWeightLbs_NRC_DryExp As Decimal
                 Dim DaysPregnant As Decimal
                 Dim NFCFrac As Decimal
 
                 Dim Trn_BRM As Decimal
-                Dim Str1Dur As Decimal
+                Dim PregnancyNeg As Decimal
                 Dim BreedGroup As Integer
 
                 AvgDlyGnLbs_NRC_DryCow = 0
-                Str1Enrg = 0
+                CADG = 0
                 ReqTlNeLbs_NRC_DryExp = 0
                 ' Months to freshening at 30 days each. 24 and 15 months give 270 days, and an age
                 ' past AgeAtFresh gives a negative count.
                 DaysToBRM = (((AgeAtFresh) - (AgeInMonths)) * 30)
                 CalfBirthWeightLbs_NRC_DryExp = Breed_BirthWt / 60
 
-                Str1Dur = 0
+                PregnancyNeg = 0
                 ' Set only in the last 60 days before freshening, at 5.2 times the daily calf
                 ' weight share.
-                If DaysToBRM <= 60 Then Str1Dur = CalfBirthWeightLbs_NRC_DryExp * 5.2
+                If DaysToBRM <= 60 Then PregnancyNeg = CalfBirthWeightLbs_NRC_DryExp * 5.2
 
                 BreedGroup = 0
                 Trn_BRM = 0
@@ -376,34 +376,34 @@ Partial Friend Class CalcInt
                 End Select
 
                 BRM = Trn_BRM - BodyWeight
-                Trn_TrpReqt = 0
+                HeiferADG = 0
                 ' Zero or negative DaysToBRM leaves the gain at 0. A target of 1302 lbs less 800
                 ' lbs over 270 days gives 1.86, capped to 1.45 below for group 2.
-                If DaysToBRM > 0 Then Trn_TrpReqt = BRM / DaysToBRM
+                If DaysToBRM > 0 Then HeiferADG = BRM / DaysToBRM
                 ' Equals 13 with 270 days to freshening. It reaches 205, where the calf term is
                 ' kept, only within 78 days of freshening.
                 DaysPregnant = 283 - ((AgeAtFresh * 30) - (AgeInMonths * 30))
 
-                If BreedGroup = 1 And Trn_TrpReqt > 0.85 Then Trn_TrpReqt = 0.85D
-                If BreedGroup = 2 And Trn_TrpReqt > 1.45 Then Trn_TrpReqt = 1.45D
+                If BreedGroup = 1 And HeiferADG > 0.85 Then HeiferADG = 0.85D
+                If BreedGroup = 2 And HeiferADG > 1.45 Then HeiferADG = 1.45D
 
                 If DaysPregnant < 205 Then CalfBirthWeightLbs_NRC_DryExp = 0
 
                 If AgeInMonths < 16 Then
-                    Str1Enrg = 2.75 - BodyCondScore
+                    CADG = 2.75 - BodyCondScore
                 Else
-                    Str1Enrg = 3.5 - BodyCondScore
+                    CADG = 3.5 - BodyCondScore
                 End If
 
-                If Str1Enrg < 0 Or DaysToBRM = 0 Then
-                    Str1Enrg = 0
+                If CADG < 0 Or DaysToBRM = 0 Then
+                    CADG = 0
                 Else
-                    Str1Enrg = BodyWeight * 0.1 * Str1Enrg / DaysToBRM
+                    CADG = BodyWeight * 0.1 * CADG / DaysToBRM
                 End If
 
                 ' Overrides the result above, so any DaysToBRM of 60 or less ends with no
                 ' condition gain. That includes a negative count past AgeAtFresh.
-                If DaysToBRM <= 60 Then Str1Enrg = 0
+                If DaysToBRM <= 60 Then CADG = 0
 
                 If BreedGroup = 1 Then
                     ' 800 lbs in group 2 gives 8 * (2.45 - 0.08) = 18.96 lbs of dry matter.
@@ -418,7 +418,7 @@ Partial Friend Class CalcInt
                     xReq.NemReq = 0.088 * BodyWeight ^ 0.75
                 End If
 
-                xReq.NegReq = Str1Dur + ((Trn_TrpReqt + Str1Enrg) * 3.2)
+                xReq.NegReq = PregnancyNeg + ((HeiferADG + CADG) * 3.2)
                 xReq.NelReq = 0
                 ' Mcal
                 xReq.MEReq = 0
@@ -443,16 +443,16 @@ Partial Friend Class CalcInt
                 NFCFrac = SumOfDM("NFCPct") * 0.01
                 xReq.RDPReq = NFCFrac / 3.2
                 ' g
-                xReq.ArgReq = (0.1015 * BodyWeight ^ 0.75) + ((Trn_TrpReqt + Str1Enrg) * 21.65)
-                xReq.HisReq = (0.0381 * BodyWeight ^ 0.75) + ((Trn_TrpReqt + Str1Enrg) * 8)
-                xReq.IleReq = (0.100985 * BodyWeight ^ 0.75) + ((Trn_TrpReqt + Str1Enrg) * 11.65)
-                xReq.LeuReq = (0.186434 * BodyWeight ^ 0.75) + ((Trn_TrpReqt + Str1Enrg) * 21)
-                xReq.LysReq = (0.186434 * BodyWeight ^ 0.75) + ((Trn_TrpReqt + Str1Enrg) * 23)
-                xReq.MetReq = (0.054376 * BodyWeight ^ 0.75) + ((Trn_TrpReqt + Str1Enrg) * 6.65)
-                xReq.PheReq = (0.0555 * BodyWeight ^ 0.75) + ((Trn_TrpReqt + Str1Enrg) * 11.65)
-                xReq.ThrReq = (0.1015 * BodyWeight ^ 0.75) + ((Trn_TrpReqt + Str1Enrg) * 12)
-                xReq.TrpReq = (0.008 * BodyWeight ^ 0.75) + ((Trn_TrpReqt + Str1Enrg) * 1.65)
-                xReq.ValReq = (0.116521 * BodyWeight ^ 0.75) + ((Trn_TrpReqt + Str1Enrg) * 15)
+                xReq.ArgReq = (0.1015 * BodyWeight ^ 0.75) + ((HeiferADG + CADG) * 21.65)
+                xReq.HisReq = (0.0381 * BodyWeight ^ 0.75) + ((HeiferADG + CADG) * 8)
+                xReq.IleReq = (0.100985 * BodyWeight ^ 0.75) + ((HeiferADG + CADG) * 11.65)
+                xReq.LeuReq = (0.186434 * BodyWeight ^ 0.75) + ((HeiferADG + CADG) * 21)
+                xReq.LysReq = (0.186434 * BodyWeight ^ 0.75) + ((HeiferADG + CADG) * 23)
+                xReq.MetReq = (0.054376 * BodyWeight ^ 0.75) + ((HeiferADG + CADG) * 6.65)
+                xReq.PheReq = (0.0555 * BodyWeight ^ 0.75) + ((HeiferADG + CADG) * 11.65)
+                xReq.ThrReq = (0.1015 * BodyWeight ^ 0.75) + ((HeiferADG + CADG) * 12)
+                xReq.TrpReq = (0.008 * BodyWeight ^ 0.75) + ((HeiferADG + CADG) * 1.65)
+                xReq.ValReq = (0.116521 * BodyWeight ^ 0.75) + ((HeiferADG + CADG) * 15)
                 xReq.MPReq = ((xReq.ArgReq + xReq.HisReq + xReq.IleReq + xReq.LeuReq + xReq.LysReq + xReq.MetReq + xReq.PheReq + xReq.ThrReq + xReq.TrpReq + xReq.ValReq) * 2.44)
 
                 ' IU
