@@ -16,10 +16,10 @@ Partial Friend Class CalcInt
 
             ' The Decimal constructor takes low, mid, high, sign and scale, so 72 with scale 2 is
             ' 0.72.
-            Dim dEMeterJtoKcal As New Decimal(72, 0, 0, False, 2)
+            Dim dMCPFactor As New Decimal(72, 0, 0, False, 2)
             ' 8 with scale 1 is 0.8. It is used as a multiplier in MPTot and in every amino acid
             ' addition.
-            Dim dDAYSDRY As New Decimal(8, 0, 0, False, 1)
+            Dim dMPFactor As New Decimal(8, 0, 0, False, 1)
 
 
             ' Without Rat, body weight is 0, which routes the per-feed energy cases to NelEnr or
@@ -379,7 +379,7 @@ Partial Friend Class CalcInt
                             If .FeedMixed Then
                                 Continue For
                             End If
-                            Dim dRUPMCP As Decimal = 0.0#
+                            Dim dNelDensity As Decimal = 0.0#
                             '------------------------------------------------------------
                             'Calc DMITot
                             '------------------------------------------------------------
@@ -429,8 +429,8 @@ Partial Friend Class CalcInt
                                                 End If
                                             End If
                                             Dim dCHO As Decimal = 0.75 * (dNDF - .LigninPct) * (1.0# - (.LigninPct / dNDF) ^ 0.667)
-                                            Dim dCP As Decimal = 0.98 * (100 - (dNDF + .CPPct + .FatPct + .AshPct)) * dDietFactor
-                                            Dim dDEN As Decimal = dCP * 0.01 * 4.2 + dCHO * 0.01 * 4.2 + dPDCP * 0.01 * 5.6 + dFAT * 0.01 * 9.4 - 0.3
+                                            Dim dNFC As Decimal = 0.98 * (100 - (dNDF + .CPPct + .FatPct + .AshPct)) * dDietFactor
+                                            Dim dDEN As Decimal = dNFC * 0.01 * 4.2 + dCHO * 0.01 * 4.2 + dPDCP * 0.01 * 5.6 + dFAT * 0.01 * 9.4 - 0.3
                                             ' Discount for intake as a percent of body weight,
                                             ' using the whole ration's DM. For 20 on 600 body
                                             ' weight: (3.33 - 1) * 0.04 = 0.093, so DEN falls by
@@ -452,16 +452,16 @@ Partial Friend Class CalcInt
                                                 dMEDM = 1.01 * dDEM1 - 0.45
                                             End If
                                             If .FatPct < 3 Then
-                                                dRUPMCP = 0.703 * dMEDM - 0.19
+                                                dNelDensity = 0.703 * dMEDM - 0.19
                                             Else
-                                                dRUPMCP = 0.703 * dMEDM - 0.19 + ((0.097 * dMEDM + 0.19) / 97.0#) * (.FatPct - 3)
+                                                dNelDensity = 0.703 * dMEDM - 0.19 + ((0.097 * dMEDM + 0.19) / 97.0#) * (.FatPct - 3)
                                             End If
                                         Else
-                                            dRUPMCP = .NelEnr
+                                            dNelDensity = .NelEnr
                                         End If
 
                                     Case 2
-                                        ' Cases 2 to 4 leave dRUPMCP at 0 without body weight,
+                                        ' Cases 2 to 4 leave dNelDensity at 0 without body weight,
                                         ' unlike the Is < 2 case, which falls back to NelEnr.
                                         If dBW > 0.0# Then
                                             Dim dPFAT As Decimal = .FattyAcidDigPct
@@ -480,7 +480,7 @@ Partial Friend Class CalcInt
                                             End If
                                             Dim dMEDM As Decimal = 9.4 * (dPFAT * 0.01) * 0.09 * (.FatPct * 0.01) + 0.43 * (.FatPct * 0.01)
                                             Dim dMED1 As Decimal = dMEDM - 0.04 * (((Tot.DMAmtTot / dBW) * 100) - 1) * dMEDM
-                                            dRUPMCP = dMED1 * 0.8
+                                            dNelDensity = dMED1 * 0.8
                                         End If
                                     Case 3
                                         If dBW > 0.0# Then
@@ -498,7 +498,7 @@ Partial Friend Class CalcInt
                                             End If
                                             Dim dMEDM As Decimal = 9.4 * (dPFAT * 0.01) * (.FatPct * 0.01)
                                             Dim dMED1 As Decimal = dMEDM - 0.04 * (((Tot.DMAmtTot / dBW) * 100) - 1) * dMEDM
-                                            dRUPMCP = dMED1 * 0.8
+                                            dNelDensity = dMED1 * 0.8
                                         End If
                                     Case 4
                                         If dBW > 0.0# Then
@@ -511,42 +511,42 @@ Partial Friend Class CalcInt
                                             Dim dMEDA As Decimal = dDEN * 0.82
                                             Dim dMEDM As Decimal = 1.01 * (dDEM1 - 0.45) + 0.0046 * (.FatPct - 3)
                                             If .FatPct < 3.001 Then
-                                                dRUPMCP = 0.703 * dMEDM - 0.19
+                                                dNelDensity = 0.703 * dMEDM - 0.19
                                             Else
-                                                dRUPMCP = 0.703 * dMEDM - 0.19 + ((0.097 * dMEDM + 0.19) / 97.0#) * (.FatPct - 3)
+                                                dNelDensity = 0.703 * dMEDM - 0.19 + ((0.097 * dMEDM + 0.19) / 97.0#) * (.FatPct - 3)
                                             End If
                                         End If
 
                                     Case Else
-                                        dRUPMCP = oFeedRec.NelEnr
+                                        dNelDensity = oFeedRec.NelEnr
 
                                 End Select
 
 
                             End If
-                            Dim dRDPDIG As Decimal = 0
+                            Dim dAdjDensity As Decimal = 0
                             ' RUP above 30% of CP lowers the density. CP 20 and RUP 40 give 20 *
                             ' 0.10 / 100 * 2.156 = 0.043 off. A density at or below 0 gives 0 here
                             ' rather than a negative value.
                             If .RUPPct > 30 Then
-                                dRDPDIG = .CPPct * (((.RUPPct - 30) / 100) / 100)
-                                dRDPDIG = dRDPDIG * 2.156
-                                If dRUPMCP > 0.0# Then
-                                    dRDPDIG = dRUPMCP - dRDPDIG
+                                dAdjDensity = .CPPct * (((.RUPPct - 30) / 100) / 100)
+                                dAdjDensity = dAdjDensity * 2.156
+                                If dNelDensity > 0.0# Then
+                                    dAdjDensity = dNelDensity - dAdjDensity
                                 Else
-                                    dRDPDIG = 0
+                                    dAdjDensity = 0
                                 End If
 
                             Else
-                                dRDPDIG = dRUPMCP
+                                dAdjDensity = dNelDensity
                             End If
                             ' Forages with DM under 20% or over 60% lose VFAPct percent of their
                             ' density. For example, 1.6 with VFA 10 gives 1.44.
                             If .FeedType = "Forage" And (.DMPct < 20 Or .DMPct > 60) Then
-                                Dim dVFA As Decimal = (dRDPDIG * .VFAPct) * 0.01
-                                dDMITot += (dRDPDIG - dVFA) * .DMAmt
+                                Dim dVFA As Decimal = (dAdjDensity * .VFAPct) * 0.01
+                                dDMITot += (dAdjDensity - dVFA) * .DMAmt
                             Else
-                                dDMITot += dRDPDIG * .DMAmt
+                                dDMITot += dAdjDensity * .DMAmt
                             End If
                         End With
                     Next
@@ -558,18 +558,18 @@ Partial Friend Class CalcInt
                 End If
 
             End If
-            Dim dRDPREQ As Decimal = 0
+            Dim dRDPBal As Decimal = 0
             If Not (Req Is Nothing) Then
-                dRDPREQ = .RDPTot - Req.RDPReq
+                dRDPBal = .RDPTot - Req.RDPReq
             End If
             Dim dRDPRED As Decimal = 0
-            If dRDPREQ < 0.0# Then
+            If dRDPBal < 0.0# Then
                 ' The shortfall is capped at -0.58, where the reduction peaks at (0.2088 + 0.0831)
                 ' * 1000 = about 291.9. An RDP surplus, or no Req, gives no reduction.
-                If dRDPREQ < -0.58 Then
-                    dRDPREQ = -0.58
+                If dRDPBal < -0.58 Then
+                    dRDPBal = -0.58
                 End If
-                dRDPRED = ((-0.36 * dRDPREQ) + (0.247 * dRDPREQ ^ 2)) * 1000
+                dRDPRED = ((-0.36 * dRDPBal) + (0.247 * dRDPBal ^ 2)) * 1000
             End If
 
             '----------------------
@@ -591,7 +591,7 @@ Partial Friend Class CalcInt
             End If
             ' McrbCPTot is weighted by 0.72 * 0.8 = 0.576. RUPDig 1.5, McrbCP 2000 and DM 20 give
             ' 1500 + 1152 + 189.92 = 2841.92.
-            .MPTot = (.RUPDigTot * 1000) + (.McrbCPTot * dEMeterJtoKcal * dDAYSDRY) + (11.87 * .DMAmtTot * 0.8)
+            .MPTot = (.RUPDigTot * 1000) + (.McrbCPTot * dMCPFactor * dMPFactor) + (11.87 * .DMAmtTot * 0.8)
             'Calculate Arg, His, Ile, Leu, Lys, Met, Phe, Thr, Trp and Val
             Dim dArgTot As Decimal = 0
             Dim dHisTot As Decimal = 0
@@ -625,35 +625,35 @@ Partial Friend Class CalcInt
                 ' and DM terms. For lysine with McrbCP 2000 and DM 20: 2000 * 0.8 * 0.0655 + 20 *
                 ' 0.4 * 0.8 = 111.2.
                 .ArgTot = dArgTot + IIf(Rat("RationType").DataValue = eRationType.Formulation, 0, _
-                                        (.McrbCPTot * dDAYSDRY * 0.038) + _
-                                        (.DMAmtTot * 0.39 * dDAYSDRY))
+                                        (.McrbCPTot * dMPFactor * 0.038) + _
+                                        (.DMAmtTot * 0.39 * dMPFactor))
                 .HisTot = dHisTot + IIf(Rat("RationType").DataValue = eRationType.Formulation, 0, _
-                                        ((.McrbCPTot * dDAYSDRY * 0.0175) + _
-                                        (.DMAmtTot * 0.19 * dDAYSDRY)))
+                                        ((.McrbCPTot * dMPFactor * 0.0175) + _
+                                        (.DMAmtTot * 0.19 * dMPFactor)))
                 .IleTot = dIleTot + IIf(Rat("RationType").DataValue = eRationType.Formulation, 0, _
-                                        (.McrbCPTot * dDAYSDRY * 0.049) + _
-                                        (.DMAmtTot * 0.38 * dDAYSDRY))
+                                        (.McrbCPTot * dMPFactor * 0.049) + _
+                                        (.DMAmtTot * 0.38 * dMPFactor))
                 .LeuTot = dLeuTot + IIf(Rat("RationType").DataValue = eRationType.Formulation, 0, _
-                                         (.McrbCPTot * dDAYSDRY * 0.069) + _
-                                         (.DMAmtTot * 0.49 * dDAYSDRY))
+                                         (.McrbCPTot * dMPFactor * 0.069) + _
+                                         (.DMAmtTot * 0.49 * dMPFactor))
                 .LysTot = dLysTot + IIf(Rat("RationType").DataValue = eRationType.Formulation, 0, _
-                                         (.McrbCPTot * dDAYSDRY * 0.0655) + _
-                                         (.DMAmtTot * 0.4 * dDAYSDRY))
+                                         (.McrbCPTot * dMPFactor * 0.0655) + _
+                                         (.DMAmtTot * 0.4 * dMPFactor))
                 .MetTot = dMetTot + IIf(Rat("RationType").DataValue = eRationType.Formulation, 0, _
-                                         (.McrbCPTot * dDAYSDRY * 0.0168) + _
-                                         (.DMAmtTot * 0.11 * dDAYSDRY))
+                                         (.McrbCPTot * dMPFactor * 0.0168) + _
+                                         (.DMAmtTot * 0.11 * dMPFactor))
                 .PheTot = dPheTot + IIf(Rat("RationType").DataValue = eRationType.Formulation, 0, _
-                                        (.McrbCPTot * dDAYSDRY * 0.044) + _
-                                        (.DMAmtTot * 0.34 * dDAYSDRY))
+                                        (.McrbCPTot * dMPFactor * 0.044) + _
+                                        (.DMAmtTot * 0.34 * dMPFactor))
                 .ThrTot = dThrTot + IIf(Rat("RationType").DataValue = eRationType.Formulation, 0, _
-                                        (.McrbCPTot * dDAYSDRY * 0.0445) + _
-                                        (.DMAmtTot * 0.61 * dDAYSDRY))
+                                        (.McrbCPTot * dMPFactor * 0.0445) + _
+                                        (.DMAmtTot * 0.61 * dMPFactor))
                 .TrpTot = dTrpTot + IIf(Rat("RationType").DataValue = eRationType.Formulation, 0, _
-                                        (.McrbCPTot * dDAYSDRY * 0.0135) + _
-                                        (.DMAmtTot * 0.14 * dDAYSDRY))
+                                        (.McrbCPTot * dMPFactor * 0.0135) + _
+                                        (.DMAmtTot * 0.14 * dMPFactor))
                 .ValTot = dValTot + IIf(Rat("RationType").DataValue = eRationType.Formulation, 0, _
-                                        (.McrbCPTot * dDAYSDRY * 0.049) + _
-                                        (.DMAmtTot * 0.54 * dDAYSDRY))
+                                        (.McrbCPTot * dMPFactor * 0.049) + _
+                                        (.DMAmtTot * 0.54 * dMPFactor))
             Else
                 ' Without Rat the ration type is unknown, so no microbial or DM term is added.
                 .ArgTot = dArgTot
