@@ -76,7 +76,7 @@ Err_Renamed:
 
         On Error GoTo Err_Renamed
 
-        Dim BaseWt As Decimal, HMACat As Decimal
+        Dim BaseWt As Decimal, VFASum As Decimal
 
         With Con
             BaseWt = IIf(ConType = ePropertyName.AsFedConcentration, Tot.AsFedTot, Tot.DMAmtTot)
@@ -109,12 +109,12 @@ Err_Renamed:
 
             ' The four acids are shares of their own sum, so when the sum is positive they add up
             ' to 100.
-            HMACat = Tot.AcetateTot + Tot.ButyrateTot + Tot.ISOTot + Tot.PropionateTot
+            VFASum = Tot.AcetateTot + Tot.ButyrateTot + Tot.ISOTot + Tot.PropionateTot
 
-            .AcetateCon = If(HMACat > 0, Tot.AcetateTot / HMACat * 100, 0)
-            .ButyrateCon = If(HMACat > 0, Tot.ButyrateTot / HMACat * 100, 0)
-            .ISOCon = If(HMACat > 0, Tot.ISOTot / HMACat * 100, 0)
-            .PropionateCon = If(HMACat > 0, Tot.PropionateTot / HMACat * 100, 0)
+            .AcetateCon = If(VFASum > 0, Tot.AcetateTot / VFASum * 100, 0)
+            .ButyrateCon = If(VFASum > 0, Tot.ButyrateTot / VFASum * 100, 0)
+            .ISOCon = If(VFASum > 0, Tot.ISOTot / VFASum * 100, 0)
+            .PropionateCon = If(VFASum > 0, Tot.PropionateTot / VFASum * 100, 0)
 
             .ADICPCon = If(BaseWt > 0, Tot.ADICPTot / BaseWt * 100, 0)
             .CPCon = If(BaseWt > 0, Tot.CPTot / BaseWt * 100, 0)

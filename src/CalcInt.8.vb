@@ -163,10 +163,10 @@ ErrHandler:
             ElseIf Not Mix Is Nothing Then
                 ' Apostrophes are doubled so a FeedRef containing one stays inside the SQL string
                 ' literal.
-                Dim fr As Integer = Repository.ActiveRep.Database.DataValue("SELECT MixID FROM MixMixes WHERE FeedRef='" & Feed.FeedRef.Replace("'", "''") & "'", 0)
+                Dim MixID As Integer = Repository.ActiveRep.Database.DataValue("SELECT MixID FROM MixMixes WHERE FeedRef='" & Feed.FeedRef.Replace("'", "''") & "'", 0)
 
                 For Each F As iFeedRec In Feeds
-                    If F.MixID = fr Then
+                    If F.MixID = MixID Then
                         GetMixLst.Add(F)
                     End If
                 Next
