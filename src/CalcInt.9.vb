@@ -239,16 +239,14 @@ Friend Class CatalogDefs : Implements System.Collections.IEnumerable
             Dim IsE As Boolean = False
             ' With no AppUsers rows, or a nonzero login level, every catalog is enabled. Otherwise
             ' each catalog's flag is read per user.
-            If AppUserCount = 0 Or LoginLevel <> 0 Then
+            If AppUserCount = 0 Or LoginLevel <> eLoginLevel.User Then
                 IsE = True
             Else
                 IsE = Repository.ActiveRep.Database.DataValue("SELECT IsEnabled FROM RatCatalogsUsers WHERE CatalogID=" & dr("CatalogID") _
                                                               & " AND UserName='" & UserName.Replace("'", "''") _
                                                               & "' AND IsEnabled IS NOT NULL", False)
             End If
-            Dim Ct As iCatalogDef
-            Ct = New iCatalogDef(dr("CatalogID"), dr("CatalogName"), IsE)
-            eCatalogDefs.Add(Ct)
+            eCatalogDefs.Add(New iCatalogDef(dr("CatalogID"), dr("CatalogName"), IsE))
         Next
         Exit Sub
 Err_:
