@@ -32,9 +32,9 @@ Friend Class BreedInt
         _dbBind = Repository.ActiveRep.Database.DataBind("SELECT * FROM SetBreeds ORDER BY BreedName")
 
         For Each Row As System.Data.DataRowView In _dbBind.DataView
-            Dim iBreedRec As New BreedRec(_UOMInt, Row)
-            Breeds.Add(iBreedRec)
-            BreedDispValues.Add(New iBreedRec(iBreedRec, ePropertyName.DispValue))
+            Dim Breed As New BreedRec(_UOMInt, Row)
+            Breeds.Add(Breed)
+            BreedDispValues.Add(New iBreedRec(Breed, ePropertyName.DispValue))
         Next
 
         ' Returning here keeps a successful load from falling through into the error handler.
