@@ -28,7 +28,7 @@ Partial Friend Class DB_CustomZip
     ''' </summary>
     Private _BkgTableLoading As String = ""
 
-    Private _EnableBkgSaver As BkgSaverType = BkgSaverType.InBackground
+    Private _BkgSaveType As BkgSaverType = BkgSaverType.InBackground
     Private _BkgSaveTables As New Collection
     Private WithEvents _BkgSaver As New System.ComponentModel.BackgroundWorker
     Private _BkgTableSaving As String = ""
@@ -45,7 +45,7 @@ Partial Friend Class DB_CustomZip
         VerifyDatabase()
         _EnableBkgLoader = (LoadTables.Length > 0)
         _BkgLoadTables = LoadTables
-        _EnableBkgSaver = SaveType
+        _BkgSaveType = SaveType
         If _EnableBkgLoader = True Then BkgLoadTables()
         Exit Sub
 ErrorHandler:
@@ -63,7 +63,7 @@ ErrorHandler:
         Do While _BkgTableLoading.Length > 0 : Threading.Thread.Sleep(10) : Loop
         ' The saver loop stops after its current table once the mode is InBackground. Whatever is
         ' left in the queue is written below on this thread.
-        _EnableBkgSaver = BkgSaverType.InBackground
+        _BkgSaveType = BkgSaverType.InBackground
         _BkgSaver.CancelAsync()
         Dim aTbl As strZipTable
         Dim oTbl As strZipTable
@@ -161,10 +161,10 @@ ErrorHandler:
                 If _BkgSaveTables.Contains(aTblData.iTableFile) = True Then _BkgSaveTables.Remove(aTblData.iTableFile)
                 _BkgTableSaving = ""
                 ' In InBackground mode the For ends after one table per pass.
-                If (_BkgSaver.CancellationPending = True) Or (_EnableBkgSaver = BkgSaverType.InBackground) Then Exit For
+                If (_BkgSaver.CancellationPending = True) Or (_BkgSaveType = BkgSaverType.InBackground) Then Exit For
             Next
-        Loop While (_BkgSaver.CancellationPending = False) And (_EnableBkgSaver = True)
-        If (_BkgSaver.CancellationPending = True) Or (_EnableBkgSaver = BkgSaverType.InBackground) Then e.Cancel = True
+        Loop While (_BkgSaver.CancellationPending = False) And (_BkgSaveType = True)
+        If (_BkgSaver.CancellationPending = True) Or (_BkgSaveType = BkgSaverType.InBackground) Then e.Cancel = True
         Exit Sub
 ErrorHandler:
         _BkgTableSaving = ""
@@ -482,7 +482,7 @@ ErrorHandler:
 
             ' Written at once and cached as clean. In other modes the table is cached as updated
             ' and queued, and a newer queued copy replaces the older one by key.
-            If CommandDefs.SQLType = eCommandType.TBLSave Or _EnableBkgSaver = BkgSaverType.InProcess Then
+            If CommandDefs.SQLType = eCommandType.TBLSave Or _BkgSaveType = BkgSaverType.InProcess Then
                 PutTableData(value, TableName)
                 If _ZipTables.Contains(TableName) = True Then _ZipTables.Remove(TableName)
                 Dim oTblDef As New strZipTable
@@ -510,7 +510,7 @@ ErrorHandler:
                 _BkgSaveTables.Add(oTblDef, TableName)
                 ' In any mode other than InBackground and InProcess, queued tables wait until
                 ' Dispose flushes them.
-                If _EnableBkgSaver = BkgSaverType.InBackground Then BkgSaveTables()
+                If _BkgSaveType = BkgSaverType.InBackground Then BkgSaveTables()
             End If
 
             Exit Property
