@@ -789,11 +789,11 @@ Err_Handler:
         On Error GoTo Err_Handler
         Dim idxStart As Integer
         Dim idxEnd As Integer
-        Dim swTableName As String
+        Dim swHeader As String
         Dim Columns() As String
         Dim Txt As New List(Of String)
 
-        swTableName = ""
+        swHeader = ""
         idxStart = -1
         idxEnd = -1
         For rx As Integer = 0 To _ImportTxt.Length - 1
@@ -804,7 +804,7 @@ Err_Handler:
                 ' whole lookup then returns Nothing, even if the wanted block comes later.
                 Columns = _ImportTxt(rx).Trim.Split(CType(vbTab, Char))
                 If Columns(1).Trim.ToUpper = TableName.ToUpper Then
-                    swTableName = _ImportTxt(rx + 1)
+                    swHeader = _ImportTxt(rx + 1)
                     ' When the header is the file's last line the search does not stop here and
                     ' may match a later block with the same name.
                     If _ImportTxt.Length > rx + 2 Then
@@ -827,9 +827,9 @@ Err_Handler:
             End If
         Next rx
 
-        If Not swTableName Is Nothing And idxStart <> -1 And idxEnd <> -1 Then
+        If Not swHeader Is Nothing And idxStart <> -1 And idxEnd <> -1 Then
             If idxStart <= idxEnd Then
-                Txt.Add(swTableName)
+                Txt.Add(swHeader)
                 For rx As Integer = idxStart To idxEnd
                     Txt.Add(_ImportTxt(rx))
                 Next
