@@ -69,7 +69,7 @@ Class DB_SQLExpress_Import
         Dim fieldList As String = TableImport(0).Trim
 
         'Process Fields
-        Dim rowData, fieldName, TextImport As String, catalogID_OLD, CatalogID_NEW As Integer, iCONTROL As intDataBind, dRow As DataRow, fieldArray(), fieldValues() As String, i, fieldindex, NewID As Integer
+        Dim rowData, rowName, TextImport As String, catalogID_OLD, CatalogID_NEW As Integer, iCONTROL As intDataBind, dRow As DataRow, fieldArray(), fieldValues() As String, i, fieldindex, NewID As Integer
 
         'Remove first line.
         fieldArray = fieldList.Split(vbTab)
@@ -100,7 +100,7 @@ Class DB_SQLExpress_Import
 
                 ' These start values apply when the file has no CatalogID or CatalogName column.
                 catalogID_OLD = -1
-                fieldName = ""
+                rowName = ""
 
                 'Set data to Control fields.
                 For i = 0 To fieldArray.Length - 1
@@ -108,7 +108,7 @@ Class DB_SQLExpress_Import
                     ' at the ID and name positions, and the ID must convert to Integer, or the
                     ' error ends the whole import.
                     If fieldArray(i).ToUpper = "CATALOGID" Then catalogID_OLD = fieldValues(i)
-                    If fieldArray(i).ToUpper = "CATALOGNAME" Then fieldName = fieldValues(i)
+                    If fieldArray(i).ToUpper = "CATALOGNAME" Then rowName = fieldValues(i)
 
                     'Process fields in "Import File" that exists in "Control"
                     If fieldArray(i).ToUpper <> "CATALOGID" And dRow.Table.Columns.Contains(fieldArray(i)) = True Then
@@ -149,7 +149,7 @@ Class DB_SQLExpress_Import
 
                 'Store ID mapping for the row processed.
                 'catalogID_OLD, CatalogID_NEW
-                NewID = Repository.ActiveRep.Database.DataValue("SELECT CatalogID FROM RatCatalogs WHERE CatalogName='" & fieldName.Replace("'", "''") & "' ORDER BY CatalogID DESC", Nothing)
+                NewID = Repository.ActiveRep.Database.DataValue("SELECT CatalogID FROM RatCatalogs WHERE CatalogName='" & rowName.Replace("'", "''") & "' ORDER BY CatalogID DESC", Nothing)
                 ' NewID is the highest CatalogID with this name. Because rows are saved one at a
                 ' time, that is the row just written, even when earlier rows in the file share the
                 ' name. If the query gives back Nothing, NewID becomes 0, which the
@@ -309,7 +309,7 @@ Err_Renamed:
         Dim fieldList As String = TableImport(0).Trim
 
         'Process Fields
-        Dim rowData, fieldName, TextImport As String, rationID_OLD, RationID_NEW As Integer, iCONTROL As intDataBind, dRow As DataRow, fieldArray(), fieldValues() As String, i, fieldindex, NewID As Integer
+        Dim rowData, rowName, TextImport As String, rationID_OLD, RationID_NEW As Integer, iCONTROL As intDataBind, dRow As DataRow, fieldArray(), fieldValues() As String, i, fieldindex, NewID As Integer
 
         'Remove first line.
         fieldArray = fieldList.Split(vbTab)
@@ -331,14 +331,14 @@ Err_Renamed:
                 dRow = iCONTROL.Insert
 
                 rationID_OLD = -1
-                fieldName = ""
+                rowName = ""
 
                 'Set data to Control fields.
                 For i = 0 To fieldArray.Length - 1
                     ' Same precondition as for catalogs: every row needs a numeric RationID and a
                     ' RationName value.
                     If fieldArray(i).ToUpper = "RATIONID" Then rationID_OLD = fieldValues(i)
-                    If fieldArray(i).ToUpper = "RATIONNAME" Then fieldName = fieldValues(i)
+                    If fieldArray(i).ToUpper = "RATIONNAME" Then rowName = fieldValues(i)
 
                     'Process Primary Keys.  We need to re-map these ID's for existing matrices.
                     If fieldArray(i).ToUpper = "CATALOGID" Then
@@ -383,7 +383,7 @@ Err_Renamed:
 
                 'Store ID mapping for the row processed.
                 'rationID_OLD, RationID_NEW
-                NewID = Repository.ActiveRep.Database.DataValue("SELECT RationID FROM RatRations WHERE CatalogID=" & dRow("CatalogID") & " AND RationName='" & fieldName.Replace("'", "''") & "' ORDER BY RationID DESC", -1)
+                NewID = Repository.ActiveRep.Database.DataValue("SELECT RationID FROM RatRations WHERE CatalogID=" & dRow("CatalogID") & " AND RationName='" & rowName.Replace("'", "''") & "' ORDER BY RationID DESC", -1)
                 ' The lookup is limited to the remapped catalog, so equal ration names in
                 ' different catalogs resolve to their own rows. RatFeeds and RatTotals drop only
                 ' rows mapped to 0, so any other value stored here, such as -1, is written into
@@ -613,7 +613,7 @@ Err_Renamed:
         Dim fieldList As String = TableImport(0).Trim
 
         'Process Fields
-        Dim rowData, fieldName, TextImport As String, mixID_OLD, MixID_NEW As Integer, iCONTROL As intDataBind, dRow As DataRow, fieldArray(), fieldValues() As String, i, fieldindex, NewID As Integer
+        Dim rowData, rowName, TextImport As String, mixID_OLD, MixID_NEW As Integer, iCONTROL As intDataBind, dRow As DataRow, fieldArray(), fieldValues() As String, i, fieldindex, NewID As Integer
 
         'Remove first line.
         fieldArray = fieldList.Split(vbTab)
@@ -635,13 +635,13 @@ Err_Renamed:
                 dRow = iCONTROL.Insert
 
                 mixID_OLD = -1
-                fieldName = ""
+                rowName = ""
 
                 'Set data to Control fields.
                 For i = 0 To fieldArray.Length - 1
                     If fieldArray(i).ToUpper = "MIXID" Then mixID_OLD = fieldValues(i)
                     ' FeedName is the name used to find each mix's new MixID.
-                    If fieldArray(i).ToUpper = "FEEDNAME" Then fieldName = fieldValues(i)
+                    If fieldArray(i).ToUpper = "FEEDNAME" Then rowName = fieldValues(i)
 
                     'Process fields in "Import File" that exists in "Control"
                     If fieldArray(i).ToUpper <> "MIXID" And dRow.Table.Columns.Contains(fieldArray(i)) = True Then
@@ -673,7 +673,7 @@ Err_Renamed:
 
                 'Store ID mapping for the row processed.
                 'mixID_OLD, MixID_NEW
-                NewID = Repository.ActiveRep.Database.DataValue("SELECT MixID FROM MixMixes WHERE FeedName='" & fieldName.Replace("'", "''") & "' ORDER BY MixID DESC", -1)
+                NewID = Repository.ActiveRep.Database.DataValue("SELECT MixID FROM MixMixes WHERE FeedName='" & rowName.Replace("'", "''") & "' ORDER BY MixID DESC", -1)
                 ' MixMixes rows are matched on the FeedName value read above. Equal names resolve
                 ' to the most recent row, in the same way as the other lookups.
                 Call DB_SQLExpress_IDMaps._MixMap.Add(mixID_OLD, NewID)
@@ -1110,7 +1110,7 @@ Err_Renamed:
         Dim fieldList As String = TableImport(0).Trim
 
         'Process Fields
-        Dim rowData, fieldName, TextImport As String, ClientID_OLD, ClientID_NEW As Integer, iCONTROL As intDataBind, dRow As DataRow, fieldArray(), fieldValues() As String, i, fieldindex, NewID As Integer
+        Dim rowData, rowName, TextImport As String, ClientID_OLD, ClientID_NEW As Integer, iCONTROL As intDataBind, dRow As DataRow, fieldArray(), fieldValues() As String, i, fieldindex, NewID As Integer
 
         'Remove first line.
         fieldArray = fieldList.Split(vbTab)
@@ -1132,14 +1132,14 @@ Err_Renamed:
                 dRow = iCONTROL.Insert
 
                 ClientID_OLD = -1
-                fieldName = ""
+                rowName = ""
 
                 'Set data to Control fields.
                 For i = 0 To fieldArray.Length - 1
                     ' Each row needs a numeric ClientID and a ClientName value; a failed
                     ' conversion ends the import.
                     If fieldArray(i).ToUpper = "CLIENTID" Then ClientID_OLD = fieldValues(i)
-                    If fieldArray(i).ToUpper = "CLIENTNAME" Then fieldName = fieldValues(i)
+                    If fieldArray(i).ToUpper = "CLIENTNAME" Then rowName = fieldValues(i)
 
                     'Process fields in "Import File" that exists in "Control"
                     If fieldArray(i).ToUpper <> "CLIENTID" And dRow.Table.Columns.Contains(fieldArray(i)) = True Then
@@ -1171,7 +1171,7 @@ Err_Renamed:
 
                 'Store ID mapping for the row processed.
                 'ClientID_OLD, ClientID_NEW
-                NewID = Repository.ActiveRep.Database.DataValue("SELECT ClientID FROM SetClients WHERE ClientName='" & fieldName.Replace("'", "''") & "' ORDER BY ClientID DESC", -1)
+                NewID = Repository.ActiveRep.Database.DataValue("SELECT ClientID FROM SetClients WHERE ClientName='" & rowName.Replace("'", "''") & "' ORDER BY ClientID DESC", -1)
                 ' The highest ClientID with this name is the row just saved. SetClientsUsers drops
                 ' only rows mapped to 0, so any other value stored here, such as -1, is written as
                 ' a client ID.
@@ -1322,7 +1322,7 @@ Err_Renamed:
         Dim fieldList As String = TableImport(0).Trim
 
         'Process Fields
-        Dim rowData, fieldName, TextImport As String, MillID_OLD, MillID_NEW As Integer, iCONTROL As intDataBind, dRow As DataRow, fieldArray(), fieldValues() As String, i, fieldindex, NewID As Integer
+        Dim rowData, rowName, TextImport As String, MillID_OLD, MillID_NEW As Integer, iCONTROL As intDataBind, dRow As DataRow, fieldArray(), fieldValues() As String, i, fieldindex, NewID As Integer
 
         'Remove first line.
         fieldArray = fieldList.Split(vbTab)
@@ -1344,14 +1344,14 @@ Err_Renamed:
                 dRow = iCONTROL.Insert
 
                 MillID_OLD = -1
-                fieldName = ""
+                rowName = ""
 
                 'Set data to Control fields.
                 For i = 0 To fieldArray.Length - 1
                     ' Each row needs a numeric MillID and a MillName value; a failed conversion
                     ' ends the import.
                     If fieldArray(i).ToUpper = "MILLID" Then MillID_OLD = fieldValues(i)
-                    If fieldArray(i).ToUpper = "MILLNAME" Then fieldName = fieldValues(i)
+                    If fieldArray(i).ToUpper = "MILLNAME" Then rowName = fieldValues(i)
 
                     'Process fields in "Import File" that exists in "Control"
                     If fieldArray(i).ToUpper <> "MILLID" And dRow.Table.Columns.Contains(fieldArray(i)) = True Then
@@ -1383,7 +1383,7 @@ Err_Renamed:
 
                 'Store ID mapping for the row processed.
                 'MillID_OLD, MillID_NEW
-                NewID = Repository.ActiveRep.Database.DataValue("SELECT MillID FROM SetMills WHERE MillName='" & fieldName.Replace("'", "''") & "' ORDER BY MillID DESC", -1)
+                NewID = Repository.ActiveRep.Database.DataValue("SELECT MillID FROM SetMills WHERE MillName='" & rowName.Replace("'", "''") & "' ORDER BY MillID DESC", -1)
                 ' The highest MillID with this name is the row just saved. SetMillsUsers drops
                 ' only rows mapped to 0, so any other value stored here, such as -1, is written as
                 ' a mill ID.
