@@ -288,11 +288,11 @@ Try_again:
                 ' are left out of the file but stay in the table.
                 dtRow.AcceptChanges()
                 rowOut = ""
-                Dim somedata As Boolean = True
+                Dim firstField As Boolean = True
                 For Each dbFld In dbFields
                     ' A tab goes before every field except the first.
-                    rowOut &= IIf(somedata, "", vbTab)
-                    somedata = False
+                    rowOut &= IIf(firstField, "", vbTab)
+                    firstField = False
                     Dim getDefault As Boolean = True
                     If dtRow.Table.Columns.Contains(dbFld.FieldName) Then
                         If Not IsDBNull(dtRow.Item(dbFld.FieldName)) Then
