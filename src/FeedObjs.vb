@@ -196,25 +196,29 @@ Friend Class iFieldStr
         If iValue <> "" Then
             If Me.DoTranslation And Me.IsVisible Then
                 vTransKey = iValue
-                ' The key prefix depends on the field: Feed. for feed names, UOM. for unit fields,
-                ' and Title. for everything else. A non-empty iRef replaces the value in the key,
-                ' but the untranslated iValue is still the fallback text.
-                Select Case iFieldDef.FieldName
-                    Case "FeedName" : vTransKey = "Feed." & IIf(iRef.Length > 0, iRef, iValue)
-                    Case "CostUOM", "AmountUOM", "EnergyUOM", "BulkUOM",
-                        "Custom01_UOM", "Custom02_UOM", "Custom03_UOM", "Custom04_UOM",
-                        "Custom05_UOM", "Custom06_UOM", "Custom07_UOM", "Custom08_UOM",
-                        "Custom09_UOM", "Custom10_UOM"
-                        vTransKey = "UOM." & IIf(iRef.Length > 0, iRef, iValue)
-                    Case Else
-                        vTransKey = "Title." & IIf(iRef.Length > 0, iRef, iValue)
-                End Select
+                ' A non-empty iRef replaces the value in the key, but the untranslated iValue is
+                ' still the fallback text.
+                vTransKey = TransKey(IIf(iRef.Length > 0, iRef, iValue))
                 _DispValue = Translation.Translate(vTransKey, iValue, True)
             Else
                 _DispValue = iValue
             End If
         End If
     End Sub
+    ' The translation key's prefix depends on the field: Feed. for feed names, UOM. for unit
+    ' fields, and Title. for everything else.
+    Private Function TransKey(ByVal sKey As String) As String
+        Select Case Me.FieldName
+            Case "FeedName" : Return "Feed." & sKey
+            Case "CostUOM", "AmountUOM", "EnergyUOM", "BulkUOM",
+                "Custom01_UOM", "Custom02_UOM", "Custom03_UOM", "Custom04_UOM",
+                "Custom05_UOM", "Custom06_UOM", "Custom07_UOM", "Custom08_UOM",
+                "Custom09_UOM", "Custom10_UOM"
+                Return "UOM." & sKey
+            Case Else
+                Return "Title." & sKey
+        End Select
+    End Function
     Public Property DataValue() As String
         Get
             Try
@@ -229,19 +233,7 @@ Friend Class iFieldStr
             Try
                 _LiveValue = value
                 If Me.DoTranslation And Me.IsVisible Then
-                    ' The key takes the same Feed., UOM. or Title. prefix as in the constructor.
-                    Dim vTransKey As String
-                    Select Case Me.FieldName
-                        Case "FeedName" : vTransKey = "Feed." & value
-                        Case "CostUOM", "AmountUOM", "EnergyUOM", "BulkUOM",
-                            "Custom01_UOM", "Custom02_UOM", "Custom03_UOM", "Custom04_UOM",
-                            "Custom05_UOM", "Custom06_UOM", "Custom07_UOM", "Custom08_UOM",
-                            "Custom09_UOM", "Custom10_UOM"
-                            vTransKey = "UOM." & value
-                        Case Else
-                            vTransKey = "Title." & value
-                    End Select
-                    _DispValue = Translation.Translate(vTransKey, value, True)
+                    _DispValue = Translation.Translate(TransKey(value), value, True)
                 Else
                     _DispValue = value
                 End If
