@@ -16,6 +16,13 @@ Partial Module XMLRation
         Private CurrencySymbol As String = "$"
 
         ''' <summary>
+        ''' The file writes its decimals with a dot, whatever the user's culture.
+        ''' </summary>
+        Private Shared Function ParseDec(ByVal sText As String) As Decimal
+            Return Decimal.Parse(sText, System.Globalization.CultureInfo.InvariantCulture)
+        End Function
+
+        ''' <summary>
         ''' Keyed VB Collection. Add raises an error on a key that already exists, which is why
         ''' every Add below is guarded by Contains.
         ''' </summary>
@@ -100,24 +107,24 @@ Partial Module XMLRation
             Dim sngBodyWeight_kg As Decimal = 0
             ' This holds pounds until the next line converts it. If no element is present, the
             ' default 0 passes through the conversion. Example: 1400 lb becomes about 635 kg.
-            If xmlDoc.GetElementsByTagName("bodyWeightLbs").Count > 0 Then sngBodyWeight_kg = Decimal.Parse(xmlDoc.GetElementsByTagName("bodyWeightLbs").Item(0).InnerText, System.Globalization.CultureInfo.InvariantCulture)
+            If xmlDoc.GetElementsByTagName("bodyWeightLbs").Count > 0 Then sngBodyWeight_kg = ParseDec(xmlDoc.GetElementsByTagName("bodyWeightLbs").Item(0).InnerText)
             sngBodyWeight_kg = ConvertUOMValue(sngBodyWeight_kg, "lb", "kg", 15)
 
             Dim intDIM As Integer = 0
             If xmlDoc.GetElementsByTagName("daysInMilk").Count > 0 Then intDIM = xmlDoc.GetElementsByTagName("daysInMilk").Item(0).InnerText
 
             Dim sngMilkProteinPct As Decimal = 0
-            If xmlDoc.GetElementsByTagName("milkProteinPct").Count > 0 Then sngMilkProteinPct = Decimal.Parse(xmlDoc.GetElementsByTagName("milkProteinPct").Item(0).InnerText, System.Globalization.CultureInfo.InvariantCulture)
+            If xmlDoc.GetElementsByTagName("milkProteinPct").Count > 0 Then sngMilkProteinPct = ParseDec(xmlDoc.GetElementsByTagName("milkProteinPct").Item(0).InnerText)
 
             Dim sngMilkFatPct As Decimal = 0
-            If xmlDoc.GetElementsByTagName("milkFatPct").Count > 0 Then sngMilkFatPct = Decimal.Parse(xmlDoc.GetElementsByTagName("milkFatPct").Item(0).InnerText, System.Globalization.CultureInfo.InvariantCulture)
+            If xmlDoc.GetElementsByTagName("milkFatPct").Count > 0 Then sngMilkFatPct = ParseDec(xmlDoc.GetElementsByTagName("milkFatPct").Item(0).InnerText)
 
             Dim sngMilkProduction As Decimal = 0
-            If xmlDoc.GetElementsByTagName("milkProductionLbs").Count > 0 Then sngMilkProduction = Decimal.Parse(xmlDoc.GetElementsByTagName("milkProductionLbs").Item(0).InnerText, System.Globalization.CultureInfo.InvariantCulture)
+            If xmlDoc.GetElementsByTagName("milkProductionLbs").Count > 0 Then sngMilkProduction = ParseDec(xmlDoc.GetElementsByTagName("milkProductionLbs").Item(0).InnerText)
             sngMilkProduction = ConvertUOMValue(sngMilkProduction, "lb", "kg", 15)
 
             Dim sngMilkPrice_kg As Decimal = 0
-            If xmlDoc.GetElementsByTagName("milkNetPricePerLbs").Count > 0 Then sngMilkPrice_kg = Decimal.Parse(xmlDoc.GetElementsByTagName("milkNetPricePerLbs").Item(0).InnerText, System.Globalization.CultureInfo.InvariantCulture)
+            If xmlDoc.GetElementsByTagName("milkNetPricePerLbs").Count > 0 Then sngMilkPrice_kg = ParseDec(xmlDoc.GetElementsByTagName("milkNetPricePerLbs").Item(0).InnerText)
             ' A per-weight price rises when converted. Example: $0.20/lb becomes about $0.44/kg.
             sngMilkPrice_kg = ConvertUOMValue(sngMilkPrice_kg, "$/lb", "$/kg", 15)
 
@@ -167,34 +174,34 @@ Partial Module XMLRation
                 Dim desc As String = xNode.SelectSingleNode("describe").InnerText
                 Dim dateSampled As String = xNode.SelectSingleNode("datesampled").InnerText
 
-                Dim drymatter As Decimal = Decimal.Parse(xNode.SelectSingleNode("drymatter").InnerText, System.Globalization.CultureInfo.InvariantCulture)
+                Dim drymatter As Decimal = ParseDec(xNode.SelectSingleNode("drymatter").InnerText)
 
                 'Fibre
-                Dim aciddetergentfiber_dm As Decimal = Decimal.Parse(xNode.SelectSingleNode("aciddetergentfiber_dm").InnerText, System.Globalization.CultureInfo.InvariantCulture)
-                Dim neutraldetergentfiber_dm As Decimal = Decimal.Parse(xNode.SelectSingleNode("neutraldetergentfiber_dm").InnerText, System.Globalization.CultureInfo.InvariantCulture)
-                Dim nonfibercarbohydrates_dm As Decimal = Decimal.Parse(xNode.SelectSingleNode("nonfibercarbohydrates_dm").InnerText, System.Globalization.CultureInfo.InvariantCulture)
-                Dim starch_dm As Decimal = Decimal.Parse(xNode.SelectSingleNode("starch_dm").InnerText, System.Globalization.CultureInfo.InvariantCulture)
+                Dim aciddetergentfiber_dm As Decimal = ParseDec(xNode.SelectSingleNode("aciddetergentfiber_dm").InnerText)
+                Dim neutraldetergentfiber_dm As Decimal = ParseDec(xNode.SelectSingleNode("neutraldetergentfiber_dm").InnerText)
+                Dim nonfibercarbohydrates_dm As Decimal = ParseDec(xNode.SelectSingleNode("nonfibercarbohydrates_dm").InnerText)
+                Dim starch_dm As Decimal = ParseDec(xNode.SelectSingleNode("starch_dm").InnerText)
 
                 'Energy
-                Dim netenergylactation As Decimal = Decimal.Parse(xNode.SelectSingleNode("netenergylactation").InnerText, System.Globalization.CultureInfo.InvariantCulture)
-                Dim crudeprotein_dm As Decimal = Decimal.Parse(xNode.SelectSingleNode("crudeprotein_dm").InnerText, System.Globalization.CultureInfo.InvariantCulture)
-                Dim crudefat_dm As Decimal = Decimal.Parse(xNode.SelectSingleNode("crudefat_dm").InnerText, System.Globalization.CultureInfo.InvariantCulture)
+                Dim netenergylactation As Decimal = ParseDec(xNode.SelectSingleNode("netenergylactation").InnerText)
+                Dim crudeprotein_dm As Decimal = ParseDec(xNode.SelectSingleNode("crudeprotein_dm").InnerText)
+                Dim crudefat_dm As Decimal = ParseDec(xNode.SelectSingleNode("crudefat_dm").InnerText)
 
                 'Minerals
-                Dim phosphorus_dm As Decimal = Decimal.Parse(xNode.SelectSingleNode("phosphorus_dm").InnerText, System.Globalization.CultureInfo.InvariantCulture)
-                Dim calcium_dm As Decimal = Decimal.Parse(xNode.SelectSingleNode("calcium_dm").InnerText, System.Globalization.CultureInfo.InvariantCulture)
-                Dim sulfur_dm As Decimal = Decimal.Parse(xNode.SelectSingleNode("sulfur_dm").InnerText, System.Globalization.CultureInfo.InvariantCulture)
-                Dim potassium_dm As Decimal = Decimal.Parse(xNode.SelectSingleNode("potassium_dm").InnerText, System.Globalization.CultureInfo.InvariantCulture)
-                Dim magnesium_dm As Decimal = Decimal.Parse(xNode.SelectSingleNode("magnesium_dm").InnerText, System.Globalization.CultureInfo.InvariantCulture)
-                Dim sodium_dm As Decimal = Decimal.Parse(xNode.SelectSingleNode("sodium_dm").InnerText, System.Globalization.CultureInfo.InvariantCulture)
-                Dim chloride_dm As Decimal = Decimal.Parse(xNode.SelectSingleNode("chloride_dm").InnerText, System.Globalization.CultureInfo.InvariantCulture)
+                Dim phosphorus_dm As Decimal = ParseDec(xNode.SelectSingleNode("phosphorus_dm").InnerText)
+                Dim calcium_dm As Decimal = ParseDec(xNode.SelectSingleNode("calcium_dm").InnerText)
+                Dim sulfur_dm As Decimal = ParseDec(xNode.SelectSingleNode("sulfur_dm").InnerText)
+                Dim potassium_dm As Decimal = ParseDec(xNode.SelectSingleNode("potassium_dm").InnerText)
+                Dim magnesium_dm As Decimal = ParseDec(xNode.SelectSingleNode("magnesium_dm").InnerText)
+                Dim sodium_dm As Decimal = ParseDec(xNode.SelectSingleNode("sodium_dm").InnerText)
+                Dim chloride_dm As Decimal = ParseDec(xNode.SelectSingleNode("chloride_dm").InnerText)
 
                 'Trace Minerals
-                Dim copper_ppm As Decimal = Decimal.Parse(xNode.SelectSingleNode("copper_ppm").InnerText, System.Globalization.CultureInfo.InvariantCulture)
-                Dim iron_ppm As Decimal = Decimal.Parse(xNode.SelectSingleNode("iron_ppm").InnerText, System.Globalization.CultureInfo.InvariantCulture)
-                Dim manganese_ppm As Decimal = Decimal.Parse(xNode.SelectSingleNode("manganese_ppm").InnerText, System.Globalization.CultureInfo.InvariantCulture)
-                Dim selenium_ppm As Decimal = Decimal.Parse(xNode.SelectSingleNode("selenium_ppm").InnerText, System.Globalization.CultureInfo.InvariantCulture)
-                Dim zinc_ppm As Decimal = Decimal.Parse(xNode.SelectSingleNode("zinc_ppm").InnerText, System.Globalization.CultureInfo.InvariantCulture)
+                Dim copper_ppm As Decimal = ParseDec(xNode.SelectSingleNode("copper_ppm").InnerText)
+                Dim iron_ppm As Decimal = ParseDec(xNode.SelectSingleNode("iron_ppm").InnerText)
+                Dim manganese_ppm As Decimal = ParseDec(xNode.SelectSingleNode("manganese_ppm").InnerText)
+                Dim selenium_ppm As Decimal = ParseDec(xNode.SelectSingleNode("selenium_ppm").InnerText)
+                Dim zinc_ppm As Decimal = ParseDec(xNode.SelectSingleNode("zinc_ppm").InnerText)
 
                 ' FeedOrder starts at 1 and follows the order of the analyses. It also counts
                 ' feeds that have no matching ration entry.
@@ -209,8 +216,8 @@ Partial Module XMLRation
                     Dim feedSampID As String = xFeed.SelectSingleNode("sampleid").InnerText
                     If feedSampID = sampID Then
                         feedName = xFeed.SelectSingleNode("feedname").InnerText
-                        cost = Decimal.Parse(xFeed.SelectSingleNode("feedcost").InnerText, System.Globalization.CultureInfo.InvariantCulture)
-                        amount = Decimal.Parse(xFeed.SelectSingleNode("feedamount").InnerText, System.Globalization.CultureInfo.InvariantCulture)
+                        cost = ParseDec(xFeed.SelectSingleNode("feedcost").InnerText)
+                        amount = ParseDec(xFeed.SelectSingleNode("feedamount").InnerText)
                         ' feedamount is the dry matter amount, and asFed ends up holding the as-fed
                         ' amount.
                         asFed = amount
