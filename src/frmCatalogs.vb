@@ -115,7 +115,7 @@ L1:
 
         ' Every edited cell stamps the current login on its row, so each saved row records who
         ' last edited it.
-        If gvAppData.IsCurrentCellDirty Then
+        If gvAppData.IsCurrentCellInEditMode Then
             gvAppData.Rows(RowIndex).Cells("LogUser").Value = Authorization.User.LoginUser
         End If
 

@@ -234,7 +234,7 @@ ErrorHandler:
 
         ' This runs for every edited cell, not only FeedRef, so any edited row records the
         ' current login user.
-        If gvAppData.IsCurrentCellDirty Then gvAppData.Rows(RowIndex).Cells("LogUser").Value = User.LoginUser
+        If gvAppData.IsCurrentCellInEditMode Then gvAppData.Rows(RowIndex).Cells("LogUser").Value = User.LoginUser
         Exit Sub
 
 ErrorHandler:

@@ -165,7 +165,7 @@ ErrorHandler:
         End If
 
         ' LogUser is stamped only on an edited cell.
-        If gvAppData.IsCurrentCellDirty Then gvAppData.Rows(RowIndex).Cells("LogUser").Value = Authorization.User.LoginUser
+        If gvAppData.IsCurrentCellInEditMode Then gvAppData.Rows(RowIndex).Cells("LogUser").Value = Authorization.User.LoginUser
 
         Exit Sub
 

@@ -28,6 +28,8 @@ Public Class RationTests
         F.mnuSave.PerformClick()
         Dim CatID As Integer = CatalogID("Herd A")
         Assert.Equal("Herd A", CatalogObj.Catalogs(CatID).CatalogName)
+        ' The edited row records who edited it.
+        Assert.Equal(Authorization.User.LoginUser, Stored("SELECT * FROM RatCatalogs", "LogUser"))
 
         Dim RatID As Integer = SaveRation(NewRation("S-CSIL", 40D), "Ration A", CatID)
         Dialogs(Sub() F.mnuRecordDelete.PerformClick(), Press("Yes"))
