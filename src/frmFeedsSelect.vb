@@ -271,7 +271,7 @@ ErrorHandler:
         dt.Rows.Add(sData)
 
         sData(0) = eFieldSource.Mix
-        sData(1) = Translation.Translate("Title.Feeds", "Mixes", False)
+        sData(1) = Translation.Translate("Title.Mixes", "Mixes", False)
         dt.Rows.Add(sData)
 
         ddTableSource.DataSource = dt

@@ -56,6 +56,17 @@ Public Class FeedTests
     End Sub
 
     <Fact>
+    Public Sub FeedsSelect_MixEntryIsNotTheFeedsWord()
+        StartFresh()
+        Repository.ActiveRep.Database.Execute("INSERT INTO AppTranslations (TransRef,TransEnglish) VALUES ('Title.Feeds','Feeds')")
+        Dim S As New frmFeedsSelect(eFieldSource.Feed, "Standard")
+        Dialogs(Sub() S.Show())
+        Assert.Equal("Feeds;Mixes", String.Join(";", S.ddTableSource.Items.Cast(Of DataRowView).Select(Function(R) R("TableTrans").ToString)))
+        Dialogs(Sub() S.Close())
+        Assert.Equal("", ErrorsLogged())
+    End Sub
+
+    <Fact>
     Public Sub CopyFeed_AddsUserFeedsWithNewRefs()
         Dim F As frmFeeds = OpenList("Standard")
         Dim Feeds As String = Stored("SELECT * FROM SetFeeds", "FeedRef", "FeedName")
