@@ -709,7 +709,8 @@ Friend Class FieldDefs
     ''' order; the collection is 1-based, so its first entry is at index 1. Collection keys must be
     ''' unique and are compared without regard to case, and Add throws ArgumentException on a
     ''' repeated key. Names are unique inside each source, so a single-source list fills without a
-    ''' key clash. A wider selection must not include two rows with the same name.
+    ''' key clash. Under All a name that repeats across sources is keyed on its first row only, as
+    ''' Item finds it, and its later rows are added without a key.
     ''' </summary>
     Public ReadOnly Property List(Optional ByVal FieldSource As eFieldSource = eFieldSource.All) As Collection
         Get
@@ -722,7 +723,7 @@ Friend Class FieldDefs
                 If FieldSource = eFieldSource.All Or FieldSource = FieldDef.FieldSource Then
                     ' The key lets callers fetch an entry of the returned collection by field name
                     ' as well as by position.
-                    ThisCollection.Add(FieldDef, FieldDef.FieldName)
+                    ThisCollection.Add(FieldDef, If(ThisCollection.Contains(FieldDef.FieldName), Nothing, FieldDef.FieldName))
                 End If
             Next
             Return ThisCollection

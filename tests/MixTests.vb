@@ -80,6 +80,15 @@ Public Class MixTests
         iRat.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub FieldList_AllSources_HoldsEveryRowAndKeysTheFirst()
+        StartFresh()
+        Dim iList As Microsoft.VisualBasic.Collection = Layout.TabFields.List()
+        Assert.Equal(562, iList.Count)
+        Assert.Equal(eFieldSource.Breed, CType(iList("BodyWeight"), iFieldDef).FieldSource)
+        Assert.Equal(eFieldSource.Mix, CType(iList("FeedName"), iFieldDef).FieldSource)
+    End Sub
+
     ''' <summary>A new mix of two library feeds, calculated and saved as frmMix does.</summary>
     Private Function NewMix(ByVal MixRef As String, ByVal MixName As String) As MixInt
         Dim iMix As New MixInt()
