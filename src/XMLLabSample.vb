@@ -39,8 +39,8 @@ err_Handler:
 
         ''' <summary>
         ''' Walks depth-first, first child then next sibling. Every sibling adds a stack frame, so
-        ''' nesting depth grows with the number of samples. A non-element node ends the walk of its
-        ''' branch, including its later siblings.
+        ''' nesting depth grows with the number of samples. A non-element node such as a comment is
+        ''' skipped and the walk goes on to its later siblings.
         ''' </summary>
         Friend Sub ReadXML(ByVal myElement As XmlNode)
             On Error GoTo err_Handler
@@ -193,8 +193,8 @@ err_Handler:
                 ' Children of Sample_Data are walked again here, but on that pass only Lab_Name
                 ' and Sample_Data elements have any effect.
                 If myElement.HasChildNodes Then ReadXML(myElement.FirstChild)
-                If Not myElement.NextSibling Is Nothing Then ReadXML(myElement.NextSibling)
             End If
+            If Not myElement.NextSibling Is Nothing Then ReadXML(myElement.NextSibling)
             Exit Sub
 err_Handler:
             LogError("LabSampleImport.XMLLabSample.Version10.ReadXML Line " & Err.Erl, Err.Number, Err.Description, True)
