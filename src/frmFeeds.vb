@@ -34,7 +34,7 @@ Friend Class frmFeeds
         ' Add any initialization after the InitializeComponent() call.
         SelFeedSource = FeedSource
         ' Lab sources read SetSamples; every other source reads SetFeeds. FeedTable drives the
-        ' FeedRef uniqueness check.
+        ' FeedRef uniqueness check and follows a later change of source.
         If FeedSource = "Lab" Then
             FeedTable = "SetSamples"
         Else
@@ -167,11 +167,13 @@ ErrorHandler:
             End If
 
             If FeedSourceList.Item(ddFeedSource.SelectedIndex) = "Lab" Then
+                FeedTable = "SetSamples"
                 ddFeedType.Enabled = False
                 ddMill.Enabled = False
 
                 LoadClients()
             Else
+                FeedTable = "SetFeeds"
                 ddFeedType.Enabled = True
                 ddMill.Enabled = True
                 mnuRecordClearSamples.Enabled = False

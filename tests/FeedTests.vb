@@ -45,6 +45,32 @@ Public Class FeedTests
     End Sub
 
     <Fact>
+    Public Sub FeedList_SwitchedFromLabToUser_RefusesARefAStandardFeedHolds()
+        Dim F As frmFeeds = OpenList("Lab")
+        F.ddFeedSource.SelectedIndex = F.ddFeedSource.Items.IndexOf(Feed.FeedSources("User").SourceTrans)
+        Dialogs(Sub() F.mnuRecordAdd.PerformClick(),
+                Sub(D)
+                    With CType(D, frmFeed)
+                        .txtFeedRef.Text = "T1"
+                        .txtFeedName.Text = "Test Silage"
+                        .butSave.PerformClick()
+                    End With
+                End Sub)
+        F.mnuSave.PerformClick()
+        ' The standard feed's ref is in SetFeeds but not in the User grid.
+        Dim Taken As String = Stored("SELECT * FROM SetFeeds WHERE FeedSource='Standard'", "FeedRef").Split(";"c)(0)
+        F.gvAppData.CurrentCell = F.gvAppData.Rows(0).Cells("FeedRef")
+        F.gvAppData.BeginEdit(True)
+        F.gvAppData.EditingControl.Text = Taken
+        Dialogs(Sub() F.gvAppData.CurrentCell = F.gvAppData.Rows(0).Cells("FeedName"), Press("OK"))
+        F.gvAppData.CancelEdit()
+        F.mnuSave.PerformClick()
+        Assert.Equal("T1", Stored("SELECT * FROM SetFeeds WHERE FeedSource='User'", "FeedRef"))
+        Dialogs(Sub() F.Close())
+        Assert.Equal("", ErrorsLogged())
+    End Sub
+
+    <Fact>
     Public Sub StandardSave_WritesTranslationUnderFeedRef()
         Dim F As frmFeeds = OpenList("Standard")
         Dim Ref As String = F.gvAppData.Rows(0).Cells("FeedRef").Value
@@ -126,6 +152,17 @@ Public Class FeedTests
         Assert.Equal(1.25D, CDec(Stored("SELECT * FROM SetSamples WHERE FeedRef='X1'", "FatOPct")))
         Assert.Equal(3, F.gvAppData.RowCount)
         Dialogs(Sub() F.Close())
+        Assert.Equal("", ErrorsLogged())
+    End Sub
+
+    <Fact>
+    Public Sub ImportLabSample_XmlWithACommentBetweenSamples_ImportsEverySample()
+        OpenList("Lab").Close()
+        Dim Xml As String = Path.Combine(Repository.LocalRep.DataFolder, "import", "lab.xml")
+        File.WriteAllText(Xml, "<?xml version=""1.0"" encoding=""UTF-8""?>" & vbCrLf & "<Results><Sample_Data><Sample_No Value=""X1""/><Desc_1 Value=""Hay""/><CP Value=""16""/></Sample_Data>" &
+                "<!-- second sample --><Sample_Data><Sample_No Value=""X2""/><Desc_1 Value=""Straw""/><CP Value=""17""/></Sample_Data></Results>")
+        Dialogs(Sub() LabSampleImport.ImportOtherLabSample(Xml), Press("OK"))
+        Assert.Equal("X1|16;X2|17", Stored("SELECT * FROM SetSamples", "FeedRef", "CPPct"))
         Assert.Equal("", ErrorsLogged())
     End Sub
 
