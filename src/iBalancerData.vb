@@ -444,14 +444,13 @@ L0:
                 Dim Accept As Boolean = False
                 If SortOrder = eSortOrder.LowestToHighest And SortMethod = eSortMethod.byAsFedCost Then
                     If BalancerResult.TotalCost >= LastPick.Factor Or LastPick.Factor = -1 Then
-                        ' Nothing tracks which results were already taken. For a cost sort, a
-                        ' result whose TotalDev equals the previous pick's is skipped, and a
-                        ' deviation sort does the same with TotalCost. This stops a result from
-                        ' being picked twice, but it also drops different results that share that
-                        ' value.
-                        If BalancerResult.TotalDev <> LastPick.Deviation Then
+                        ' Nothing tracks which results were already taken. A result whose cost
+                        ' and deviation both equal the previous pick's is skipped, and so is one
+                        ' that ties the best pick so far on both. This stops a result from being
+                        ' picked twice; results that share only one of the two values are kept.
+                        If BalancerResult.TotalCost <> LastPick.Factor Or BalancerResult.TotalDev <> LastPick.Deviation Then
                             If BalancerResult.TotalCost <= BestPick.Factor Or BestPick.Factor = -1 Then
-                                If BalancerResult.TotalDev <> BestPick.Deviation Then
+                                If BalancerResult.TotalCost <> BestPick.Factor Or BalancerResult.TotalDev <> BestPick.Deviation Then
                                     Accept = True
                                 End If
                             End If
@@ -460,9 +459,9 @@ L0:
                 End If
                 If SortOrder = eSortOrder.HighestToLowest And SortMethod = eSortMethod.byAsFedCost Then
                     If BalancerResult.TotalCost <= LastPick.Factor Or LastPick.Factor = -1 Then
-                        If BalancerResult.TotalDev <> LastPick.Deviation Then
+                        If BalancerResult.TotalCost <> LastPick.Factor Or BalancerResult.TotalDev <> LastPick.Deviation Then
                             If BalancerResult.TotalCost >= BestPick.Factor Or BestPick.Factor = -1 Then
-                                If BalancerResult.TotalDev <> BestPick.Deviation Then
+                                If BalancerResult.TotalCost <> BestPick.Factor Or BalancerResult.TotalDev <> BestPick.Deviation Then
                                     Accept = True
                                 End If
                             End If
@@ -471,9 +470,9 @@ L0:
                 End If
                 If SortOrder = eSortOrder.LowestToHighest And SortMethod = eSortMethod.byDeviation Then
                     If BalancerResult.TotalDev >= LastPick.Factor Or LastPick.Factor = -1 Then
-                        If BalancerResult.TotalCost <> LastPick.Cost Then
+                        If BalancerResult.TotalDev <> LastPick.Factor Or BalancerResult.TotalCost <> LastPick.Cost Then
                             If BalancerResult.TotalDev <= BestPick.Factor Or BestPick.Factor = -1 Then
-                                If BalancerResult.TotalCost <> BestPick.Cost Then
+                                If BalancerResult.TotalDev <> BestPick.Factor Or BalancerResult.TotalCost <> BestPick.Cost Then
                                     Accept = True
                                 End If
                             End If
@@ -482,9 +481,9 @@ L0:
                 End If
                 If SortOrder = eSortOrder.HighestToLowest And SortMethod = eSortMethod.byDeviation Then
                     If BalancerResult.TotalDev <= LastPick.Factor Or LastPick.Factor = -1 Then
-                        If BalancerResult.TotalCost <> LastPick.Cost Then
+                        If BalancerResult.TotalDev <> LastPick.Factor Or BalancerResult.TotalCost <> LastPick.Cost Then
                             If BalancerResult.TotalDev >= BestPick.Factor Or BestPick.Factor = -1 Then
-                                If BalancerResult.TotalCost <> BestPick.Cost Then
+                                If BalancerResult.TotalDev <> BestPick.Factor Or BalancerResult.TotalCost <> BestPick.Cost Then
                                     Accept = True
                                 End If
                             End If

@@ -97,6 +97,18 @@ Public Class BalancerTests
         Assert.True(Balancer.frmRun.IsDisposed)
     End Sub
 
+    <Fact>
+    Public Sub SortResults_ZeroDeviationAndSharedValues_KeepsEveryResultInOrder()
+        Dim D As New iBalancerData(New List(Of iFeedInput), New List(Of iConstInput))
+        Dim Res = Function(Cost As Decimal, Dev As Decimal) New iBalancerResult(New List(Of iBalancerFeed), New List(Of iBalancerConst)) With {.TotalCost = Cost, .TotalDev = Dev}
+        ' By cost: one result right on every centre value, two that share a deviation.
+        Dim L As New List(Of iBalancerResult) From {Res(12, 3), Res(10, 0), Res(11, 3)}
+        Assert.Equal({10D, 11D, 12D}, D.SortResults(eSortMethod.byAsFedCost, eSortOrder.LowestToHighest, L).Select(Function(R) R.TotalCost))
+        ' By deviation: two results that share a cost.
+        L = New List(Of iBalancerResult) From {Res(5, 2), Res(5, 1), Res(7, 3)}
+        Assert.Equal({1D, 2D, 3D}, D.SortResults(eSortMethod.byDeviation, eSortOrder.LowestToHighest, L).Select(Function(R) R.TotalDev))
+    End Sub
+
     ''' <summary>A new lactating Holstein ration with the given library feeds, as the editor adds them.</summary>
     Private Function NewRation(ByVal ParamArray FeedRefs() As String) As RatInt
         StartFresh()
