@@ -651,7 +651,7 @@ L0:
             MinSelection.Factor = -1
             For Each F As iBalancerFeed In BalancerData.AllFeeds
                 Dim FeedYield As Decimal = BalancerData.FeedYield(F, MinSelection.Constraint)
-                If FeedYield > 0 And (MinSelection.FeedRef <> PrevSelection.FeedRef Or PrevSelection.FeedRef.Length = 0) Then
+                If FeedYield > 0 And (F.FeedRef <> PrevSelection.FeedRef Or PrevSelection.FeedRef.Length = 0) Then
                     '''''''''''''''''''''''''''''''''''''''''''''' GET CUSHION
                     Dim FeedAmt As Decimal = MinSelection.SolveFor / FeedYield
                     '''''''''''''''''''''''''''''''''''''''''''''' GET AVAILABLE
@@ -686,7 +686,7 @@ L0:
                 MinSelection.Factor = -1
                 For Each F As iBalancerFeed In BalancerData.AllFeeds
                     Dim FeedYield As Decimal = BalancerData.FeedYield(F, MinSelection.Constraint)
-                    If FeedYield > 0 And (MinSelection.FeedRef <> PrevSelection.FeedRef Or PrevSelection.FeedRef.Length = 0) Then
+                    If FeedYield > 0 And (F.FeedRef <> PrevSelection.FeedRef Or PrevSelection.FeedRef.Length = 0) Then
                         '''''''''''''''''''''''''''''''''''''''''''''' GET CUSHION
                         Dim FeedAmt As Decimal = MinSelection.SolveFor / FeedYield
                         '''''''''''''''''''''''''''''''''''''''''''''' GET AVAILABLE
@@ -759,7 +759,7 @@ L0:
             MinSelection.Factor = -1
             For Each F As iBalancerFeed In BalancerData.AllFeeds
                 Dim FeedYield As Decimal = BalancerData.FeedYield(F, MinSelection.Constraint)
-                If FeedYield > 0 And (MinSelection.FeedRef <> PrevSelection.FeedRef Or PrevSelection.FeedRef.Length = 0) Then
+                If FeedYield > 0 And (F.FeedRef <> PrevSelection.FeedRef Or PrevSelection.FeedRef.Length = 0) Then
                     '''''''''''''''''''''''''''''''''''''''''''''' GET CUSHION
                     Dim FeedAmt As Decimal = -(MinSelection.SolveFor / FeedYield)
                     '''''''''''''''''''''''''''''''''''''''''''''' GET AVAILABLE
@@ -791,7 +791,7 @@ L0:
                 MinSelection.Factor = -1
                 For Each F As iBalancerFeed In BalancerData.AllFeeds
                     Dim FeedYield As Decimal = BalancerData.FeedYield(F, MinSelection.Constraint)
-                    If FeedYield > 0 And (MinSelection.FeedRef <> PrevSelection.FeedRef Or PrevSelection.FeedRef.Length = 0) Then
+                    If FeedYield > 0 And (F.FeedRef <> PrevSelection.FeedRef Or PrevSelection.FeedRef.Length = 0) Then
                         '''''''''''''''''''''''''''''''''''''''''''''' GET CUSHION
                         Dim FeedAmt As Decimal = -(MinSelection.SolveFor / FeedYield)
                         '''''''''''''''''''''''''''''''''''''''''''''' GET AVAILABLE

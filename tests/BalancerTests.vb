@@ -109,6 +109,25 @@ Public Class BalancerTests
         Assert.Equal({1D, 2D, 3D}, D.SortResults(eSortMethod.byDeviation, eSortOrder.LowestToHighest, L).Select(Function(R) R.TotalDev))
     End Sub
 
+    <Fact>
+    Public Sub LeastSquaredSwap_AfterASwapChoseAFeed_AddsAnotherFeed()
+        Solve(Settings(NewRation("S-CSIL", "S-LHAY", "S-CORNFG", "S-SBM48", "S-WMIDDS", "S-DDGS")))
+        Dim FF As New FixedForageSolver(True)
+        ' A balanced mix short of protein: the soybean meal is halved.
+        Dim SBM As iBalancerFeed = Balancer.BalancerData.AllFeeds.Find(Function(F) F.FeedRef = "S-SBM48")
+        SBM.DMAmt = SBM.DMAmt / 2
+        Dim Amounts As Dictionary(Of iBalancerFeed, Decimal) = Balancer.BalancerData.AllFeeds.ToDictionary(Function(F) F, Function(F) F.DMAmt)
+        Dim S As Object = Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(LeastSquaredDeviationSolver))
+        Dim Swap As Reflection.MethodInfo = GetType(LeastSquaredDeviationSolver).GetMethod("SwapFeeds", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim Args() As Object = {eBalanceOperation.Add, New iBalancerSelection, eConstraintTarget.MinAmt, False, eDeviationMethod.UseConstraintBounds, eCostMethod.DMCost}
+        Swap.Invoke(S, Args)
+        Dim First As iBalancerFeed = CType(Args(1), iBalancerSelection).Feed
+        ' The same swap from the same amounts, with that feed as the previous choice, adds another.
+        For Each F In Amounts : F.Key.DMAmt = F.Value : Next
+        Swap.Invoke(S, Args)
+        Assert.Equal(Amounts(First), First.DMAmt)
+    End Sub
+
     ''' <summary>A new lactating Holstein ration with the given library feeds, as the editor adds them.</summary>
     Private Function NewRation(ByVal ParamArray FeedRefs() As String) As RatInt
         StartFresh()
