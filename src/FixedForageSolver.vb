@@ -1135,7 +1135,7 @@ Remove:
                 ThisPriceFeed = AmountNeeded * IIf(CostMethod = eCostMethod.DMCost, farmFeed.DMCost, farmFeed.FeedCost)
 
                 'get weighted effect of cost and deviation
-                ThisConstDev = ThisDev / IIf(UseCostEffect = True, Math.Abs(ThisPriceFeed), 1)
+                ThisConstDev = ThisDev / IIf(UseCostEffect = True And ThisPriceFeed <> 0, Math.Abs(ThisPriceFeed), 1)
 
                 'add feed with best effect
                 If ThisSelection.Factor = -1 _
@@ -1144,8 +1144,9 @@ Remove:
                 And ThisSelection.Cost > ThisPriceFeed Then
                     ' With UseCostEffect the deviation is divided by the absolute price, so
                     ' removing costlier feed lowers the factor. A deviation of 2 gives 4 for a
-                    ' removal worth 0.5, but 1 for one worth 2.0. ThisPriceFeed is negative here,
-                    ' so the cheaper tie-break favours the larger saving.
+                    ' removal worth 0.5, but 1 for one worth 2.0; a feed with no cost keeps its
+                    ' plain deviation. ThisPriceFeed is negative here, so the cheaper tie-break
+                    ' favours the larger saving.
                     ThisSelection.Factor = ThisConstDev
                     ThisSelection.Cost = ThisPriceFeed
                     ThisSelection.Feed = farmFeed

@@ -128,6 +128,19 @@ Public Class BalancerTests
         Assert.Equal(Amounts(First), First.DMAmt)
     End Sub
 
+    <Fact>
+    Public Sub FixedForageRemoval_FeedWithNoCost_StillRemovesTheSurplus()
+        Solve(Settings(NewRation("S-CSIL", "S-LHAY", "S-CORNFG", "S-SBM48", "S-WMIDDS", "S-DDGS")))
+        ' Every feed at its maximum, the first one with no cost.
+        For Each F As iBalancerFeed In Balancer.BalancerData.AllFeeds
+            F.DMAmt = F.FeedMax
+        Next
+        Balancer.BalancerData.AllFeeds(0).DMCost = 0
+        Dim S As Object = Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(FixedForageSolver))
+        Dim Remove As Reflection.MethodInfo = GetType(FixedForageSolver).GetMethod("RemoveFeeds", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Assert.True(Remove.Invoke(S, {eConstraintTarget.TarAmt, True, eDeviationMethod.UseRequirement, True, eCostMethod.DMCost}))
+    End Sub
+
     ''' <summary>A new lactating Holstein ration with the given library feeds, as the editor adds them.</summary>
     Private Function NewRation(ByVal ParamArray FeedRefs() As String) As RatInt
         StartFresh()
