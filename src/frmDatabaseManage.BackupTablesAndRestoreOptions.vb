@@ -97,7 +97,7 @@ Partial Friend Class frmDatabaseManage
                     ' "RatFeeds_" prefix) Or (the selection holds the name with the prefix
                     ' removed). For example, entry "RatFeeds_12" matches a selection keyed "12".
                     If Me.rbBackupRationAll.Checked And ze.FileName.StartsWith("RatFeeds_") Or selBackupRation.Contains(ze.FileName.Replace("RatFeeds_", "")) Then
-                        ze.Extract(strDataFolder)
+                        ze.Extract(strDataFolder, ExtractExistingFileAction.OverwriteSilently)
                         sFileList.Add(strDataFolder & ze.FileName)
                     End If
                 Next
@@ -139,7 +139,7 @@ Partial Friend Class frmDatabaseManage
                 For Each ze As ZipEntry In z.Entries
                     ' Same matching rule as the ration feeds, using the "MixFeeds_" prefix.
                     If Me.rbBackupMixAll.Checked And ze.FileName.StartsWith("MixFeeds_") Or Me.selBackupMix.Contains(ze.FileName.Replace("MixFeeds_", "")) Then
-                        ze.Extract(strDataFolder)
+                        ze.Extract(strDataFolder, ExtractExistingFileAction.OverwriteSilently)
                         sFileList.Add(strDataFolder & ze.FileName)
                     End If
                 Next

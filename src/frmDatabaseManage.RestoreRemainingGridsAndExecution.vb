@@ -226,7 +226,7 @@ PROC_ERR:
                     ' selRestoreRation, so "RatFeeds_12" checks key "12". Entries that would
                     ' resolve outside strFolder are skipped.
                     If ((rbRestoreRationAll.Checked And objEntry.FileName.StartsWith("RatFeeds_")) Or selRestoreRation.Contains(objEntry.FileName.Replace("RatFeeds_", ""))) AndAlso IsInsideFolder(strFolder, objEntry.FileName) Then
-                        objEntry.Extract(strFolder)
+                        objEntry.Extract(strFolder, ExtractExistingFileAction.OverwriteSilently)
                         ' Extracted files are collected here and pushed into the active database
                         ' archive by RestoreFile at the end.
                         sFileList.Add(strFolder & objEntry.FileName)
@@ -256,7 +256,7 @@ PROC_ERR:
                 objZip.Encryption = DB_CustomZip._ZipEnc
                 For Each objEntry In objZip.Entries
                     If ((rbRestoreMixAll.Checked And objEntry.FileName.StartsWith("MixFeeds_")) Or selRestoreMix.Contains(objEntry.FileName.Replace("MixFeeds_", ""))) AndAlso IsInsideFolder(strFolder, objEntry.FileName) Then
-                        objEntry.Extract(strFolder)
+                        objEntry.Extract(strFolder, ExtractExistingFileAction.OverwriteSilently)
                         sFileList.Add(strFolder & objEntry.FileName)
                     End If
                 Next

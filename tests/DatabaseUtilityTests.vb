@@ -143,6 +143,28 @@ Public Class DatabaseUtilityTests
     End Sub
 
     <Fact>
+    Public Sub ManagerSelectBackup_OverAFeedFileAnEarlierBackupLeft_WritesTheArchive()
+        Execute("INSERT INTO RatRations (CatalogID,RationType,RationName) VALUES (1,0,'Fed')")
+        Execute("INSERT INTO RatFeeds (RationID,FeedName) VALUES (1,'Corn')")
+        Restart()
+        File.WriteAllText(Path.Combine(Data, "database", "data", "RatFeeds_1"), "left")
+        Dim Archive As String = Path.Combine(Data, "backups", "database", "again.ncdb")
+        Dim F As New frmDatabaseManage
+        Dialogs(Sub() F.Show())
+        Dialogs(Sub()
+                    F.butBackupBegin.PerformClick()
+                    F.rbBackupRationAll.Checked = True
+                    For Each B As Button In {F.butBackupRationNext, F.butBackupMixNext, F.butBackupFeedNext, F.butBackupSampleNext, F.butBackupClientNext, F.butBackupMillNext}
+                        B.PerformClick()
+                    Next
+                    F.txtBackupFile.Text = Archive
+                    F.butBackupFinish.PerformClick()
+                End Sub, Press("No"), Press("OK"))
+        Assert.True(File.Exists(Archive))
+        Assert.Equal("", ErrorsLogged())
+    End Sub
+
+    <Fact>
     Public Sub ManagerBackupAll_HoldsThisSessionsChanges_RestoreAllBringsThemBack()
         Execute("INSERT INTO SetClients (ClientRef,ClientName) VALUES ('C1','Smith Farm')")
         Dim Full As String = Path.Combine(Data, "backups", "database", "full.ncdb")
