@@ -414,9 +414,8 @@ ErrorHandler:
 
         Next
 
-        ' Setting Checked raises CheckedChanged and runs MixAnalysis_Save. That handler is not
-        ' gated by _IsLoading and writes every setting from the current controls and _ReportOpts,
-        ' so the text boxes and options must already be loaded before this point.
+        ' Setting Checked raises CheckedChanged and runs MixAnalysis_Save, which returns at once
+        ' while _IsLoading is set, so the as-fed setting is still stored when it is read below.
         cbxOption = panOptions.Controls.Find("cbxDisclaimer", True)(0)
         cbxOption.Checked = IIf(GetSetting(_ReportSel.ReportName, _ReportSel.StandardName, "cbxDisclaimer").ToString.ToUpper = "TRUE", True, False)
         cbxOption = panOptions.Controls.Find("cbxConAsFed", True)(0)
@@ -450,6 +449,8 @@ ErrorHandler:
 
         Dim txtSize As TextBox, txtPrecision As TextBox
 
+        ' Check boxes set while the options load also raise CheckedChanged; only user changes save.
+        If _IsLoading Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
 
         txtSize = panOptions.Controls.Find("txtSize", True)(0)

@@ -239,6 +239,20 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub MixAnalysis_SavedDisclaimerAndAsFed_BothLoadChecked()
+        StartFresh()
+        Dim MixI As MixInt = MakeMix()
+        Saved("Report", "Mix Analysis Report", "Mix Analysis Report", "cbxDisclaimer", "True", "cbxConAsFed", "True")
+        Dim Form As New frmMixReport("Mix List", MixI)
+        Form.Show()
+        Answer(Sub() Form.lbReport.SelectedValue = "Mix Analysis Report")
+        Assert.True(CType(Form.panOptions.Controls.Find("cbxConAsFed", True)(0), CheckBox).Checked)
+        Form.Dispose()
+        NoErrorLogged()
+        StopProgram()
+    End Sub
+
+    <Fact>
     Public Sub MixConfiguration_OfAMixWithNoAmountsYet_ShowsTheReport()
         StartFresh()
         Dim MixFile As String = Path.Combine(Home, "empty.ncm")
