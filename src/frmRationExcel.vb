@@ -1042,7 +1042,8 @@ ErrorCustomCust:
 
         ' The target is the standard name, which lets ExportDefs later tie the saved name to its
         ' built-in export. A new name appears in the list only when ExportDefs is next built.
-        For Each mOption In _ExportOpts.List
+        ' Disabled options are written too, so an unchecked field is stored as "False".
+        For Each mOption In _ExportOpts.List(False)
             PutSetting _
             ( _
             sSettingName, _
@@ -1407,14 +1408,14 @@ ErrorPutSetting:
         End Property
 
         ''' <summary>
-        ''' List, DataTable and Count consider enabled options only. Disabled ones stay stored, so
-        ''' re-enabling keeps their label and place.
+        ''' List, DataTable and Count consider enabled options only, unless List is given False.
+        ''' Disabled ones stay stored, so re-enabling keeps their label and place.
         ''' </summary>
-        Friend ReadOnly Property List() As List(Of iExportOpt)
+        Friend ReadOnly Property List(Optional ByVal iEnabledOnly As Boolean = True) As List(Of iExportOpt)
             Get
                 Dim mList As New List(Of iExportOpt)
                 For Each mOpt As iExportOpt In _ExportOpt
-                    If mOpt.Enabled Then
+                    If mOpt.Enabled Or Not iEnabledOnly Then
                         mList.Add(mOpt)
                     End If
                 Next

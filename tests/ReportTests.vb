@@ -328,6 +328,26 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub ExcelCustom_FieldUncheckedAndSaved_IsStoredAsFalse()
+        StartFresh()
+        Dim Rat As RatInt = MakeRation()
+        Saved("Export", "My Export", "Custom Export", "DMPct", "True", "AsFedAmt", "True")
+        Dim Xl As New frmRationExcel("Ration", Nothing, 0, Rat)
+        Xl.Show()
+        Answer(Sub() Xl.lbExport.SelectedValue = "My Export")
+        ' The user unchecks DMPct in the field list, clicks Ok and saves under the same name.
+        Dim Fields As CheckedListBox = Xl.panOptions.Controls.Find("clbOptions", True)(0)
+        Fields.SelectedValue = "DMPct"
+        Fields.SetItemChecked(Fields.SelectedIndex, False)
+        Xl.RationCustom_Sel()
+        File.Delete(Path.Combine(Home, "custom.csv"))
+        Dialogs(Sub() Xl.butOk.PerformClick(), Press("Yes"), Press("OK"), PickFile(Path.Combine(Home, "custom.csv")))
+        Assert.Equal("False", Repository.LocalRep.Database.DataValue("SELECT SettingValue FROM AppSettings WHERE SettingName='My Export' AND SettingKey='DMPct'", ""))
+        NoErrorLogged()
+        StopProgram()
+    End Sub
+
+    <Fact>
     Public Sub Import_ReadsXmlCpmAndAminoCowFiles_MappingEachFeedToALibraryFeed()
         StartFresh()
         Dim Cat As intDataBind = Repository.ActiveRep.Database.DataBind("SELECT * FROM RatCatalogs")
