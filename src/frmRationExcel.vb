@@ -595,6 +595,8 @@ ErrorRationList_Run:
 
 ErrorRationList_Cust:
 
+        _IsLoading = False
+
         Me.Cursor = Cursors.Default
 
         Logging.LogError _
@@ -1007,6 +1009,8 @@ ErrorCustomSel:
         Exit Sub
 
 ErrorCustomCust:
+
+        _IsLoading = False
 
         Me.Cursor = Cursors.Default
 
